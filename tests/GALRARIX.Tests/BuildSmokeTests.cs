@@ -1,0 +1,13 @@
+using Xunit;
+
+namespace GALRARIX.Tests
+{
+    public class BuildSmokeTests
+    {
+        [Fact]
+        public void LibraryLoads()
+        {
+            Assert.NotNull(System.Reflection.Assembly.Load("GALRARIX"));
+        }
+    }
+}
