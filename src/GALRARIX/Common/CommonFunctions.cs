@@ -4,6 +4,7 @@ using System.Drawing.Printing;
 using System.Globalization;
 using System.Reflection;
 using System.Windows.Forms;
+using GALRARIX.LED;
 using Microsoft.VisualBasic;
 using Microsoft.VisualBasic.PowerPacks;
 
@@ -43,6 +44,26 @@ namespace GALRARIX.Common
 				}
 				SetPropertyOnChildren(Child, ControlType, PropertyName, PropertyValue, Exclusions, ref Result);
 			}
+		}
+
+		/// <summary>Sets DigitType on every LED control (LEDNumber, LEDTime) under Container, except ExceptControls.</summary>
+		public static void SetDigitType(Control Container, LEDTypeEnum DigitType, ref Collection ExceptControls)
+		{
+			foreach (Control Child in Container.Controls)
+			{
+				if (IsInCollection(ExceptControls, Child)) continue;
+				if (Child is LEDBase Led)
+				{
+					Led.DigitType = DigitType;
+				}
+				SetDigitType(Child, DigitType, ref ExceptControls);
+			}
+		}
+
+		public static void SetDigitType(Control Container, LEDTypeEnum DigitType)
+		{
+			Collection NoExceptions = null;
+			SetDigitType(Container, DigitType, ref NoExceptions);
 		}
 
 		private static bool IsInCollection(Collection Items, object Item)

@@ -2,6 +2,7 @@ using System;
 using System.Drawing;
 using System.Windows.Forms;
 using GALRARIX.Common;
+using GALRARIX.LED;
 using Microsoft.VisualBasic;
 using Xunit;
 
@@ -73,6 +74,26 @@ namespace GALRARIX.Tests.Common
 				Assert.Equal(Color.Black, Hidden.ForeColor);
 				Assert.Equal(Color.Black, Other.ForeColor);
 				Assert.Equal(Color.Red, (Color)Value);
+			}
+		}
+
+		[Fact]
+		public void SetDigitTypeReachesNestedLedsExceptTheExcepted()
+		{
+			using (Panel Root = new Panel())
+			{
+				Panel Group = new Panel();
+				LEDTime Clock = new LEDTime();
+				LEDNumber Score = new LEDNumber();
+				LEDNumber Kept = new LEDNumber();
+				Group.Controls.Add(Clock);
+				Root.Controls.AddRange(new Control[] { Group, Score, Kept });
+				Collection Except = new Collection();
+				Except.Add(Kept);
+				CommonFunctions.SetDigitType(Root, LEDTypeEnum.Dots59, ref Except);
+				Assert.Equal(LEDTypeEnum.Dots59, Clock.DigitType);
+				Assert.Equal(LEDTypeEnum.Dots59, Score.DigitType);
+				Assert.Equal(LEDTypeEnum.Segments, Kept.DigitType);
 			}
 		}
 
