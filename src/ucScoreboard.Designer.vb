@@ -32,18 +32,18 @@ Partial Class ucScoreboard
         Me.lblMatchNumber = New System.Windows.Forms.Label
         Me.lblPlayerNameVisitor = New System.Windows.Forms.Label
         Me.lblPlayerNameHome = New System.Windows.Forms.Label
-        Me.lednMatchNumber = New MD.LED.LEDNumber
-        Me.lednWeight = New MD.LED.LEDNumber
-        Me.lednTeamScoreVisitor = New MD.LED.LEDNumber
-        Me.lednTeamScoreHome = New MD.LED.LEDNumber
-        Me.lednPeriod = New MD.LED.LEDNumber
-        Me.lednPlayerScoreVisitor = New MD.LED.LEDNumber
-        Me.lednPlayerScoreHome = New MD.LED.LEDNumber
-        Me.ledtPeriodTime = New MD.LED.LEDTime
+        Me.lednMatchNumber = New GALRARIX.LED.LEDNumber
+        Me.lednWeight = New GALRARIX.LED.LEDNumber
+        Me.lednTeamScoreVisitor = New GALRARIX.LED.LEDNumber
+        Me.lednTeamScoreHome = New GALRARIX.LED.LEDNumber
+        Me.lednPeriod = New GALRARIX.LED.LEDNumber
+        Me.lednPlayerScoreVisitor = New GALRARIX.LED.LEDNumber
+        Me.lednPlayerScoreHome = New GALRARIX.LED.LEDNumber
+        Me.ledtPeriodTime = New GALRARIX.LED.LEDTime
         Me.shpInner = New Microsoft.VisualBasic.PowerPacks.RectangleShape
         Me.ShapeContainer1 = New Microsoft.VisualBasic.PowerPacks.ShapeContainer
         Me.tmrClocks = New System.Windows.Forms.Timer(Me.components)
-        Me.MyHighlight = New MD.Common.Highlight
+        Me.MyHighlight = New GALRARIX.Common.Highlight
         Me.picScoreboard = New System.Windows.Forms.PictureBox
         Me.lblTimeout = New System.Windows.Forms.Label
         CType(Me.picScoreboard, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -156,7 +156,7 @@ Partial Class ucScoreboard
         'lednMatchNumber
         '
         Me.lednMatchNumber.BackColor = System.Drawing.Color.Black
-        Me.lednMatchNumber.DigitType = MD.LED.LEDTypeEnum.Segments
+        Me.lednMatchNumber.DigitType = GALRARIX.LED.LEDTypeEnum.Segments
         Me.lednMatchNumber.FontDigitFont = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lednMatchNumber.FontSize = 115
         Me.lednMatchNumber.ForeColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(128, Byte), Integer), CType(CType(0, Byte), Integer))
@@ -173,7 +173,7 @@ Partial Class ucScoreboard
         'lednWeight
         '
         Me.lednWeight.BackColor = System.Drawing.Color.Black
-        Me.lednWeight.DigitType = MD.LED.LEDTypeEnum.Segments
+        Me.lednWeight.DigitType = GALRARIX.LED.LEDTypeEnum.Segments
         Me.lednWeight.FontDigitFont = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lednWeight.FontSize = 115
         Me.lednWeight.ForeColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(128, Byte), Integer), CType(CType(0, Byte), Integer))
@@ -190,7 +190,7 @@ Partial Class ucScoreboard
         'lednTeamScoreVisitor
         '
         Me.lednTeamScoreVisitor.BackColor = System.Drawing.Color.Black
-        Me.lednTeamScoreVisitor.DigitType = MD.LED.LEDTypeEnum.Segments
+        Me.lednTeamScoreVisitor.DigitType = GALRARIX.LED.LEDTypeEnum.Segments
         Me.lednTeamScoreVisitor.FontDigitFont = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lednTeamScoreVisitor.FontSize = 115
         Me.lednTeamScoreVisitor.ForeColor = System.Drawing.Color.Red
@@ -207,7 +207,7 @@ Partial Class ucScoreboard
         'lednTeamScoreHome
         '
         Me.lednTeamScoreHome.BackColor = System.Drawing.Color.Black
-        Me.lednTeamScoreHome.DigitType = MD.LED.LEDTypeEnum.Segments
+        Me.lednTeamScoreHome.DigitType = GALRARIX.LED.LEDTypeEnum.Segments
         Me.lednTeamScoreHome.FontDigitFont = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lednTeamScoreHome.FontSize = 115
         Me.lednTeamScoreHome.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(0, Byte), Integer))
@@ -224,7 +224,7 @@ Partial Class ucScoreboard
         'lednPeriod
         '
         Me.lednPeriod.BackColor = System.Drawing.Color.Black
-        Me.lednPeriod.DigitType = MD.LED.LEDTypeEnum.Segments
+        Me.lednPeriod.DigitType = GALRARIX.LED.LEDTypeEnum.Segments
         Me.lednPeriod.FontDigitFont = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lednPeriod.FontSize = 115
         Me.lednPeriod.ForeColor = System.Drawing.Color.Yellow
@@ -241,7 +241,7 @@ Partial Class ucScoreboard
         'lednPlayerScoreVisitor
         '
         Me.lednPlayerScoreVisitor.BackColor = System.Drawing.Color.Black
-        Me.lednPlayerScoreVisitor.DigitType = MD.LED.LEDTypeEnum.Segments
+        Me.lednPlayerScoreVisitor.DigitType = GALRARIX.LED.LEDTypeEnum.Segments
         Me.lednPlayerScoreVisitor.FontDigitFont = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lednPlayerScoreVisitor.FontSize = 115
         Me.lednPlayerScoreVisitor.ForeColor = System.Drawing.Color.Red
@@ -258,7 +258,7 @@ Partial Class ucScoreboard
         'lednPlayerScoreHome
         '
         Me.lednPlayerScoreHome.BackColor = System.Drawing.Color.Black
-        Me.lednPlayerScoreHome.DigitType = MD.LED.LEDTypeEnum.Segments
+        Me.lednPlayerScoreHome.DigitType = GALRARIX.LED.LEDTypeEnum.Segments
         Me.lednPlayerScoreHome.FontDigitFont = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lednPlayerScoreHome.FontSize = 115
         Me.lednPlayerScoreHome.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(0, Byte), Integer))
@@ -275,7 +275,7 @@ Partial Class ucScoreboard
         'ledtPeriodTime
         '
         Me.ledtPeriodTime.BackColor = System.Drawing.Color.Black
-        Me.ledtPeriodTime.DigitType = MD.LED.LEDTypeEnum.Segments
+        Me.ledtPeriodTime.DigitType = GALRARIX.LED.LEDTypeEnum.Segments
         Me.ledtPeriodTime.FontDigitFont = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.ledtPeriodTime.FontSize = 125
         Me.ledtPeriodTime.ForeColor = System.Drawing.Color.Yellow
@@ -291,7 +291,7 @@ Partial Class ucScoreboard
         Me.ledtPeriodTime.Spacing = 10
         Me.ledtPeriodTime.TabIndex = 1
         Me.ledtPeriodTime.Text = "99:59"
-        Me.ledtPeriodTime.TextMode = MD.LED.LEDTime.TextModeEnum.Interpreted
+        Me.ledtPeriodTime.TextMode = GALRARIX.LED.LEDTime.TextModeEnum.Interpreted
         '
         'shpInner
         '
@@ -396,18 +396,18 @@ Partial Class ucScoreboard
     Friend WithEvents lblMatchNumber As System.Windows.Forms.Label
     Friend WithEvents lblPlayerNameVisitor As System.Windows.Forms.Label
     Friend WithEvents lblPlayerNameHome As System.Windows.Forms.Label
-    Friend WithEvents lednMatchNumber As MD.LED.LEDNumber
-    Friend WithEvents lednWeight As MD.LED.LEDNumber
-    Friend WithEvents lednTeamScoreVisitor As MD.LED.LEDNumber
-    Friend WithEvents lednTeamScoreHome As MD.LED.LEDNumber
-    Friend WithEvents lednPeriod As MD.LED.LEDNumber
-    Friend WithEvents lednPlayerScoreVisitor As MD.LED.LEDNumber
-    Friend WithEvents lednPlayerScoreHome As MD.LED.LEDNumber
-    Friend WithEvents ledtPeriodTime As MD.LED.LEDTime
+    Friend WithEvents lednMatchNumber As GALRARIX.LED.LEDNumber
+    Friend WithEvents lednWeight As GALRARIX.LED.LEDNumber
+    Friend WithEvents lednTeamScoreVisitor As GALRARIX.LED.LEDNumber
+    Friend WithEvents lednTeamScoreHome As GALRARIX.LED.LEDNumber
+    Friend WithEvents lednPeriod As GALRARIX.LED.LEDNumber
+    Friend WithEvents lednPlayerScoreVisitor As GALRARIX.LED.LEDNumber
+    Friend WithEvents lednPlayerScoreHome As GALRARIX.LED.LEDNumber
+    Friend WithEvents ledtPeriodTime As GALRARIX.LED.LEDTime
     Friend WithEvents shpInner As Microsoft.VisualBasic.PowerPacks.RectangleShape
     Friend WithEvents ShapeContainer1 As Microsoft.VisualBasic.PowerPacks.ShapeContainer
     Friend WithEvents tmrClocks As System.Windows.Forms.Timer
-    Friend WithEvents MyHighlight As MD.Common.Highlight
+    Friend WithEvents MyHighlight As GALRARIX.Common.Highlight
     Friend WithEvents picScoreboard As System.Windows.Forms.PictureBox
     Friend WithEvents lblTimeout As System.Windows.Forms.Label
 

@@ -1,22 +1,22 @@
-Imports MD.Timing
-Imports MD.Handlers
-Imports MD.LED
-Imports MD.Common.CommonFunctions
-Imports MD.Common
-Imports MD.Options
-Imports MD.Text
-Imports MD.Common.StringUtils
-Imports MD.SortAndSearch
-Imports MD.Common.Security
-Imports MD.Common.SystemInformation
-Imports MD.Common.Crypto
-Imports MD.MathUtils
+Imports GALRARIX.Timing
+Imports GALRARIX.Handlers
+Imports GALRARIX.LED
+Imports GALRARIX.Common.CommonFunctions
+Imports GALRARIX.Common
+Imports GALRARIX.Options
+Imports GALRARIX.Text
+Imports GALRARIX.Common.StringUtils
+Imports GALRARIX.SortAndSearch
+Imports GALRARIX.Common.Security
+Imports GALRARIX.Common.SystemInformation
+Imports GALRARIX.Common.Crypto
+Imports GALRARIX.MathUtils
 
 Namespace Wrestling_Scoreboard_Standard
 Partial Class ucScoreboard
     'Reference to object to handle cover.
-    Private m_oCover As MD.Common.RedrawCover = New MD.Common.RedrawCover(Me)
-    Dim m_oStretch As MD.Common.Stretch
+    Private m_oCover As GALRARIX.Common.RedrawCover = New GALRARIX.Common.RedrawCover(Me)
+    Dim m_oStretch As GALRARIX.Stretch.Stretch
 
     Friend Help As New HelpFile(frmSplash.Icon, "Wrestling Scoreboard Standard", System.Windows.Forms.Application.StartupPath & "\Wrestling Scoreboard Standard.rtf")
 
@@ -24,21 +24,21 @@ Partial Class ucScoreboard
     ''' These ranges match the MaxValue of the LEDs in the designer: 99 for wrestler scores, 199 for
     ''' team scores, 9999 for match number, 999 for weight and 1..9 for the period.
     ''' </summary>
-    Friend WithEvents hPlayerScoreH As New MD.Handlers.NumberHandler(0, 99, False, True, False)
-    Friend WithEvents hPlayerScoreV As New MD.Handlers.NumberHandler(0, 99, False, True, False)
+    Friend WithEvents hPlayerScoreH As New GALRARIX.Handlers.NumberHandler(0, 99, False, True, False)
+    Friend WithEvents hPlayerScoreV As New GALRARIX.Handlers.NumberHandler(0, 99, False, True, False)
 
-    Friend WithEvents hTeamScoreH As New MD.Handlers.NumberHandler(0, 199, False, True, False)
-    Friend WithEvents hTeamScoreV As New MD.Handlers.NumberHandler(0, 199, False, True, False)
+    Friend WithEvents hTeamScoreH As New GALRARIX.Handlers.NumberHandler(0, 199, False, True, False)
+    Friend WithEvents hTeamScoreV As New GALRARIX.Handlers.NumberHandler(0, 199, False, True, False)
 
-    Friend WithEvents hMatchNumber As New MD.Handlers.NumberHandler(0, 9999, False, True, False)
-    Friend WithEvents hWeight As New MD.Handlers.NumberHandler(0, 999, False, True, False)
-    Friend WithEvents hPeriod As New MD.Handlers.NumberHandler(1, 9, False, True, False)
+    Friend WithEvents hMatchNumber As New GALRARIX.Handlers.NumberHandler(0, 9999, False, True, False)
+    Friend WithEvents hWeight As New GALRARIX.Handlers.NumberHandler(0, 999, False, True, False)
+    Friend WithEvents hPeriod As New GALRARIX.Handlers.NumberHandler(1, 9, False, True, False)
 
     ''' <summary>
     ''' 99:59 is the largest time the two-part period time LED can show.
     ''' </summary>
-    Friend WithEvents hPeriodTime As New MD.Handlers.TimeHandler(New TimeSpan(0, 99, 59), False, 2)
-    Friend WithEvents hTimeOutTime As New MD.Handlers.TimeHandler(New TimeSpan(0, 99, 59), False, 2)
+    Friend WithEvents hPeriodTime As New GALRARIX.Handlers.TimeHandler(New TimeSpan(0, 99, 59), False, 2)
+    Friend WithEvents hTimeOutTime As New GALRARIX.Handlers.TimeHandler(New TimeSpan(0, 99, 59), False, 2)
 
     Dim psEndOfPeriodBuzzer As New PlaySound
     Dim psEndOfTimeOutHorn As New PlaySound
@@ -547,7 +547,7 @@ Partial Class ucScoreboard
 
     End Sub
 
-    Private Sub hPeriod_ValueChanged(ByVal NewValue As String, ByVal Reason As MD.Handlers.NumberHandler.ValueChangedReason) Handles hPeriod.ValueChanged
+    Private Sub hPeriod_ValueChanged(ByVal NewValue As String, ByVal Reason As GALRARIX.Handlers.NumberHandler.ValueChangedReason) Handles hPeriod.ValueChanged
         PeriodClockReset()
     End Sub
 
@@ -574,14 +574,14 @@ Partial Class ucScoreboard
         End If
     End Sub
 
-    Private Sub hWeight_ValueChanged(ByVal NewValue As String, ByVal Reason As MD.Handlers.NumberHandler.ValueChangedReason) Handles hWeight.ValueChanged
+    Private Sub hWeight_ValueChanged(ByVal NewValue As String, ByVal Reason As GALRARIX.Handlers.NumberHandler.ValueChangedReason) Handles hWeight.ValueChanged
         ' An empty value is skipped rather than pushed into the numeric box.
         If hWeight.Value <> "" Then
             frmController.ScoreboardController.nudWeight.Value = hWeight.Value
         End If
     End Sub
 
-    Private Sub hMatchNumber_ValueChanged(ByVal NewValue As String, ByVal Reason As MD.Handlers.NumberHandler.ValueChangedReason) Handles hMatchNumber.ValueChanged
+    Private Sub hMatchNumber_ValueChanged(ByVal NewValue As String, ByVal Reason As GALRARIX.Handlers.NumberHandler.ValueChangedReason) Handles hMatchNumber.ValueChanged
         If hMatchNumber.Value <> "" Then
             frmController.ScoreboardController.nudMatch.Value = hMatchNumber.Value
         End If
@@ -597,7 +597,7 @@ Partial Class ucScoreboard
     ''' This records the current layout as the baseline that later resizes stretch from.
     ''' </summary>
     Public Sub RecordProps()
-        m_oStretch = New Stretch(Me)
+        m_oStretch = New GALRARIX.Stretch.Stretch(Me)
         m_oStretch.RecordProps()
     End Sub
 End Class

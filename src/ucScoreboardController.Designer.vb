@@ -25,14 +25,14 @@ Partial Class ucScoreboardController
     Private Sub InitializeComponent()
         Me.lblCreatedBy = New System.Windows.Forms.Label
         Me.lblTeamNameVisitor = New System.Windows.Forms.Label
-        Me.lednMatchNumber = New MD.LED.LEDNumber
-        Me.lednWeight = New MD.LED.LEDNumber
-        Me.lednTeamScoreVisitor = New MD.LED.LEDNumber
-        Me.lednTeamScoreHome = New MD.LED.LEDNumber
-        Me.lednPeriod = New MD.LED.LEDNumber
-        Me.lednPlayerScoreVisitor = New MD.LED.LEDNumber
-        Me.lednPlayerScoreHome = New MD.LED.LEDNumber
-        Me.ledtPeriodTime = New MD.LED.LEDTime
+        Me.lednMatchNumber = New GALRARIX.LED.LEDNumber
+        Me.lednWeight = New GALRARIX.LED.LEDNumber
+        Me.lednTeamScoreVisitor = New GALRARIX.LED.LEDNumber
+        Me.lednTeamScoreHome = New GALRARIX.LED.LEDNumber
+        Me.lednPeriod = New GALRARIX.LED.LEDNumber
+        Me.lednPlayerScoreVisitor = New GALRARIX.LED.LEDNumber
+        Me.lednPlayerScoreHome = New GALRARIX.LED.LEDNumber
+        Me.ledtPeriodTime = New GALRARIX.LED.LEDTime
         Me.lblTeamNameHome = New System.Windows.Forms.Label
         Me.lblWeight = New System.Windows.Forms.Label
         Me.lblPeriod = New System.Windows.Forms.Label
@@ -50,11 +50,11 @@ Partial Class ucScoreboardController
         Me.btnTeamScoreHomePlus1 = New System.Windows.Forms.Button
         Me.btnTeamScoreVisitorMinus1 = New System.Windows.Forms.Button
         Me.btnTeamScoreVisitorPlus1 = New System.Windows.Forms.Button
-        Me.tsPeriodTime = New MD.Options.TimeSelect
+        Me.tsPeriodTime = New GALRARIX.Options.TimeSelect
         Me.btnPeriodTimeSet = New System.Windows.Forms.Button
         Me.btnScoreHomeMinus1 = New System.Windows.Forms.Button
         Me.btnScoreVisitorMinus1 = New System.Windows.Forms.Button
-        Me.MyHighlight = New MD.Common.Highlight
+        Me.MyHighlight = New GALRARIX.Common.Highlight
         Me.btnExit = New System.Windows.Forms.Button
         Me.picScoreboard = New System.Windows.Forms.PictureBox
         Me.btnGameClock = New System.Windows.Forms.Button
@@ -101,7 +101,7 @@ Partial Class ucScoreboardController
         'lednMatchNumber
         '
         Me.lednMatchNumber.BackColor = System.Drawing.Color.Black
-        Me.lednMatchNumber.DigitType = MD.LED.LEDTypeEnum.Segments
+        Me.lednMatchNumber.DigitType = GALRARIX.LED.LEDTypeEnum.Segments
         Me.lednMatchNumber.FontDigitFont = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lednMatchNumber.FontSize = 70
         Me.lednMatchNumber.ForeColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(128, Byte), Integer), CType(CType(0, Byte), Integer))
@@ -118,7 +118,7 @@ Partial Class ucScoreboardController
         'lednWeight
         '
         Me.lednWeight.BackColor = System.Drawing.Color.Black
-        Me.lednWeight.DigitType = MD.LED.LEDTypeEnum.Segments
+        Me.lednWeight.DigitType = GALRARIX.LED.LEDTypeEnum.Segments
         Me.lednWeight.FontDigitFont = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lednWeight.FontSize = 70
         Me.lednWeight.ForeColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(128, Byte), Integer), CType(CType(0, Byte), Integer))
@@ -135,7 +135,7 @@ Partial Class ucScoreboardController
         'lednTeamScoreVisitor
         '
         Me.lednTeamScoreVisitor.BackColor = System.Drawing.Color.Black
-        Me.lednTeamScoreVisitor.DigitType = MD.LED.LEDTypeEnum.Segments
+        Me.lednTeamScoreVisitor.DigitType = GALRARIX.LED.LEDTypeEnum.Segments
         Me.lednTeamScoreVisitor.FontDigitFont = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lednTeamScoreVisitor.FontSize = 70
         Me.lednTeamScoreVisitor.ForeColor = System.Drawing.Color.Red
@@ -152,7 +152,7 @@ Partial Class ucScoreboardController
         'lednTeamScoreHome
         '
         Me.lednTeamScoreHome.BackColor = System.Drawing.Color.Black
-        Me.lednTeamScoreHome.DigitType = MD.LED.LEDTypeEnum.Segments
+        Me.lednTeamScoreHome.DigitType = GALRARIX.LED.LEDTypeEnum.Segments
         Me.lednTeamScoreHome.FontDigitFont = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lednTeamScoreHome.FontSize = 70
         Me.lednTeamScoreHome.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(0, Byte), Integer))
@@ -169,7 +169,7 @@ Partial Class ucScoreboardController
         'lednPeriod
         '
         Me.lednPeriod.BackColor = System.Drawing.Color.Black
-        Me.lednPeriod.DigitType = MD.LED.LEDTypeEnum.Segments
+        Me.lednPeriod.DigitType = GALRARIX.LED.LEDTypeEnum.Segments
         Me.lednPeriod.FontDigitFont = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lednPeriod.FontSize = 70
         Me.lednPeriod.ForeColor = System.Drawing.Color.Yellow
@@ -186,7 +186,7 @@ Partial Class ucScoreboardController
         'lednPlayerScoreVisitor
         '
         Me.lednPlayerScoreVisitor.BackColor = System.Drawing.Color.Black
-        Me.lednPlayerScoreVisitor.DigitType = MD.LED.LEDTypeEnum.Segments
+        Me.lednPlayerScoreVisitor.DigitType = GALRARIX.LED.LEDTypeEnum.Segments
         Me.lednPlayerScoreVisitor.FontDigitFont = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lednPlayerScoreVisitor.FontSize = 70
         Me.lednPlayerScoreVisitor.ForeColor = System.Drawing.Color.Red
@@ -203,7 +203,7 @@ Partial Class ucScoreboardController
         'lednPlayerScoreHome
         '
         Me.lednPlayerScoreHome.BackColor = System.Drawing.Color.Black
-        Me.lednPlayerScoreHome.DigitType = MD.LED.LEDTypeEnum.Segments
+        Me.lednPlayerScoreHome.DigitType = GALRARIX.LED.LEDTypeEnum.Segments
         Me.lednPlayerScoreHome.FontDigitFont = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lednPlayerScoreHome.FontSize = 70
         Me.lednPlayerScoreHome.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(0, Byte), Integer))
@@ -220,7 +220,7 @@ Partial Class ucScoreboardController
         'ledtPeriodTime
         '
         Me.ledtPeriodTime.BackColor = System.Drawing.Color.Black
-        Me.ledtPeriodTime.DigitType = MD.LED.LEDTypeEnum.Segments
+        Me.ledtPeriodTime.DigitType = GALRARIX.LED.LEDTypeEnum.Segments
         Me.ledtPeriodTime.FontDigitFont = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.ledtPeriodTime.FontSize = 82
         Me.ledtPeriodTime.ForeColor = System.Drawing.Color.Yellow
@@ -236,7 +236,7 @@ Partial Class ucScoreboardController
         Me.ledtPeriodTime.Spacing = 10
         Me.ledtPeriodTime.TabIndex = 1
         Me.ledtPeriodTime.Text = "99:59"
-        Me.ledtPeriodTime.TextMode = MD.LED.LEDTime.TextModeEnum.Interpreted
+        Me.ledtPeriodTime.TextMode = GALRARIX.LED.LEDTime.TextModeEnum.Interpreted
         '
         'lblTeamNameHome
         '
@@ -701,14 +701,14 @@ Partial Class ucScoreboardController
     End Sub
     Friend WithEvents lblCreatedBy As System.Windows.Forms.Label
     Friend WithEvents lblTeamNameVisitor As System.Windows.Forms.Label
-    Friend WithEvents lednMatchNumber As MD.LED.LEDNumber
-    Friend WithEvents lednWeight As MD.LED.LEDNumber
-    Friend WithEvents lednTeamScoreVisitor As MD.LED.LEDNumber
-    Friend WithEvents lednTeamScoreHome As MD.LED.LEDNumber
-    Friend WithEvents lednPeriod As MD.LED.LEDNumber
-    Friend WithEvents lednPlayerScoreVisitor As MD.LED.LEDNumber
-    Friend WithEvents lednPlayerScoreHome As MD.LED.LEDNumber
-    Friend WithEvents ledtPeriodTime As MD.LED.LEDTime
+    Friend WithEvents lednMatchNumber As GALRARIX.LED.LEDNumber
+    Friend WithEvents lednWeight As GALRARIX.LED.LEDNumber
+    Friend WithEvents lednTeamScoreVisitor As GALRARIX.LED.LEDNumber
+    Friend WithEvents lednTeamScoreHome As GALRARIX.LED.LEDNumber
+    Friend WithEvents lednPeriod As GALRARIX.LED.LEDNumber
+    Friend WithEvents lednPlayerScoreVisitor As GALRARIX.LED.LEDNumber
+    Friend WithEvents lednPlayerScoreHome As GALRARIX.LED.LEDNumber
+    Friend WithEvents ledtPeriodTime As GALRARIX.LED.LEDTime
     Friend WithEvents lblTeamNameHome As System.Windows.Forms.Label
     Friend WithEvents lblWeight As System.Windows.Forms.Label
     Friend WithEvents lblPeriod As System.Windows.Forms.Label
@@ -726,7 +726,7 @@ Partial Class ucScoreboardController
     Friend WithEvents btnTeamScoreHomePlus1 As System.Windows.Forms.Button
     Friend WithEvents btnTeamScoreVisitorMinus1 As System.Windows.Forms.Button
     Friend WithEvents btnTeamScoreVisitorPlus1 As System.Windows.Forms.Button
-    Friend WithEvents tsPeriodTime As MD.Options.TimeSelect
+    Friend WithEvents tsPeriodTime As GALRARIX.Options.TimeSelect
     Friend WithEvents btnPeriodTimeSet As System.Windows.Forms.Button
     Friend WithEvents btnScoreHomeMinus1 As System.Windows.Forms.Button
     Friend WithEvents btnScoreVisitorMinus1 As System.Windows.Forms.Button
@@ -738,7 +738,7 @@ Partial Class ucScoreboardController
     Friend WithEvents btnBuzzer As System.Windows.Forms.Button
     Friend WithEvents btnOptions As System.Windows.Forms.Button
     Friend WithEvents btnHelp As System.Windows.Forms.Button
-    Friend WithEvents MyHighlight As MD.Common.Highlight
+    Friend WithEvents MyHighlight As GALRARIX.Common.Highlight
     Friend WithEvents nudMatch As System.Windows.Forms.NumericUpDown
     Friend WithEvents btnSetMatch As System.Windows.Forms.Button
     Friend WithEvents btnSetWeight As System.Windows.Forms.Button

@@ -9,12 +9,12 @@ Friend Class ucScoreboardController
     ''' Stays Nothing until Load runs, which SizeChanged relies on to skip stretching before
     ''' proportions are recorded.
     ''' </summary>
-    Dim m_oStretch As MD.Common.Stretch
-    Dim m_oCover As New MD.Common.RedrawCover(Me)
-    Dim tasMatchNumberWeight As MD.Common.TextAutoSize
-    Dim tasPeriod As MD.Common.TextAutoSize
-    Dim tasPlayerNames As MD.Common.TextAutoSize
-    Dim tasTeamNames As MD.Common.TextAutoSize
+    Dim m_oStretch As GALRARIX.Stretch.Stretch
+    Dim m_oCover As New GALRARIX.Common.RedrawCover(Me)
+    Dim tasMatchNumberWeight As GALRARIX.Common.TextAutoSize
+    Dim tasPeriod As GALRARIX.Common.TextAutoSize
+    Dim tasPlayerNames As GALRARIX.Common.TextAutoSize
+    Dim tasTeamNames As GALRARIX.Common.TextAutoSize
 
 
 #Region "Events"
@@ -125,7 +125,7 @@ Friend Class ucScoreboardController
 
         If TypeOf currentControl Is TextBox Then
             Return True
-        ElseIf TypeOf currentControl Is MD.Options.TimeSelect Then
+        ElseIf TypeOf currentControl Is GALRARIX.Options.TimeSelect Then
             Return True
         Else
             Return False
@@ -139,23 +139,23 @@ Friend Class ucScoreboardController
 
         'for resizing signage
         'record proportional positions of elements
-        m_oStretch = New MD.Common.Stretch(Me, Nothing)
+        m_oStretch = New GALRARIX.Stretch.Stretch(Me, Nothing)
         ' Proportions are taken from the designer layout here, once, and every later StretchProps
         ' scales from them.
         m_oStretch.RecordProps()
 
         'set up text auto shrink
         'Group text box: width
-        Me.tasMatchNumberWeight = New MD.Common.TextAutoSize(False, Me.lblMatchNumber, Me.lblWeight)
+        Me.tasMatchNumberWeight = New GALRARIX.Common.TextAutoSize(False, Me.lblMatchNumber, Me.lblWeight)
 
         'Only 1 text box
-        Me.tasPeriod = New MD.Common.TextAutoSize(False, Me.lblPeriod)
+        Me.tasPeriod = New GALRARIX.Common.TextAutoSize(False, Me.lblPeriod)
 
         'Group text box: width
-        Me.tasPlayerNames = New MD.Common.TextAutoSize(False, Me.lblPlayerNameHome, Me.lblPlayerNameVisitor)
+        Me.tasPlayerNames = New GALRARIX.Common.TextAutoSize(False, Me.lblPlayerNameHome, Me.lblPlayerNameVisitor)
 
         'Group text box: width
-        Me.tasTeamNames = New MD.Common.TextAutoSize(False, Me.lblTeamNameHome, Me.lblTeamNameVisitor)
+        Me.tasTeamNames = New GALRARIX.Common.TextAutoSize(False, Me.lblTeamNameHome, Me.lblTeamNameVisitor)
 
 
     End Sub

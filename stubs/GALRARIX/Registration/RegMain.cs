@@ -282,6 +282,12 @@ namespace GALRARIX.Registration
                 }
             }
 
+            protected override void OnShown(EventArgs e)
+            {
+                base.OnShown(e);
+                m_oOk?.Focus();
+            }
+
             private void DelayTimer_Tick(object sender, EventArgs e)
             {
                 m_SecondsLeft -= 1;
@@ -293,6 +299,7 @@ namespace GALRARIX.Registration
                 m_oDelayTimer.Stop();
                 m_oOk.Text = m_sOkText;
                 m_oOk.Enabled = true;
+                m_oOk.Focus();
                 ControlBox = true;
             }
 
