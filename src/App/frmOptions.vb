@@ -81,15 +81,18 @@ Friend Class frmOptions
         pnlDisplay.Controls.Add(New Label With {.Text = "Selected element thickness", .AutoSize = True})
         nsSelectedThickness.Minimum = 0
         nsSelectedThickness.Maximum = 3
+        nsSelectedThickness.Height = 24
         pnlDisplay.Controls.Add(nsSelectedThickness)
-        psScoreboardPicture.PictureLabel = "Scoreboard picture"
-        pnlDisplay.Controls.Add(psScoreboardPicture)
-        AddSound(pnlDisplay, "EndOfPeriod", "End of period")
-        AddSound(pnlDisplay, "Buzzer", "Buzzer")
-        AddSound(pnlDisplay, "EndOfTimeOut", "End of timeout")
         AddSwitch(pnlDisplay, "ShowControlScreen", "Show the control screen")
         AddSwitch(pnlDisplay, "SaveWindowState", "Save window size and position")
         AddSwitch(pnlDisplay, "ShowHelpAfterSplash", "Show help at start")
+        psScoreboardPicture.PictureLabel = "Scoreboard picture"
+        pnlDisplay.Controls.Add(psScoreboardPicture)
+
+        Dim pnlSounds As FlowLayoutPanel = AddPage(tcOptions, "Sounds")
+        AddSound(pnlSounds, "EndOfPeriod", "End of period")
+        AddSound(pnlSounds, "Buzzer", "Buzzer")
+        AddSound(pnlSounds, "EndOfTimeOut", "End of timeout")
 
         Dim pnlButtons As New FlowLayoutPanel With {.Dock = DockStyle.Bottom, .FlowDirection = FlowDirection.RightToLeft, .Height = 36}
         pnlButtons.Controls.Add(btnCancel)
@@ -114,7 +117,7 @@ Friend Class frmOptions
     End Sub
 
     Private Sub AddColor(ByVal pnlPage As FlowLayoutPanel, ByVal Name As String, ByVal Label As String)
-        Dim csColor As New GALRARIX.Options.ColorSelect With {.ColorLabel = Label}
+        Dim csColor As New GALRARIX.Options.ColorSelect With {.ColorLabel = Label, .Width = 200}
         m_oColors(Name) = csColor
         pnlPage.Controls.Add(csColor)
     End Sub
