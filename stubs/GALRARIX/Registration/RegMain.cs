@@ -232,31 +232,39 @@ namespace GALRARIX.Registration
                     Buttons.Controls.Add(Register);
                 }
 
-                CheckedListBox FeatureList = new CheckedListBox { Dock = DockStyle.Fill, CheckOnClick = true };
+                // Features given as FeatureWithDisable can be ticked to turn them off; names are only listed.
+                List<object> Items = new List<object>();
                 if (Features != null)
                 {
                     foreach (object Feature in Features)
                     {
-                        FeatureList.Items.Add(Feature);
+                        Items.Add(Feature);
                     }
                 }
-                FeatureList.ItemCheck += (sender, e) =>
+                bool Choices = Items.Exists(Item => Item is FeatureWithDisable);
+                ListBox FeatureList = Choices ? new CheckedListBox { CheckOnClick = true } : new ListBox();
+                FeatureList.Dock = DockStyle.Fill;
+                FeatureList.Items.AddRange(Items.ToArray());
+                if (Choices)
                 {
-                    FeatureWithDisable Feature = FeatureList.Items[e.Index] as FeatureWithDisable;
-                    if (Feature != null)
+                    ((CheckedListBox)FeatureList).ItemCheck += (sender, e) =>
                     {
-                        Feature.Disabled = e.NewValue == CheckState.Checked;
-                    }
-                    else
-                    {
-                        e.NewValue = CheckState.Unchecked;
-                    }
-                };
+                        FeatureWithDisable Feature = FeatureList.Items[e.Index] as FeatureWithDisable;
+                        if (Feature != null)
+                        {
+                            Feature.Disabled = e.NewValue == CheckState.Checked;
+                        }
+                        else
+                        {
+                            e.NewValue = CheckState.Unchecked;
+                        }
+                    };
+                }
 
                 string Header = Message;
                 if (FeatureList.Items.Count > 0)
                 {
-                    Header += "\r\nUnregistered features in use (tick one to turn it off instead):";
+                    Header += "\r\nUnregistered features in use" + (Choices ? " (tick one to turn it off instead):" : ":");
                 }
                 if (!string.IsNullOrEmpty(TheRegMain.RegisterNowURL))
                 {
