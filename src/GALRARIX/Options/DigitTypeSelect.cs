@@ -6,8 +6,8 @@ using GALRARIX.LED;
 namespace GALRARIX.Options
 {
     /// <summary>
-    /// A labelled list of the allowed digit types. Each entry in the open list shows a sample
-    /// digit DigitSize pixels high drawn in that type.
+    /// A labelled list of the allowed digit types. Each entry shows a sample digit drawn in that
+    /// type, as high as the control leaves room for below the label, up to DigitSize pixels.
     /// </summary>
     public class DigitTypeSelect : UserControl
     {
@@ -22,8 +22,7 @@ namespace GALRARIX.Options
         public DigitTypeSelect()
         {
             m_oBox.DropDownStyle = ComboBoxStyle.DropDownList;
-            m_oBox.DrawMode = DrawMode.OwnerDrawVariable;
-            m_oBox.MeasureItem += (s, e) => e.ItemHeight = (int)m_lDigitSize + 4;
+            m_oBox.DrawMode = DrawMode.OwnerDrawFixed;
             m_oBox.DrawItem += Box_DrawItem;
             m_oBox.SelectedIndexChanged += (s, e) => DigitTypeSettingChanged?.Invoke(this, EventArgs.Empty);
             Controls.AddRange(new Control[] { m_oLabel, m_oBox });
@@ -59,7 +58,7 @@ namespace GALRARIX.Options
         public long DigitSize
         {
             get { return m_lDigitSize; }
-            set { m_lDigitSize = value; }
+            set { m_lDigitSize = value; LayoutParts(); }
         }
 
         private void FillBox(LEDTypeEnum Selected)
@@ -78,13 +77,12 @@ namespace GALRARIX.Options
             e.DrawBackground();
             if (e.Index < 0) return;
             DigitType = (LEDTypeEnum)m_oBox.Items[e.Index];
-            // The closed box is one text line high; the open list has room for the sample.
-            int Height = Math.Min((int)m_lDigitSize, e.Bounds.Height - 4);
+            int Height = e.Bounds.Height - 4;
             Sample = new Rectangle(e.Bounds.X + 3, e.Bounds.Y + (e.Bounds.Height - Height) / 2, Height * 3 / 5, Height);
             DrawSampleDigit(e.Graphics, Sample, DigitType, e.ForeColor);
             TextRenderer.DrawText(e.Graphics, DigitType.ToString(), e.Font,
                 new Rectangle(Sample.Right + 4, e.Bounds.Y, e.Bounds.Right - Sample.Right - 4, e.Bounds.Height),
-                e.ForeColor, TextFormatFlags.VerticalCenter | TextFormatFlags.Left);
+                e.ForeColor, TextFormatFlags.VerticalCenter | TextFormatFlags.Left | TextFormatFlags.SingleLine);
         }
 
         /// <summary>Draws an 8: seven strokes for the segment types, a 5 by 9 dot grid for Dots59.</summary>
@@ -130,6 +128,7 @@ namespace GALRARIX.Options
         {
             int LabelHeight = m_oLabel.Font.Height + 2;
             m_oLabel.SetBounds(0, 0, Width, LabelHeight);
+            m_oBox.ItemHeight = Math.Max(Math.Min((int)m_lDigitSize, Height - LabelHeight - 6) + 4, m_oBox.Font.Height);
             m_oBox.SetBounds(0, LabelHeight, (int)m_lBoxWidth, m_oBox.Height);
         }
     }

@@ -20,7 +20,7 @@ namespace GALRARIX.Options
 
         private Label m_oLabel = new Label();
         private TextBox m_oBox = new TextBox();
-        private Button m_oRemove = new Button();
+        private EditorButton m_oRemove = new EditorButton();
         private Keys m_oKeyCode = Keys.None;
         private long m_lLabelWidth = 100;
         private int m_iBoxWidth = 100;
@@ -33,13 +33,13 @@ namespace GALRARIX.Options
             m_oBox.ReadOnly = true;
             m_oBox.BackColor = SystemColors.Window;
             m_oBox.TextAlign = HorizontalAlignment.Center;
-            m_oBox.Enter += (s, e) => SetWaiting(true);
+            m_oBox.Enter += (s, e) => { SetWaiting(true); m_oBox.SelectionLength = 0; };
             m_oBox.MouseDown += (s, e) => SetWaiting(true);
             m_oBox.Leave += (s, e) => SetWaiting(false);
             // While waiting every key, Tab and the arrows included, goes to the box.
             m_oBox.PreviewKeyDown += (s, e) => { if (m_bWaiting) e.IsInputKey = true; };
             m_oBox.KeyDown += Box_KeyDown;
-            m_oRemove.Text = "X";
+            m_oRemove.Caption = "X";
             m_oRemove.TabStop = false;
             m_oRemove.Click += (s, e) => CaptureKey(Keys.None);
             Controls.AddRange(new Control[] { m_oLabel, m_oBox, m_oRemove });

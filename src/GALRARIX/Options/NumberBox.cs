@@ -25,6 +25,8 @@ namespace GALRARIX.Options
         public decimal Increment { get; set; } = 1;
         public bool InterceptArrowKeys { get; set; } = true;
         public bool CanClear { get; set; }
+        /// <summary>Digits shown before the decimal point, with leading zeros (2 shows 5 as 05).</summary>
+        public int IntegerDigits { get; set; } = 1;
 
         public NumberBox()
         {
@@ -103,10 +105,10 @@ namespace GALRARIX.Options
             if (Changed) ValueChanged?.Invoke(this, EventArgs.Empty);
         }
 
-        private void ShowValue()
+        internal void ShowValue()
         {
             m_bShowing = true;
-            Text = m_bEmpty ? "" : m_dValue.ToString("F" + m_iDecimalPlaces, CultureInfo.CurrentCulture);
+            Text = m_bEmpty ? "" : m_dValue.ToString(new string('0', IntegerDigits) + (m_iDecimalPlaces > 0 ? "." + new string('0', m_iDecimalPlaces) : ""), CultureInfo.CurrentCulture);
             m_bShowing = false;
         }
 

@@ -16,7 +16,7 @@ namespace GALRARIX.Options
         public event EventHandler ValueChanged;
 
         private NumberBox m_oBox = new NumberBox();
-        private Button m_oClear = new Button();
+        private EditorButton m_oClear = new EditorButton();
         private int m_iBoxWidth = 50;
         private int m_iButtonWidth = 20;
         private bool m_bButtonWidthAutoSize;
@@ -24,7 +24,7 @@ namespace GALRARIX.Options
         public NumberSelect()
         {
             m_oBox.ValueChanged += (s, e) => ValueChanged?.Invoke(this, EventArgs.Empty);
-            m_oClear.Text = "Clear";
+            m_oClear.Caption = "Clear";
             m_oClear.Visible = false;
             m_oClear.Click += (s, e) => { if (CanClear) IsEmpty = true; };
             Controls.AddRange(new Control[] { m_oBox, m_oClear });
@@ -146,7 +146,7 @@ namespace GALRARIX.Options
 
         private void LayoutParts()
         {
-            int ButtonWidth = m_bButtonWidthAutoSize ? Math.Max(m_iButtonWidth, m_oClear.GetPreferredSize(Size.Empty).Width) : m_iButtonWidth;
+            int ButtonWidth = m_bButtonWidthAutoSize ? Math.Max(m_iButtonWidth, m_oClear.CaptionWidth) : m_iButtonWidth;
             m_oBox.SetBounds(0, 0, m_iBoxWidth, m_oBox.PreferredHeight);
             m_oClear.SetBounds(m_iBoxWidth + 2, 0, ButtonWidth, m_oBox.PreferredHeight);
         }

@@ -20,7 +20,7 @@ namespace GALRARIX.Options
         private protected NumberBox m_oHours = new NumberBox();
         private protected NumberBox m_oMinutes = new NumberBox();
         private protected NumberBox m_oSeconds = new NumberBox();
-        private protected Button m_oClear = new Button();
+        private protected EditorButton m_oClear = new EditorButton();
         private long m_lLabelWidth = 100;
         private long m_lBoxWidthHours = 30;
         private long m_lBoxWidthMinutes = 30;
@@ -35,17 +35,18 @@ namespace GALRARIX.Options
             m_oHours.Maximum = 0;
             m_oMinutes.Maximum = 99;
             m_oSeconds.Maximum = 59;
+            m_oSeconds.IntegerDigits = 2;
             foreach (Label Colon in new[] { m_oColon1, m_oColon2 })
             {
                 Colon.Text = ":";
-                Colon.AutoSize = true;
+                Colon.TextAlign = ContentAlignment.MiddleCenter;
             }
             foreach (NumberBox Box in new[] { m_oHours, m_oMinutes, m_oSeconds })
             {
                 Box.ValueChanged += (s, e) => { if (!m_bSetting) TimeChanged?.Invoke(this, EventArgs.Empty); };
                 Box.KeyDown += (s, e) => OnKeyDown(e);
             }
-            m_oClear.Text = "Clear";
+            m_oClear.Caption = "Clear";
             m_oClear.Visible = false;
             m_oClear.Click += (s, e) => { if (m_oHours.CanClear) IsEmptyCore = true; };
             Controls.AddRange(new Control[] { m_oLabel, m_oHours, m_oColon1, m_oMinutes, m_oColon2, m_oSeconds, m_oClear });
@@ -176,25 +177,28 @@ namespace GALRARIX.Options
         {
             int x = (int)m_lLabelWidth;
             int BoxHeight = m_oMinutes.PreferredHeight;
+            int ColonWidth = TextRenderer.MeasureText(":", m_oMinutes.Font).Width;
 
             m_oLabel.SetBounds(0, 0, x, Math.Max(Height, BoxHeight));
             m_oLabel.Visible = x > 0;
             m_oHours.Visible = m_oHours.Maximum > 0;
             m_oColon1.Visible = m_oHours.Visible;
+            m_oMinutes.IntegerDigits = m_oHours.Visible ? 2 : 1;
+            m_oMinutes.ShowValue();
             if (m_oHours.Visible)
             {
                 m_oHours.SetBounds(x, 0, (int)m_lBoxWidthHours, BoxHeight);
                 x += (int)m_lBoxWidthHours;
-                m_oColon1.Location = new Point(x, (BoxHeight - m_oColon1.Height) / 2);
-                x += m_oColon1.Width;
+                m_oColon1.SetBounds(x, 0, ColonWidth, BoxHeight);
+                x += ColonWidth;
             }
             m_oMinutes.SetBounds(x, 0, (int)m_lBoxWidthMinutes, BoxHeight);
             x += (int)m_lBoxWidthMinutes;
-            m_oColon2.Location = new Point(x, (BoxHeight - m_oColon2.Height) / 2);
-            x += m_oColon2.Width;
+            m_oColon2.SetBounds(x, 0, ColonWidth, BoxHeight);
+            x += ColonWidth;
             m_oSeconds.SetBounds(x, 0, (int)m_lBoxWidthSeconds, BoxHeight);
             x += (int)m_lBoxWidthSeconds + 2;
-            m_oClear.SetBounds(x, 0, m_bButtonWidthAutoSize ? Math.Max(m_iButtonWidth, m_oClear.GetPreferredSize(Size.Empty).Width) : m_iButtonWidth, BoxHeight);
+            m_oClear.SetBounds(x, 0, m_bButtonWidthAutoSize ? Math.Max(m_iButtonWidth, m_oClear.CaptionWidth) : m_iButtonWidth, BoxHeight);
         }
     }
 }

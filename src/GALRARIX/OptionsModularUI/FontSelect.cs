@@ -94,8 +94,9 @@ namespace GALRARIX.OptionsModularUI
         {
             int LabelHeight = Font.Height + 2;
             m_oLabel.SetBounds(0, 0, Width, LabelHeight);
-            m_oBox.SetBounds(0, LabelHeight, m_iBoxWidth, m_oBox.PreferredHeight);
-            m_oChange.SetBounds(m_iBoxWidth + 3, LabelHeight, Math.Max(Width - m_iBoxWidth - 3, 0), m_oBox.PreferredHeight);
+            int RowHeight = Math.Max(Height - LabelHeight, 0);
+            m_oBox.SetBounds(0, LabelHeight, m_iBoxWidth, RowHeight);
+            m_oChange.SetBounds(m_iBoxWidth + 3, LabelHeight, Math.Max(Width - m_iBoxWidth - 3, 0), RowHeight);
         }
     }
 }
