@@ -1,6 +1,8 @@
 using System;
 using System.Drawing;
+using System.Linq;
 using System.Windows.Forms;
+using GALRARIX.Common;
 using GALRARIX.Options;
 using GALRARIX.OptionsModular;
 using GALRARIX.OptionsModularUI;
@@ -89,6 +91,24 @@ namespace GALRARIX.Tests.Editors
             Assert.Equal(Keys.S, Reset.Value);
             Assert.Equal(Keys.None, Start.Value);
             Assert.Equal(Keys.None, StartEditor.KeyCode);
+        }
+
+        [Fact]
+        public void KeyDebounceSelectEditsOnlyTheOptionsItHolds()
+        {
+            KeyDebounceOption First = new KeyDebounceOption();
+            KeyDebounceOption Second = new KeyDebounceOption();
+            KeyDebounceSelect Editor = new KeyDebounceSelect { Options = First };
+            NumberSelect Time = Editor.Controls.OfType<NumberSelect>().Single();
+
+            Time.Value = 120;
+            Assert.Equal(120, First.DebounceTime.Value);
+
+            Editor.Options = Second;
+            Assert.Equal(50m, Time.Value);
+            Time.Value = 200;
+            Assert.Equal(120, First.DebounceTime.Value);
+            Assert.Equal(200, Second.DebounceTime.Value);
         }
 
         [Fact]
