@@ -168,9 +168,12 @@ namespace GALRARIX.Registration
                 base.InsertItem(index, item);
                 if (!m_oNotices.ContainsKey(item))
                 {
-                    Label Notice = new Label { Text = "Unlicensed copy: not registered", Dock = DockStyle.Bottom, AutoSize = false, Height = 20, TextAlign = ContentAlignment.MiddleCenter, BackColor = Color.DarkRed, ForeColor = Color.White };
+                    // The notice lies over the form's bottom right corner, so the form's own layout keeps its size.
+                    Label Notice = new Label { Text = "Unlicensed copy: not registered", AutoSize = true, Padding = new Padding(4, 2, 4, 2), BackColor = Color.DarkRed, ForeColor = Color.White, Anchor = AnchorStyles.Bottom | AnchorStyles.Right };
                     m_oNotices[item] = Notice;
                     item.Controls.Add(Notice);
+                    Notice.Location = new Point(item.ClientSize.Width - Notice.Width, item.ClientSize.Height - Notice.Height);
+                    Notice.BringToFront();
                 }
             }
 
