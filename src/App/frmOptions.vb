@@ -113,7 +113,13 @@ Friend Class frmOptions
     Private Sub AddKey(ByVal pnlPage As FlowLayoutPanel, ByVal Name As String, ByVal Label As String)
         Dim ksKey As New GALRARIX.Options.KeySelect With {.KeyLabel = Label, .KeyName = Name, .LabelWidth = 160}
         m_oKeys(Name) = ksKey
+        AddHandler ksKey.KeyCodeChanging, AddressOf KeySelect_KeyCodeChanging
         pnlPage.Controls.Add(ksKey)
+    End Sub
+
+    ''' <summary>A key the store disallows is refused; the box keeps waiting for another.</summary>
+    Private Sub KeySelect_KeyCodeChanging(ByVal sender As GALRARIX.Options.KeySelect, ByVal NewKeyCode As Keys, ByRef Cancel As Boolean)
+        Cancel = SBOptions.KeyDisallowed(NewKeyCode)
     End Sub
 
     Private Sub AddColor(ByVal pnlPage As FlowLayoutPanel, ByVal Name As String, ByVal Label As String)

@@ -35,6 +35,10 @@ Namespace GALRARIX.Options
             m_oDisallowedKeys.Add(TheKey)
         End Sub
 
+        Public Function KeyDisallowed(ByVal TheKey As Keys) As Boolean
+            Return m_oDisallowedKeys.Contains(TheKey)
+        End Function
+
         Public Sub KeyAdd(ByVal Name As String, ByVal DefaultValue As Keys, Optional ByVal Description As String = "")
             m_oKeys(Name) = DefaultValue
         End Sub
