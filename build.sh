@@ -12,7 +12,8 @@ export MONO_IOMAP=all
 passed=0; failed=0; status=0
 for dll in tests/*/bin/Debug/net48/*.Tests.dll; do
   out=$(mktemp)
-  xvfb-run -a -s "-screen 0 1280x1024x24" mono "$runner" "$dll" -noshadow -nologo 2>&1 | tee "$out" || status=1
+  # Windows Forms under Mono is not safe across threads: the tests run one at a time.
+  timeout 900 xvfb-run -a -s "-screen 0 1280x1024x24" mono "$runner" "$dll" -noshadow -nologo -parallel none 2>&1 | tee "$out" || status=1
   line=$(grep -E 'Total: [0-9]+, Errors: [0-9]+, Failed: [0-9]+' "$out" | tail -1 || true)
   if [ -z "$line" ]; then echo "no result from $dll"; status=1; continue; fi
   total=$(sed -E 's/.*Total: ([0-9]+).*/\1/' <<<"$line")
