@@ -76,7 +76,7 @@ Namespace GALRARIX.Handlers
         End Sub
 
         Private Sub LED_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs)
-            Dim iDigit As Integer = DigitOfKey(e.KeyCode)
+            Dim iDigit As Integer = GALRARIX.NumberComponents.NumberHandler.DigitOfKey(e.KeyCode)
             If iDigit >= 0 Then
                 ' A digit is added on the right; when that passes MaxValue the entry starts again.
                 Dim sEntry As String = m_sEntry & CStr(iDigit)
@@ -103,12 +103,6 @@ Namespace GALRARIX.Handlers
 
         Private Function LowerLimit() As Long
             Return If(m_bNegativeAllowed, Math.Min(m_lMinValue, -m_lMaxValue), m_lMinValue)
-        End Function
-
-        Friend Shared Function DigitOfKey(ByVal Key As Keys) As Integer
-            If Key >= Keys.D0 AndAlso Key <= Keys.D9 Then Return Key - Keys.D0
-            If Key >= Keys.NumPad0 AndAlso Key <= Keys.NumPad9 Then Return Key - Keys.NumPad0
-            Return -1
         End Function
     End Class
 End Namespace

@@ -169,7 +169,7 @@ Namespace GALRARIX.Handlers
 
         Private Sub LED_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs)
             If Not m_bEnabled OrElse Not m_bAllowUserEntry OrElse Running Then Exit Sub
-            Dim iDigit As Integer = NumberHandler.DigitOfKey(e.KeyCode)
+            Dim iDigit As Integer = GALRARIX.NumberComponents.NumberHandler.DigitOfKey(e.KeyCode)
             If iDigit >= 0 Then
                 ' Digits fill the seconds first, then the minutes; past MaxTime the entry starts again.
                 Dim sEntry As String = m_sEntry & CStr(iDigit)
