@@ -8,6 +8,11 @@ namespace GALRARIX.OptionsModular
     /// </summary>
     public class FileOption : BaseOptionValue<string>
     {
+        /// <summary>An empty path, as list items start.</summary>
+        public FileOption() : this("")
+        {
+        }
+
         public FileOption(string DefaultValue) : base(DefaultValue)
         {
         }
