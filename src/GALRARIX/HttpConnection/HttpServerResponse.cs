@@ -1,0 +1,50 @@
+using System;
+using System.Collections.Specialized;
+using System.Net;
+using System.Text;
+
+namespace GALRARIX.HttpConnection
+{
+    /// <summary>
+    /// The response to a request: set the status, headers and body, then Send it. It starts as
+    /// 200 OK with no body; only the first Send counts.
+    /// </summary>
+    public class HttpServerResponse
+    {
+        private HttpListenerResponse m_oResponse;
+        private NameValueCollection m_oHeaders = new NameValueCollection();
+        private bool m_bSent;
+
+        public HttpStatusCode StatusCode = HttpStatusCode.OK;
+
+        /// <summary>The body as text, sent as UTF-8; null sends none.</summary>
+        public string Body;
+
+        internal HttpServerResponse(HttpListenerResponse TheResponse)
+        {
+            m_oResponse = TheResponse;
+        }
+
+        /// <summary>Header values by name (names are not case-sensitive).</summary>
+        public NameValueCollection Headers
+        {
+            get { return m_oHeaders; }
+        }
+
+        public void Send()
+        {
+            if (m_bSent) return;
+            m_bSent = true;
+            m_oResponse.StatusCode = (int)StatusCode;
+            foreach (string Name in m_oHeaders)
+            {
+                if (string.Equals(Name, "content-type", StringComparison.OrdinalIgnoreCase)) m_oResponse.ContentType = m_oHeaders[Name];
+                else m_oResponse.Headers[Name] = m_oHeaders[Name];
+            }
+            byte[] Content = Encoding.UTF8.GetBytes(Body ?? "");
+            m_oResponse.ContentLength64 = Content.Length;
+            if (Content.Length > 0) m_oResponse.OutputStream.Write(Content, 0, Content.Length);
+            m_oResponse.Close();
+        }
+    }
+}

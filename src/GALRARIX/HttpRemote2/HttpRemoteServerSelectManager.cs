@@ -1,0 +1,65 @@
+using System;
+
+namespace GALRARIX.HttpRemote2
+{
+    /// <summary>
+    /// Joins a select control to a server manager: the select shows the options and whether the
+    /// server runs; ticking or clearing its running box asks RunningChanging, then applies the
+    /// change at once (a cancel puts the box back).
+    /// </summary>
+    public class HttpRemoteServerSelectManager
+    {
+        public delegate void RunningChangingEventHandler(HttpRemoteServerSelectManager sender, bool NewRunning, ref bool Cancel);
+
+        public event RunningChangingEventHandler RunningChanging;
+
+        private HttpRemoteServerSelect m_oSelect;
+        private HttpRemoteServerManager m_oManager;
+        private bool m_bLoading;
+
+        public HttpRemoteServerSelectManager(HttpRemoteServerSelect Select, HttpRemoteServerManager Manager)
+        {
+            m_oSelect = Select;
+            m_oManager = Manager;
+            m_oSelect.m_oRunning.CheckedChanged += Running_CheckedChanged;
+            LoadOptionsToSelect();
+        }
+
+        /// <summary>Shows the options and the server's state again (after an import).</summary>
+        public void LoadOptionsToSelect()
+        {
+            m_oSelect.Options = m_oManager.Options;
+            ShowRunning(null);
+        }
+
+        private void ShowRunning(string Problem)
+        {
+            m_bLoading = true;
+            m_oSelect.ShowRunning(m_oManager.Server.IsRunning, Problem);
+            m_bLoading = false;
+        }
+
+        private void Running_CheckedChanged(object sender, EventArgs e)
+        {
+            if (m_bLoading) return;
+            bool NewRunning = m_oSelect.m_oRunning.Checked;
+            bool Cancel = false;
+            RunningChanging?.Invoke(this, NewRunning, ref Cancel);
+            string Problem = null;
+            if (!Cancel)
+            {
+                m_oManager.Options.Running.Value = NewRunning;
+                try
+                {
+                    m_oManager.MakeServerUseOptions();
+                }
+                catch (Exception ex)
+                {
+                    m_oManager.Options.Running.Value = false;
+                    Problem = "The web remote could not start: " + ex.Message;
+                }
+            }
+            ShowRunning(Problem);
+        }
+    }
+}
