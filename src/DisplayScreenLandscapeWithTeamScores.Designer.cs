@@ -7,7 +7,7 @@ using System.Drawing;
 using System.Runtime.CompilerServices;
 using System.Windows.Forms;
 using Microsoft.VisualBasic.PowerPacks;
-using MD.LED;
+using GALRARIX.LED;
 using System.Threading;
 
 namespace Wrestling_Scoreboard_Standard
@@ -17,27 +17,27 @@ namespace Wrestling_Scoreboard_Standard
     {
         private IContainer components;
 
-        private MD.LED.LEDNumber _lednRightTeamScore;
-        private MD.LED.LEDNumber _lednLeftTeamScore;
-        private MD.LED.LEDTime _ledtMainClock;
-        private MD.LED.LEDNumber _lednMatchNumber;
-        private MD.LED.LEDNumber _lednLeftPlayerScore;
-        private MD.LED.LEDNumber _lednWeight;
-        private MD.LED.LEDNumber _lednRightPlayerScore;
-        private MD.LED.LEDNumber _lednPeriod;
+        private GALRARIX.LED.LEDNumber _lednRightTeamScore;
+        private GALRARIX.LED.LEDNumber _lednLeftTeamScore;
+        private GALRARIX.LED.LEDTime _ledtMainClock;
+        private GALRARIX.LED.LEDNumber _lednMatchNumber;
+        private GALRARIX.LED.LEDNumber _lednLeftPlayerScore;
+        private GALRARIX.LED.LEDNumber _lednWeight;
+        private GALRARIX.LED.LEDNumber _lednRightPlayerScore;
+        private GALRARIX.LED.LEDNumber _lednPeriod;
 
         internal PictureBox picScoreboardLogo;
-        internal MD.Common.Highlight ctlHighlight;
+        internal GALRARIX.Common.Highlight ctlHighlight;
         internal Panel pnlRightIndicators;
-        internal MD.Common.TriangleShape tsPossessionRight;
+        internal GALRARIX.Common.TriangleShape tsPossessionRight;
         internal PictureBox picTeamLogoRight;
         internal PictureBox picTeamLogoLeft;
         internal Panel pnlLeftIndicators;
-        internal MD.Common.TriangleShape tsPossessionLeft;
+        internal GALRARIX.Common.TriangleShape tsPossessionLeft;
         internal Label lblRightPlayerScore;
         internal Label lblLeftPlayerScore;
         internal TableLayoutPanel tlpTop;
-        internal MD.Common.ContentDisplay cdTopDisplayContent;
+        internal GALRARIX.Common.ContentDisplay cdTopDisplayContent;
         internal PictureBox picPictureTopRightPicture;
         internal PictureBox picPictureTopLeftPicture;
         internal Label lblLeftTeamScore;
@@ -66,34 +66,34 @@ namespace Wrestling_Scoreboard_Standard
         [DebuggerStepThrough]
         private void InitializeComponent()
         {
-            this.lednRightTeamScore = new MD.LED.LEDNumber();
-            this.lednLeftTeamScore = new MD.LED.LEDNumber();
+            this.lednRightTeamScore = new GALRARIX.LED.LEDNumber();
+            this.lednLeftTeamScore = new GALRARIX.LED.LEDNumber();
             this.picScoreboardLogo = new PictureBox();
-            this.ctlHighlight = new MD.Common.Highlight();
+            this.ctlHighlight = new GALRARIX.Common.Highlight();
             this.pnlRightIndicators = new Panel();
-            this.tsPossessionRight = new MD.Common.TriangleShape();
+            this.tsPossessionRight = new GALRARIX.Common.TriangleShape();
             this.picTeamLogoRight = new PictureBox();
             this.picTeamLogoLeft = new PictureBox();
             this.pnlLeftIndicators = new Panel();
-            this.tsPossessionLeft = new MD.Common.TriangleShape();
+            this.tsPossessionLeft = new GALRARIX.Common.TriangleShape();
             this.lblRightPlayerScore = new Label();
             this.lblLeftPlayerScore = new Label();
             this.tlpTop = new TableLayoutPanel();
-            this.cdTopDisplayContent = new MD.Common.ContentDisplay();
+            this.cdTopDisplayContent = new GALRARIX.Common.ContentDisplay();
             this.picPictureTopRightPicture = new PictureBox();
             this.picPictureTopLeftPicture = new PictureBox();
-            this.ledtMainClock = new MD.LED.LEDTime();
-            this.lednMatchNumber = new MD.LED.LEDNumber();
+            this.ledtMainClock = new GALRARIX.LED.LEDTime();
+            this.lednMatchNumber = new GALRARIX.LED.LEDNumber();
             this.lblLeftTeamScore = new Label();
             this.lblMatchNumber = new Label();
-            this.lednLeftPlayerScore = new MD.LED.LEDNumber();
-            this.lednWeight = new MD.LED.LEDNumber();
+            this.lednLeftPlayerScore = new GALRARIX.LED.LEDNumber();
+            this.lednWeight = new GALRARIX.LED.LEDNumber();
             this.lblWeight = new Label();
             this.lblPeriod = new Label();
-            this.lednRightPlayerScore = new MD.LED.LEDNumber();
+            this.lednRightPlayerScore = new GALRARIX.LED.LEDNumber();
             this.lblCreatedBy = new Label();
             this.lblRightTeamScore = new Label();
-            this.lednPeriod = new MD.LED.LEDNumber();
+            this.lednPeriod = new GALRARIX.LED.LEDNumber();
             this.shpMainClockBorder = new RectangleShape();
             this.ShapeContainer1 = new ShapeContainer();
             ((ISupportInitialize)this.picScoreboardLogo).BeginInit();
@@ -109,7 +109,7 @@ namespace Wrestling_Scoreboard_Standard
             // lednRightTeamScore
             //
             this.lednRightTeamScore.BackColor = Color.Black;
-            this.lednRightTeamScore.DigitType = MD.LED.LEDTypeEnum.Segments;
+            this.lednRightTeamScore.DigitType = GALRARIX.LED.LEDTypeEnum.Segments;
             this.lednRightTeamScore.Font = new Font("Microsoft Sans Serif", 8.25F);
             this.lednRightTeamScore.FontDigitFont = new Font("Microsoft Sans Serif", 8.25F, FontStyle.Regular, GraphicsUnit.Point, (byte)0);
             this.lednRightTeamScore.FontSize = 67;
@@ -127,7 +127,7 @@ namespace Wrestling_Scoreboard_Standard
             // lednLeftTeamScore
             //
             this.lednLeftTeamScore.BackColor = Color.Black;
-            this.lednLeftTeamScore.DigitType = MD.LED.LEDTypeEnum.Segments;
+            this.lednLeftTeamScore.DigitType = GALRARIX.LED.LEDTypeEnum.Segments;
             this.lednLeftTeamScore.Font = new Font("Microsoft Sans Serif", 8.25F);
             this.lednLeftTeamScore.FontDigitFont = new Font("Microsoft Sans Serif", 8.25F, FontStyle.Regular, GraphicsUnit.Point, (byte)0);
             this.lednLeftTeamScore.FontSize = 67;
@@ -183,7 +183,7 @@ namespace Wrestling_Scoreboard_Standard
             this.tsPossessionRight.Size = new Size(27, 27);
             this.tsPossessionRight.TabIndex = 2;
             this.tsPossessionRight.TabStop = false;
-            this.tsPossessionRight.TriangleDirection = MD.Common.TriangleShape.TriangleDirectionEnum.Right;
+            this.tsPossessionRight.TriangleDirection = GALRARIX.Common.TriangleShape.TriangleDirectionEnum.Right;
             //
             // picTeamLogoRight
             //
@@ -229,7 +229,7 @@ namespace Wrestling_Scoreboard_Standard
             this.tsPossessionLeft.Size = new Size(27, 27);
             this.tsPossessionLeft.TabIndex = 0;
             this.tsPossessionLeft.TabStop = false;
-            this.tsPossessionLeft.TriangleDirection = MD.Common.TriangleShape.TriangleDirectionEnum.Left;
+            this.tsPossessionLeft.TriangleDirection = GALRARIX.Common.TriangleShape.TriangleDirectionEnum.Left;
             //
             // lblRightPlayerScore
             //
@@ -314,7 +314,7 @@ namespace Wrestling_Scoreboard_Standard
             // ledtMainClock
             //
             this.ledtMainClock.BackColor = Color.Black;
-            this.ledtMainClock.DigitType = MD.LED.LEDTypeEnum.Segments;
+            this.ledtMainClock.DigitType = GALRARIX.LED.LEDTypeEnum.Segments;
             this.ledtMainClock.FontDigitFont = new Font("Microsoft Sans Serif", 8.25F, FontStyle.Regular, GraphicsUnit.Point, (byte)0);
             this.ledtMainClock.FontSize = 90;
             this.ledtMainClock.ForeColor = Color.Red;
@@ -330,12 +330,12 @@ namespace Wrestling_Scoreboard_Standard
             this.ledtMainClock.Spacing = 15;
             this.ledtMainClock.TabIndex = 1;
             this.ledtMainClock.Text = "23:45";
-            this.ledtMainClock.TextMode = MD.LED.LEDTime.TextModeEnum.Interpreted;
+            this.ledtMainClock.TextMode = GALRARIX.LED.LEDTime.TextModeEnum.Interpreted;
             //
             // lednMatchNumber
             //
             this.lednMatchNumber.BackColor = Color.Black;
-            this.lednMatchNumber.DigitType = MD.LED.LEDTypeEnum.Segments;
+            this.lednMatchNumber.DigitType = GALRARIX.LED.LEDTypeEnum.Segments;
             this.lednMatchNumber.Font = new Font("Microsoft Sans Serif", 8.25F);
             this.lednMatchNumber.FontDigitFont = new Font("Microsoft Sans Serif", 8.25F, FontStyle.Regular, GraphicsUnit.Point, (byte)0);
             this.lednMatchNumber.FontSize = 67;
@@ -377,7 +377,7 @@ namespace Wrestling_Scoreboard_Standard
             // lednLeftPlayerScore
             //
             this.lednLeftPlayerScore.BackColor = Color.Black;
-            this.lednLeftPlayerScore.DigitType = MD.LED.LEDTypeEnum.Segments;
+            this.lednLeftPlayerScore.DigitType = GALRARIX.LED.LEDTypeEnum.Segments;
             this.lednLeftPlayerScore.Font = new Font("Microsoft Sans Serif", 8.25F);
             this.lednLeftPlayerScore.FontDigitFont = new Font("Microsoft Sans Serif", 8.25F, FontStyle.Regular, GraphicsUnit.Point, (byte)0);
             this.lednLeftPlayerScore.FontSize = 75;
@@ -395,7 +395,7 @@ namespace Wrestling_Scoreboard_Standard
             // lednWeight
             //
             this.lednWeight.BackColor = Color.Black;
-            this.lednWeight.DigitType = MD.LED.LEDTypeEnum.Segments;
+            this.lednWeight.DigitType = GALRARIX.LED.LEDTypeEnum.Segments;
             this.lednWeight.Font = new Font("Microsoft Sans Serif", 8.25F);
             this.lednWeight.FontDigitFont = new Font("Microsoft Sans Serif", 8.25F, FontStyle.Regular, GraphicsUnit.Point, (byte)0);
             this.lednWeight.FontSize = 67;
@@ -437,7 +437,7 @@ namespace Wrestling_Scoreboard_Standard
             // lednRightPlayerScore
             //
             this.lednRightPlayerScore.BackColor = Color.Black;
-            this.lednRightPlayerScore.DigitType = MD.LED.LEDTypeEnum.Segments;
+            this.lednRightPlayerScore.DigitType = GALRARIX.LED.LEDTypeEnum.Segments;
             this.lednRightPlayerScore.Font = new Font("Microsoft Sans Serif", 8.25F);
             this.lednRightPlayerScore.FontDigitFont = new Font("Microsoft Sans Serif", 8.25F, FontStyle.Regular, GraphicsUnit.Point, (byte)0);
             this.lednRightPlayerScore.FontSize = 75;
@@ -479,7 +479,7 @@ namespace Wrestling_Scoreboard_Standard
             // lednPeriod
             //
             this.lednPeriod.BackColor = Color.Black;
-            this.lednPeriod.DigitType = MD.LED.LEDTypeEnum.Segments;
+            this.lednPeriod.DigitType = GALRARIX.LED.LEDTypeEnum.Segments;
             this.lednPeriod.Font = new Font("Microsoft Sans Serif", 8.25F);
             this.lednPeriod.FontDigitFont = new Font("Microsoft Sans Serif", 8.25F, FontStyle.Regular, GraphicsUnit.Point, (byte)0);
             this.lednPeriod.FontSize = 67;
@@ -557,49 +557,49 @@ namespace Wrestling_Scoreboard_Standard
             this.ResumeLayout(false);
         }
 
-        internal virtual MD.LED.LEDNumber lednRightTeamScore
+        internal virtual GALRARIX.LED.LEDNumber lednRightTeamScore
         {
             get { return _lednRightTeamScore; }
             set { SetHighlightElement(ref _lednRightTeamScore, value); }
         }
 
-        internal virtual MD.LED.LEDNumber lednLeftTeamScore
+        internal virtual GALRARIX.LED.LEDNumber lednLeftTeamScore
         {
             get { return _lednLeftTeamScore; }
             set { SetHighlightElement(ref _lednLeftTeamScore, value); }
         }
 
-        internal virtual MD.LED.LEDTime ledtMainClock
+        internal virtual GALRARIX.LED.LEDTime ledtMainClock
         {
             get { return _ledtMainClock; }
             set { SetHighlightElement(ref _ledtMainClock, value); }
         }
 
-        internal virtual MD.LED.LEDNumber lednMatchNumber
+        internal virtual GALRARIX.LED.LEDNumber lednMatchNumber
         {
             get { return _lednMatchNumber; }
             set { SetHighlightElement(ref _lednMatchNumber, value); }
         }
 
-        internal virtual MD.LED.LEDNumber lednLeftPlayerScore
+        internal virtual GALRARIX.LED.LEDNumber lednLeftPlayerScore
         {
             get { return _lednLeftPlayerScore; }
             set { SetHighlightElement(ref _lednLeftPlayerScore, value); }
         }
 
-        internal virtual MD.LED.LEDNumber lednWeight
+        internal virtual GALRARIX.LED.LEDNumber lednWeight
         {
             get { return _lednWeight; }
             set { SetHighlightElement(ref _lednWeight, value); }
         }
 
-        internal virtual MD.LED.LEDNumber lednRightPlayerScore
+        internal virtual GALRARIX.LED.LEDNumber lednRightPlayerScore
         {
             get { return _lednRightPlayerScore; }
             set { SetHighlightElement(ref _lednRightPlayerScore, value); }
         }
 
-        internal virtual MD.LED.LEDNumber lednPeriod
+        internal virtual GALRARIX.LED.LEDNumber lednPeriod
         {
             get { return _lednPeriod; }
             set { SetHighlightElement(ref _lednPeriod, value); }
@@ -621,7 +621,7 @@ namespace Wrestling_Scoreboard_Standard
             }
         }
 
-        private MD.ScoreboardComponentsGeneric.SourceGenericWatcher<string> m_oCreatedByWatcher
+        private GALRARIX.ScoreboardComponentsGeneric.SourceGenericWatcher<string> m_oCreatedByWatcher
         {
             get { return _m_oCreatedByWatcher; }
             set
@@ -640,28 +640,28 @@ namespace Wrestling_Scoreboard_Standard
             SizeChanged += DisplayScreenWithStatsAllPlayers_SizeChanged;
             CodeResizingChanged += DisplayScreenWithStatsAllPlayers_CodeResizingChanged;
             IsFormActiveChanged += DisplayScreenWithStatsAllPlayers_IsFormActiveChanged;
-            m_oMainClockSourceSelector = new MD.ScoreboardComponentsGeneric.SourceSelector<WrestlingScoreboardStandard.MainClockSourceEnum, MainClockSourceOption>(SetMainClockSource);
-            this.m_oMainClockHandler = new MD.TimeComponents.TimeHandler(MD.TimeComponents.TimeHandler.TimeModeEnum.MinutesSeconds, MD.TimeComponents.TimeHandler.TimeChangeUnitEnum.Minutes, MD.TimeComponents.TimeHandler.TimeChangeEntryModeEnum.MultiDigit
+            m_oMainClockSourceSelector = new GALRARIX.ScoreboardComponentsGeneric.SourceSelector<WrestlingScoreboardStandard.MainClockSourceEnum, MainClockSourceOption>(SetMainClockSource);
+            this.m_oMainClockHandler = new GALRARIX.TimeComponents.TimeHandler(GALRARIX.TimeComponents.TimeHandler.TimeModeEnum.MinutesSeconds, GALRARIX.TimeComponents.TimeHandler.TimeChangeUnitEnum.Minutes, GALRARIX.TimeComponents.TimeHandler.TimeChangeEntryModeEnum.MultiDigit
             );
-            this.m_oLeftPlayerScoreHandler = new MD.NumberComponents.NumberHandler(true, false);
-            this.m_oMatchNumberHandler = new MD.NumberComponents.NumberHandler(true, false);
-            this.m_oLeftTeamScoreHandler = new MD.NumberComponents.NumberHandler(true, false);
-            this.m_oRightPlayerScoreHandler = new MD.NumberComponents.NumberHandler(true, false);
-            this.m_oWeightHandler = new MD.NumberComponents.NumberHandler(true, false);
-            this.m_oRightTeamScoreHandler = new MD.NumberComponents.NumberHandler(true, false);
-            this.m_oPeriodHandler = new MD.NumberComponents.NumberHandler(true, false);
+            this.m_oLeftPlayerScoreHandler = new GALRARIX.NumberComponents.NumberHandler(true, false);
+            this.m_oMatchNumberHandler = new GALRARIX.NumberComponents.NumberHandler(true, false);
+            this.m_oLeftTeamScoreHandler = new GALRARIX.NumberComponents.NumberHandler(true, false);
+            this.m_oRightPlayerScoreHandler = new GALRARIX.NumberComponents.NumberHandler(true, false);
+            this.m_oWeightHandler = new GALRARIX.NumberComponents.NumberHandler(true, false);
+            this.m_oRightTeamScoreHandler = new GALRARIX.NumberComponents.NumberHandler(true, false);
+            this.m_oPeriodHandler = new GALRARIX.NumberComponents.NumberHandler(true, false);
             this.m_oPeriodController = new PeriodControllerFrontend();
-            this.m_oCreatedByWatcher = new MD.ScoreboardComponentsGeneric.SourceGenericWatcher<string>();
-            this.m_oFileOptionAppliers = new MD.OptionsModularUI.FileOptionApplierList();
+            this.m_oCreatedByWatcher = new GALRARIX.ScoreboardComponentsGeneric.SourceGenericWatcher<string>();
+            this.m_oFileOptionAppliers = new GALRARIX.OptionsModularUI.FileOptionApplierList();
             InitializeComponent();
             this.m_oScoreboard = TheScoreboard;
             this.m_oScoreboard.RegisterWeakReference(this);
             Control StretchTarget = this;
             Microsoft.VisualBasic.Collection NoControls = null;
-            this.m_oStretch = new MD.Stretch.Stretch(ref StretchTarget, ref NoControls);
+            this.m_oStretch = new GALRARIX.Stretch.Stretch(ref StretchTarget, ref NoControls);
             this.m_oStretch.RecordProps();
             StretchTarget = this;
-            this.m_oCover = new MD.Common.RedrawCover(ref StretchTarget);
+            this.m_oCover = new GALRARIX.Common.RedrawCover(ref StretchTarget);
             m_oMainClockSourceSelector.CreateSource(WrestlingScoreboardStandard.MainClockSourceEnum.PeriodTime, new MainClockSourceOption(m_oScoreboard.PeriodTimeFormatted, m_oScoreboard.PeriodTimeController, "Game Clock", m_oScoreboard.PeriodTime, MainClockSourceOption.ConstantRunningStateEnum.None));
             m_oMainClockSourceSelector.CreateSource(WrestlingScoreboardStandard.MainClockSourceEnum.Timeout, new MainClockSourceOption(m_oScoreboard.TimeoutTimeFormatted, null, "Timeout", m_oScoreboard.TimeoutTime, MainClockSourceOption.ConstantRunningStateEnum.None));
             m_oMainClockSourceSelector.CreateSource(WrestlingScoreboardStandard.MainClockSourceEnum.TimeOfDay, new MainClockSourceOption(m_oScoreboard.TimeOfDay, null, "Time of Day", null, MainClockSourceOption.ConstantRunningStateEnum.None));
@@ -708,21 +708,21 @@ namespace Wrestling_Scoreboard_Standard
             lednPeriod = NumberDisplay;
             m_oCreatedByWatcher.Source = this.m_oScoreboard.CreatedBy;
             this.m_oVideoPlayerController = this.m_oScoreboard.VideoPlayerController;
-            this.m_oFileOptionAppliers.Add(new MD.OptionsModularUI.FileOptionApplier(m_oScoreboard.Options.PictureScoreboardLogo, picScoreboardLogo, MD.OptionsModularUI.FileOptionApplier.PictureBoxPropertyEnum.ImageLocation));
-            this.m_oFileOptionAppliers.Add(new MD.OptionsModularUI.FileOptionApplier(m_oScoreboard.Options.PictureTopLeftPicture, CreateTopPictureFileApplierCallback(this.picPictureTopLeftPicture)));
-            this.m_oFileOptionAppliers.Add(new MD.OptionsModularUI.FileOptionApplier(m_oScoreboard.Options.PictureTopRightPicture, CreateTopPictureFileApplierCallback(this.picPictureTopRightPicture)));
-            m_oAutoSizePlayerScore = new MD.Common.TextAutoSize(false, lblLeftPlayerScore, lblRightPlayerScore);
-            m_oAutoSizeMatchNumberWeight = new MD.Common.TextAutoSize(false, lblMatchNumber, lblWeight);
-            m_oAutoSizePeriod = new MD.Common.TextAutoSize(false, lblPeriod);
-            m_oAutoSizeTeamScore = new MD.Common.TextAutoSize(false, lblLeftTeamScore, lblRightTeamScore);
+            this.m_oFileOptionAppliers.Add(new GALRARIX.OptionsModularUI.FileOptionApplier(m_oScoreboard.Options.PictureScoreboardLogo, picScoreboardLogo, GALRARIX.OptionsModularUI.FileOptionApplier.PictureBoxPropertyEnum.ImageLocation));
+            this.m_oFileOptionAppliers.Add(new GALRARIX.OptionsModularUI.FileOptionApplier(m_oScoreboard.Options.PictureTopLeftPicture, CreateTopPictureFileApplierCallback(this.picPictureTopLeftPicture)));
+            this.m_oFileOptionAppliers.Add(new GALRARIX.OptionsModularUI.FileOptionApplier(m_oScoreboard.Options.PictureTopRightPicture, CreateTopPictureFileApplierCallback(this.picPictureTopRightPicture)));
+            m_oAutoSizePlayerScore = new GALRARIX.Common.TextAutoSize(false, lblLeftPlayerScore, lblRightPlayerScore);
+            m_oAutoSizeMatchNumberWeight = new GALRARIX.Common.TextAutoSize(false, lblMatchNumber, lblWeight);
+            m_oAutoSizePeriod = new GALRARIX.Common.TextAutoSize(false, lblPeriod);
+            m_oAutoSizeTeamScore = new GALRARIX.Common.TextAutoSize(false, lblLeftTeamScore, lblRightTeamScore);
             ApplyOptions();
             UpdateMainClockBorder();
-            MD.Common.CommonFunctions.AddPreviewKeyDownHandlerToContainerAndChildren(UIHelper.ArrowKeys_PreviewKeyDown, this, new[] { typeof(Form), typeof(Shape), typeof(MD.Common.TriangleShape) });
+            GALRARIX.Common.CommonFunctions.AddPreviewKeyDownHandlerToContainerAndChildren(UIHelper.ArrowKeys_PreviewKeyDown, this, new[] { typeof(Form), typeof(Shape), typeof(GALRARIX.Common.TriangleShape) });
         }
 
-        private MD.OptionsModularUI.FileOptionApplier.ApplyDelegate CreateTopPictureFileApplierCallback(PictureBox ThePictureBox)
+        private GALRARIX.OptionsModularUI.FileOptionApplier.ApplyDelegate CreateTopPictureFileApplierCallback(PictureBox ThePictureBox)
         {
-            var ApplyToPictureBox = MD.OptionsModularUI.FileOptionApplier.CreateApplyCallbackForPictureBox(ThePictureBox, MD.OptionsModularUI.FileOptionApplier.PictureBoxPropertyEnum.ImageLocation);
+            var ApplyToPictureBox = GALRARIX.OptionsModularUI.FileOptionApplier.CreateApplyCallbackForPictureBox(ThePictureBox, GALRARIX.OptionsModularUI.FileOptionApplier.PictureBoxPropertyEnum.ImageLocation);
             return (sender, TheUseFilePath) =>
             {
                 ApplyToPictureBox.Invoke(sender, TheUseFilePath);
@@ -750,18 +750,18 @@ namespace Wrestling_Scoreboard_Standard
             this.lblLeftTeamScore.Text = Opts.Team1.Name.Value;
             this.lblRightTeamScore.Text = Opts.Team2.Name.Value;
             Control PropertyTarget = this;
-            Type PropertyControlType = typeof(MD.LED.LEDNumber);
+            Type PropertyControlType = typeof(GALRARIX.LED.LEDNumber);
             string PropertyName = "BackColor";
             object PropertyValue = Opts.ColorNumberBackground.Value;
             Microsoft.VisualBasic.Collection NoControls = null;
-            MD.Common.CommonFunctions.SetProperty(ref PropertyTarget, ref PropertyControlType, ref PropertyName, ref PropertyValue, ref NoControls);
+            GALRARIX.Common.CommonFunctions.SetProperty(ref PropertyTarget, ref PropertyControlType, ref PropertyName, ref PropertyValue, ref NoControls);
             Opts.ColorNumberBackground.Value = PropertyValue == null ? default(Color) : (Color)PropertyValue;
             PropertyTarget = this;
-            PropertyControlType = typeof(MD.LED.LEDTime);
+            PropertyControlType = typeof(GALRARIX.LED.LEDTime);
             PropertyName = "BackColor";
             PropertyValue = Opts.ColorNumberBackground.Value;
             NoControls = null;
-            MD.Common.CommonFunctions.SetProperty(ref PropertyTarget, ref PropertyControlType, ref PropertyName, ref PropertyValue, ref NoControls);
+            GALRARIX.Common.CommonFunctions.SetProperty(ref PropertyTarget, ref PropertyControlType, ref PropertyName, ref PropertyValue, ref NoControls);
             Opts.ColorNumberBackground.Value = PropertyValue == null ? default(Color) : (Color)PropertyValue;
             pnlLeftIndicators.BackColor = Opts.ColorNumberBackground.Value;
             pnlRightIndicators.BackColor = Opts.ColorNumberBackground.Value;
@@ -779,7 +779,7 @@ namespace Wrestling_Scoreboard_Standard
             PropertyControlType = typeof(Label);
             PropertyName = "ForeColor";
             PropertyValue = Opts.ColorTextAndBorders.Value;
-            MD.Common.CommonFunctions.SetProperty(ref PropertyTarget, ref PropertyControlType, ref PropertyName, ref PropertyValue, ref CTRLS);
+            GALRARIX.Common.CommonFunctions.SetProperty(ref PropertyTarget, ref PropertyControlType, ref PropertyName, ref PropertyValue, ref CTRLS);
             Opts.ColorTextAndBorders.Value = PropertyValue == null ? default(Color) : (Color)PropertyValue;
             this.cdTopDisplayContent.ForeColor = Opts.ColorTextAndBorders.Value;
             shpMainClockBorder.BorderColor = Opts.ColorTextAndBorders.Value;
@@ -819,7 +819,7 @@ namespace Wrestling_Scoreboard_Standard
             RefreshTextAutoSizes();
             cdTopDisplayContent.Options = Opts.TopDisplayContent;
             NoControls = null;
-            MD.Common.CommonFunctions.SetDigitType(this, Opts.DigitType.Value, ref NoControls);
+            GALRARIX.Common.CommonFunctions.SetDigitType(this, Opts.DigitType.Value, ref NoControls);
             m_oLeftPlayerScoreHandler.ClearKey = Opts.KeyClearValue.Value;
             m_oMatchNumberHandler.ClearKey = Opts.KeyClearValue.Value;
             m_oLeftTeamScoreHandler.ClearKey = Opts.KeyClearValue.Value;
@@ -922,7 +922,7 @@ namespace Wrestling_Scoreboard_Standard
             UpdateHighlightVisible();
         }
 
-        private void m_oCreatedByWatcher_DataChanged(MD.ScoreboardComponentsGeneric.SourceGenericWatcher<string> sender, string NewData)
+        private void m_oCreatedByWatcher_DataChanged(GALRARIX.ScoreboardComponentsGeneric.SourceGenericWatcher<string> sender, string NewData)
         {
             lblCreatedBy.Text = NewData;
         }
@@ -935,7 +935,7 @@ namespace Wrestling_Scoreboard_Standard
         protected override void ScaleControl(SizeF factor, BoundsSpecified specified)
         {
             if (ShapeContainer1 != null)
-                MD.Common.CommonFunctions.ScaleShapes(ref ShapeContainer1, factor, BoundsSpecified.All);
+                GALRARIX.Common.CommonFunctions.ScaleShapes(ref ShapeContainer1, factor, BoundsSpecified.All);
             base.ScaleControl(factor, specified);
         }
 
@@ -950,27 +950,27 @@ namespace Wrestling_Scoreboard_Standard
         /// <summary>The scoreboard being shown.</summary>
         private Wrestling_Scoreboard_Standard.WrestlingScoreboardStandard m_oScoreboard;
         /// <summary>Lets us stretch the form.</summary>
-        private MD.Stretch.Stretch m_oStretch;
+        private GALRARIX.Stretch.Stretch m_oStretch;
         /// <summary>Prevents redrawing of controls.</summary>
-        private MD.Common.RedrawCover m_oCover;
+        private GALRARIX.Common.RedrawCover m_oCover;
         /// <summary>Handles the main clock and the source system.</summary>
-        private MD.ScoreboardComponentsGeneric.SourceSelector<WrestlingScoreboardStandard.MainClockSourceEnum, MainClockSourceOption> m_oMainClockSourceSelector;
-        private MD.TimeComponents.TimeHandler m_oMainClockHandler;
-        private MD.NumberComponents.NumberHandler m_oLeftPlayerScoreHandler;
-        private MD.NumberComponents.NumberHandler m_oMatchNumberHandler;
-        private MD.NumberComponents.NumberHandler m_oLeftTeamScoreHandler;
-        private MD.NumberComponents.NumberHandler m_oRightPlayerScoreHandler;
-        private MD.NumberComponents.NumberHandler m_oWeightHandler;
-        private MD.NumberComponents.NumberHandler m_oRightTeamScoreHandler;
-        private MD.NumberComponents.NumberHandler m_oPeriodHandler;
+        private GALRARIX.ScoreboardComponentsGeneric.SourceSelector<WrestlingScoreboardStandard.MainClockSourceEnum, MainClockSourceOption> m_oMainClockSourceSelector;
+        private GALRARIX.TimeComponents.TimeHandler m_oMainClockHandler;
+        private GALRARIX.NumberComponents.NumberHandler m_oLeftPlayerScoreHandler;
+        private GALRARIX.NumberComponents.NumberHandler m_oMatchNumberHandler;
+        private GALRARIX.NumberComponents.NumberHandler m_oLeftTeamScoreHandler;
+        private GALRARIX.NumberComponents.NumberHandler m_oRightPlayerScoreHandler;
+        private GALRARIX.NumberComponents.NumberHandler m_oWeightHandler;
+        private GALRARIX.NumberComponents.NumberHandler m_oRightTeamScoreHandler;
+        private GALRARIX.NumberComponents.NumberHandler m_oPeriodHandler;
         private PeriodControllerFrontend m_oPeriodController;
-        private MD.ScoreboardComponentsGeneric.SourceGenericWatcher<string> _m_oCreatedByWatcher;
-        private MD.Common.VideoPlayer.ExternalController m_oVideoPlayerController;
-        private MD.OptionsModularUI.FileOptionApplierList m_oFileOptionAppliers;
-        private MD.Common.TextAutoSize m_oAutoSizePlayerScore;
-        private MD.Common.TextAutoSize m_oAutoSizePeriod;
-        private MD.Common.TextAutoSize m_oAutoSizeMatchNumberWeight;
-        private MD.Common.TextAutoSize m_oAutoSizeTeamScore;
+        private GALRARIX.ScoreboardComponentsGeneric.SourceGenericWatcher<string> _m_oCreatedByWatcher;
+        private GALRARIX.Common.VideoPlayer.ExternalController m_oVideoPlayerController;
+        private GALRARIX.OptionsModularUI.FileOptionApplierList m_oFileOptionAppliers;
+        private GALRARIX.Common.TextAutoSize m_oAutoSizePlayerScore;
+        private GALRARIX.Common.TextAutoSize m_oAutoSizePeriod;
+        private GALRARIX.Common.TextAutoSize m_oAutoSizeMatchNumberWeight;
+        private GALRARIX.Common.TextAutoSize m_oAutoSizeTeamScore;
         private Size m_CodeResizingSize;
     }
 }

@@ -4,14 +4,14 @@ using System.Drawing;
 using System.Windows.Forms;
 using Microsoft.VisualBasic;
 using Microsoft.VisualBasic.PowerPacks;
-using MD.Common;
-using MD.LED;
-using MD.OptionsModularUI;
-using MD.StringComponents;
-using MD.TimeComponents;
-using MD.ScoreboardComponentsGeneric;
-using MD.NumberComponents;
-using MD.OptionsModular;
+using GALRARIX.Common;
+using GALRARIX.LED;
+using GALRARIX.OptionsModularUI;
+using GALRARIX.StringComponents;
+using GALRARIX.TimeComponents;
+using GALRARIX.ScoreboardComponentsGeneric;
+using GALRARIX.NumberComponents;
+using GALRARIX.OptionsModular;
 
 namespace Wrestling_Scoreboard_Standard
 {
@@ -47,7 +47,7 @@ namespace Wrestling_Scoreboard_Standard
 			m_oPeriodController = new PeriodControllerFrontend();
 			m_oCreatedByWatcher = new SourceGenericWatcher<string>();
 			m_oCreatedByWatcher.DataChanged += m_oCreatedByWatcher_DataChanged;
-			m_oFileOptionAppliers = new MD.OptionsModularUI.FileOptionApplierList();
+			m_oFileOptionAppliers = new GALRARIX.OptionsModularUI.FileOptionApplierList();
 
 			//This call is required by the Windows Form Designer.
 			InitializeComponent();
@@ -63,7 +63,7 @@ namespace Wrestling_Scoreboard_Standard
 			// RecordProps must run after InitializeComponent so the recorded base bounds and fonts
 			// are the designer layout; every later StretchProps call scales from this record, not
 			// from the current size.
-			m_oStretch = new MD.Stretch.Stretch(ref StretchControl, ref StretchExclusions);
+			m_oStretch = new GALRARIX.Stretch.Stretch(ref StretchControl, ref StretchExclusions);
 			m_oStretch.RecordProps();
 
 			Control CoverControl = this;
@@ -125,9 +125,9 @@ namespace Wrestling_Scoreboard_Standard
 		}
 
 		//Creates an apply callback procedure that adjusts the visibility of the top pictures based on whether these pictures are used
-		private MD.OptionsModularUI.FileOptionApplier.ApplyDelegate CreateTopPictureFileApplierCallback(PictureBox ThePictureBox)
+		private GALRARIX.OptionsModularUI.FileOptionApplier.ApplyDelegate CreateTopPictureFileApplierCallback(PictureBox ThePictureBox)
 		{
-			MD.OptionsModularUI.FileOptionApplier.ApplyDelegate Callback2 = null;
+			GALRARIX.OptionsModularUI.FileOptionApplier.ApplyDelegate Callback2 = null;
 			Callback2 = FileOptionApplier.CreateApplyCallbackForPictureBox(ThePictureBox, FileOptionApplier.PictureBoxPropertyEnum.ImageLocation);
 
 			return delegate(FileOptionApplier sender, string TheUseFilePath)
@@ -432,7 +432,7 @@ namespace Wrestling_Scoreboard_Standard
 		private void InitializeComponent()
 		{
 			picScoreboardLogo = new PictureBox();
-			ctlHighlight = new MD.Common.Highlight();
+			ctlHighlight = new GALRARIX.Common.Highlight();
 			pnlRightIndicators = new Panel();
 			tsPossessionRight = new TriangleShape();
 			pnlLeftIndicators = new Panel();
@@ -440,7 +440,7 @@ namespace Wrestling_Scoreboard_Standard
 			lblRightPlayerScore = new Label();
 			lblLeftPlayerScore = new Label();
 			tlpTop = new TableLayoutPanel();
-			cdTopDisplayContent = new MD.Common.ContentDisplay();
+			cdTopDisplayContent = new GALRARIX.Common.ContentDisplay();
 			picPictureTopRightPicture = new PictureBox();
 			picPictureTopLeftPicture = new PictureBox();
 			ledtMainClock = new LEDTime();
@@ -835,7 +835,7 @@ namespace Wrestling_Scoreboard_Standard
 		}
 
 		internal PictureBox picScoreboardLogo;
-		internal MD.Common.Highlight ctlHighlight;
+		internal GALRARIX.Common.Highlight ctlHighlight;
 		internal Panel pnlRightIndicators;
 		internal TriangleShape tsPossessionRight;
 		internal Panel pnlLeftIndicators;
@@ -843,7 +843,7 @@ namespace Wrestling_Scoreboard_Standard
 		internal Label lblRightPlayerScore;
 		internal Label lblLeftPlayerScore;
 		internal TableLayoutPanel tlpTop;
-		internal MD.Common.ContentDisplay cdTopDisplayContent;
+		internal GALRARIX.Common.ContentDisplay cdTopDisplayContent;
 		internal PictureBox picPictureTopRightPicture;
 		internal PictureBox picPictureTopLeftPicture;
 		internal LEDTime ledtMainClock;
@@ -860,7 +860,7 @@ namespace Wrestling_Scoreboard_Standard
 		internal ShapeContainer ShapeContainer1;
 
 		private WrestlingScoreboardStandard m_oScoreboard;
-		private MD.Stretch.Stretch m_oStretch;
+		private GALRARIX.Stretch.Stretch m_oStretch;
 		private RedrawCover m_oCover;
 		private SourceSelector<WrestlingScoreboardStandard.MainClockSourceEnum, MainClockSourceOption> m_oMainClockSourceSelector;
 		private TimeHandler m_oMainClockHandler;
@@ -871,8 +871,8 @@ namespace Wrestling_Scoreboard_Standard
 		private NumberHandler m_oPeriodHandler;
 		private PeriodControllerFrontend m_oPeriodController;
 		private SourceGenericWatcher<string> m_oCreatedByWatcher;
-		private MD.Common.VideoPlayer.ExternalController m_oVideoPlayerController;
-		private MD.OptionsModularUI.FileOptionApplierList m_oFileOptionAppliers;
+		private GALRARIX.Common.VideoPlayer.ExternalController m_oVideoPlayerController;
+		private GALRARIX.OptionsModularUI.FileOptionApplierList m_oFileOptionAppliers;
 		private TextAutoSize m_oAutoSizePlayerScore;
 		private TextAutoSize m_oAutoSizePeriod;
 		private TextAutoSize m_oAutoSizeMatchNumberWeight;

@@ -8,7 +8,7 @@ using GALRARIX.OptionsModular;
 using GALRARIX.OptionsModularUI;
 using GALRARIX.ScoreboardComponentsGeneric;
 using GALRARIX.TimeComponents;
-using GALRARIX.TimeComponents.Clock;
+using static GALRARIX.TimeComponents.Clock;
 using GALRARIX.LED;
 using GALRARIX.StringComponents;
 using GALRARIX.NumberComponents;

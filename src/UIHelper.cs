@@ -1,11 +1,10 @@
 using System;
 using System.Drawing;
-using System.Management;
 using System.Security.Cryptography;
 using System.Windows.Forms;
-using MD.Common;
-using MD.LED;
-using MD.Scoreboard;
+using GALRARIX.Common;
+using GALRARIX.LED;
+using GALRARIX.Scoreboard;
 using Microsoft.VisualBasic;
 namespace Wrestling_Scoreboard_Standard
 {

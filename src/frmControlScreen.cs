@@ -49,6 +49,14 @@ namespace Wrestling_Scoreboard_Standard
 			m_Constructed = true;
 		}
 
+		/// <summary>
+		/// The scoreboard is set before the form loads, since Load reads it.
+		/// </summary>
+		public frmControlScreen(WrestlingScoreboardStandard TheScoreboard) : this()
+		{
+			m_oScoreboard = TheScoreboard;
+		}
+
 		private WrestlingScoreboardStandard _m_oScoreboard;
 
 		protected virtual WrestlingScoreboardStandard m_oScoreboard
@@ -106,6 +114,10 @@ namespace Wrestling_Scoreboard_Standard
 			// A manual clock that is not running is assigned so the running-state label has a
 			// clock until the selector supplies the current source's clock.
 			m_oMainClockRunningStateClock.Running = false;
+			m_oMainClockSourceSelector.CreateSource(MainClockSourceEnum.PeriodTime, new MainClockSourceOption(m_oScoreboard.PeriodTimeFormatted, m_oScoreboard.PeriodTimeController, "Game Clock", m_oScoreboard.PeriodTime));
+			m_oMainClockSourceSelector.CreateSource(MainClockSourceEnum.Timeout, new MainClockSourceOption(m_oScoreboard.TimeoutTimeFormatted, null, "Timeout", m_oScoreboard.TimeoutTime));
+			m_oMainClockSourceSelector.CreateSource(MainClockSourceEnum.TimeOfDay, new MainClockSourceOption(m_oScoreboard.TimeOfDay, null, "Time of Day"));
+			m_oMainClockSourceSelector.CurrentSourceSource = m_oScoreboard.MainClockSource;
 
 			m_oLeftPlayerScoreHandler = new NumberHandler(lednLeftPlayerScore);
 			{
@@ -166,23 +178,41 @@ namespace Wrestling_Scoreboard_Standard
 
 			// The period controller reads m_oScoreboard.Options, so m_oScoreboard must be assigned
 			// before the form loads, or this throws.
-			m_oPeriodController = new PeriodControllerFrontend(m_oScoreboard.Options);
+			m_oPeriodController = new PeriodControllerFrontend(m_oScoreboard);
 			{
 				var withBlock7 = m_oPeriodController;
-				withBlock7.AddDragAndDropSource(lblPeriod);
-				withBlock7.ButtonMinusOne = btnPeriodMinus1;
-				withBlock7.ButtonPlusOne = btnPeriodPlus1;
-				withBlock7.DisplayNumericHandler = m_oPeriodHandler;
+				m_oPeriodHandler.Source = m_oScoreboard.PeriodFormatted;
+				m_oPeriodHandler.Controller = withBlock7;
 			}
+			m_oLeftPlayerScoreHandler.Source = m_oScoreboard.Team1PlayerScoreFormatted;
+			m_oLeftPlayerScoreHandler.Controller = m_oScoreboard.Team1PlayerScoreController;
+			m_oMatchNumberHandler.Source = m_oScoreboard.MatchNumberFormatted;
+			m_oMatchNumberHandler.Controller = m_oScoreboard.MatchNumberController;
+			m_oLeftTeamScoreHandler.Source = m_oScoreboard.Team1TeamScoreFormatted;
+			m_oLeftTeamScoreHandler.Controller = m_oScoreboard.Team1TeamScoreController;
+			m_oRightPlayerScoreHandler.Source = m_oScoreboard.Team2PlayerScoreFormatted;
+			m_oRightPlayerScoreHandler.Controller = m_oScoreboard.Team2PlayerScoreController;
+			m_oWeightHandler.Source = m_oScoreboard.WeightFormatted;
+			m_oWeightHandler.Controller = m_oScoreboard.WeightController;
+			m_oRightTeamScoreHandler.Source = m_oScoreboard.Team2TeamScoreFormatted;
+			m_oRightTeamScoreHandler.Controller = m_oScoreboard.Team2TeamScoreController;
 
 			m_oCreatedByWatcher = new SourceGenericWatcher<string>();
-			m_oCreatedByWatcher.Source = m_oScoreboard.Options.CreatedBy;
+			m_oCreatedByWatcher.Source = m_oScoreboard.CreatedBy;
+			m_oCanStartMainClockWatcher.Source = m_oScoreboard.CanStartMainClock;
+			m_oCanStopMainClockWatcher.Source = m_oScoreboard.CanStopMainClock;
+			m_oCanResetMainClockWatcher.Source = m_oScoreboard.CanResetMainClock;
+			m_oTimeoutTypeWatcher.Source = m_oScoreboard.TimeoutType;
+			m_oCanToggleTimeOfDayWatcher.Source = m_oScoreboard.CanToggleTimeOfDay;
+			m_oCanShowScoreboardWatcher.Source = m_oScoreboard.CanShowScoreboard;
+			vpcVideoPlayerControl.VideoPlayerController = m_oScoreboard.VideoPlayerController;
+			vpcVideoPlayerControl.VideoPlayerOptions = m_oScoreboard.Options.VideoPlayer;
 
 			m_oFileOptionAppliers = new FileOptionApplierList();
 			{
 				var withBlock8 = m_oFileOptionAppliers;
-				withBlock8.Add(new FileOptionApplier(lblLeftTeamScore, m_oScoreboard.Options.Team1.LName, null));
-				withBlock8.Add(new FileOptionApplier(lblRightTeamScore, m_oScoreboard.Options.Team2.LName, null));
+				withBlock8.Add(new FileOptionApplier(m_oScoreboard.Options.Team1.Logo, picTeamLogoLeft, FileOptionApplier.PictureBoxPropertyEnum.ImageLocation));
+				withBlock8.Add(new FileOptionApplier(m_oScoreboard.Options.Team2.Logo, picTeamLogoRight, FileOptionApplier.PictureBoxPropertyEnum.ImageLocation));
 			}
 
 			ctlHighlight.TabStop = false;
@@ -209,7 +239,7 @@ namespace Wrestling_Scoreboard_Standard
 
 			// Cover hides redraws while the stored layout is loaded and the first stretch runs;
 			// StretchContents uncovers at its end.
-			m_oStretch = new GALRARIX.Stretch.Stretch();
+			m_oStretch = new GALRARIX.Stretch.Stretch(this);
 			m_oCover.Cover();
 			// LoadProps records control bounds at the designer size; later StretchProps calls
 			// scale from these, so it must run before any stretch.

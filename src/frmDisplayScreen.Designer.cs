@@ -8,7 +8,7 @@ using System.Runtime.CompilerServices;
 using System.Windows.Forms;
 namespace Wrestling_Scoreboard_Standard {
     [DesignerGenerated()]
-    internal partial class frmDisplayScreen : global::MD.Scoreboard.BaseScoreboardForm
+    internal partial class frmDisplayScreen : global::GALRARIX.Scoreboard.BaseScoreboardForm
     {
         // Form overrides dispose to clean up the component list.
         [DebuggerNonUserCode()]
@@ -36,10 +36,10 @@ namespace Wrestling_Scoreboard_Standard {
         [DebuggerStepThrough()]
         private void InitializeComponent()
         {
-            psMain = new MD.Common.PanelStack();
-            pspMainScoreboard = new MD.Common.PanelStackPanel();
-            pspMainVideo = new MD.Common.PanelStackPanel();
-            mpVideo = new MD.Common.MediaPlayer();
+            psMain = new GALRARIX.Common.PanelStack();
+            pspMainScoreboard = new GALRARIX.Common.PanelStackPanel();
+            pspMainVideo = new GALRARIX.Common.PanelStackPanel();
+            mpVideo = new GALRARIX.Common.MediaPlayer();
             psMain.SuspendLayout();
             pspMainVideo.SuspendLayout();
             SuspendLayout();
@@ -53,7 +53,7 @@ namespace Wrestling_Scoreboard_Standard {
             psMain.Dock = DockStyle.Fill;
             psMain.Location = new System.Drawing.Point(0, 0);
             psMain.Name = "psMain";
-            psMain.Panels = new MD.Common.PanelStackPanel[] { pspMainScoreboard, pspMainVideo };
+            psMain.Panels = new GALRARIX.Common.PanelStackPanel[] { pspMainScoreboard, pspMainVideo };
             psMain.Size = new System.Drawing.Size(960, 540);
             psMain.TabIndex = 23;
             // 
@@ -106,7 +106,7 @@ namespace Wrestling_Scoreboard_Standard {
             ResumeLayout(false);
         }
 
-        internal virtual MD.Common.PanelStack psMain
+        internal virtual GALRARIX.Common.PanelStack psMain
         {
             get
             {
@@ -119,9 +119,9 @@ namespace Wrestling_Scoreboard_Standard {
             }
         }
 
-        private MD.Common.PanelStack _psMain;
+        private GALRARIX.Common.PanelStack _psMain;
 
-        internal virtual MD.Common.PanelStackPanel pspMainScoreboard
+        internal virtual GALRARIX.Common.PanelStackPanel pspMainScoreboard
         {
             get
             {
@@ -134,9 +134,9 @@ namespace Wrestling_Scoreboard_Standard {
             }
         }
 
-        private MD.Common.PanelStackPanel _pspMainScoreboard;
+        private GALRARIX.Common.PanelStackPanel _pspMainScoreboard;
 
-        internal virtual MD.Common.PanelStackPanel pspMainVideo
+        internal virtual GALRARIX.Common.PanelStackPanel pspMainVideo
         {
             get
             {
@@ -149,9 +149,9 @@ namespace Wrestling_Scoreboard_Standard {
             }
         }
 
-        private MD.Common.PanelStackPanel _pspMainVideo;
+        private GALRARIX.Common.PanelStackPanel _pspMainVideo;
 
-        internal virtual MD.Common.MediaPlayer mpVideo
+        internal virtual GALRARIX.Common.MediaPlayer mpVideo
         {
             get
             {
@@ -164,6 +164,6 @@ namespace Wrestling_Scoreboard_Standard {
             }
         }
 
-        private MD.Common.MediaPlayer _mpVideo;
+        private GALRARIX.Common.MediaPlayer _mpVideo;
     }
 }

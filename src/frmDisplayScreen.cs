@@ -4,10 +4,10 @@ using System;
 using System.Collections.Generic;
 using System.Runtime.CompilerServices;
 using System.Windows.Forms;
-using MD.Scoreboard;
-using MD.Common;
-using MD.Common.VideoPlayer;
-using MD.OptionsModularUI;
+using GALRARIX.Scoreboard;
+using GALRARIX.Common;
+using static GALRARIX.Common.VideoPlayer;
+using GALRARIX.OptionsModularUI;
 
 namespace Wrestling_Scoreboard_Standard
 {
@@ -165,6 +165,23 @@ namespace Wrestling_Scoreboard_Standard
         	
         	
         	this.InitializeComponent();
+        }
+
+        /// <summary>
+        /// The landscape and portrait forms are built on this one. The display control is made
+        /// here once; later options changes rebuild it only when its kind changes.
+        /// </summary>
+        protected
+        frmDisplayScreen(WrestlingScoreboardStandard TheScoreboard) : this()
+        {
+            m_oScoreboard = TheScoreboard;
+            m_oCover = new RedrawCover(this);
+            m_oVideoPlayerController = TheScoreboard.VideoPlayerController;
+            // The background picture is read into memory, so the file stays free to be deleted.
+            m_oFileOptionAppliers.Add(new FileOptionApplier(TheScoreboard.Options.PictureBackgroundPictureDisplayScreen, (sender, ThePath) =>
+                BackgroundImage = System.IO.File.Exists(ThePath) ? System.Drawing.Image.FromStream(new System.IO.MemoryStream(System.IO.File.ReadAllBytes(ThePath))) : null));
+            TheScoreboard.RegisterWeakReference(this);
+            ApplyOptions();
         }
 
         /// <summary>

@@ -40,7 +40,7 @@ namespace Wrestling_Scoreboard_Standard
             }
         }
 
-        internal virtual MD.Options.KeySelect ksPeriodClockReset
+        internal virtual GALRARIX.Options.KeySelect ksPeriodClockReset
         {
             get { return _ksPeriodClockReset; }
             [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
@@ -50,7 +50,7 @@ namespace Wrestling_Scoreboard_Standard
             }
         }
 
-        internal virtual MD.Options.PictureSelect psScoreboardLogo
+        internal virtual GALRARIX.Options.PictureSelect psScoreboardLogo
         {
             get { return _psScoreboardLogo; }
             [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
@@ -60,16 +60,16 @@ namespace Wrestling_Scoreboard_Standard
             }
         }
 
-        internal virtual MD.NetworkScoreboard.ProfileScreenSelector pssScreens
+        internal virtual GALRARIX.NetworkScoreboard.ProfileScreenSelector pssScreens
         {
             get { return _pssScreens; }
             [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
             set
             {
-                MD.NetworkScoreboard.ProfileScreenSelector.SizePositionWizardVisibleChangedEventHandler handler = pssScreens_SizePositionWizardVisibleChanged;
-                MD.NetworkScoreboard.ProfileScreenSelector.ProfileScreenTypeGroupEnabledChangingEventHandler handler1 = pssScreens_ProfileScreenTypeGroupEnabledChanging;
-                MD.NetworkScoreboard.ProfileScreenSelector.ProfileScreenChangedEventHandler handler2 = pssScreens_ProfileScreenChanged;
-                MD.NetworkScoreboard.ProfileScreenSelector.PositionUsingCoordinatesSelectingEventHandler handler3 = pssScreens_PositionUsingCoordinatesSelecting;
+                GALRARIX.NetworkScoreboard.ProfileScreenSelector.SizePositionWizardVisibleChangedEventHandler handler = pssScreens_SizePositionWizardVisibleChanged;
+                GALRARIX.NetworkScoreboard.ProfileScreenSelector.ProfileScreenTypeGroupEnabledChangingEventHandler handler1 = pssScreens_ProfileScreenTypeGroupEnabledChanging;
+                GALRARIX.NetworkScoreboard.ProfileScreenSelector.ProfileScreenChangedEventHandler handler2 = pssScreens_ProfileScreenChanged;
+                GALRARIX.NetworkScoreboard.ProfileScreenSelector.PositionUsingCoordinatesSelectingEventHandler handler3 = pssScreens_PositionUsingCoordinatesSelecting;
                 if (_pssScreens != null)
                 {
                     _pssScreens.SizePositionWizardVisibleChanged -= handler;
@@ -149,7 +149,7 @@ namespace Wrestling_Scoreboard_Standard
             }
         }
 
-        internal virtual MD.OptionsModularUI.DataOutputSelect dosDataOutput
+        internal virtual GALRARIX.OptionsModularUI.DataOutputSelect dosDataOutput
         {
             get { return _dosDataOutput; }
             [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
@@ -179,7 +179,7 @@ namespace Wrestling_Scoreboard_Standard
             }
         }
 
-        internal virtual MD.HttpRemote2.HttpRemoteServerSelect hrssWebRemote
+        internal virtual GALRARIX.HttpRemote2.HttpRemoteServerSelect hrssWebRemote
         {
             get { return _hrssWebRemote; }
             [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
@@ -219,7 +219,7 @@ namespace Wrestling_Scoreboard_Standard
             }
         }
 
-        internal virtual MD.Options.SoundSelect ssBuzzer
+        internal virtual GALRARIX.Options.SoundSelect ssBuzzer
         {
             get { return _ssBuzzer; }
             [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
@@ -229,7 +229,7 @@ namespace Wrestling_Scoreboard_Standard
             }
         }
 
-        internal virtual MD.Options.SoundSelect ssEndOfTimeout
+        internal virtual GALRARIX.Options.SoundSelect ssEndOfTimeout
         {
             get { return _ssEndOfTimeout; }
             [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
@@ -239,7 +239,7 @@ namespace Wrestling_Scoreboard_Standard
             }
         }
 
-        internal virtual MD.Options.SoundSelect ssEndOfPeriod
+        internal virtual GALRARIX.Options.SoundSelect ssEndOfPeriod
         {
             get { return _ssEndOfPeriod; }
             [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
@@ -259,7 +259,7 @@ namespace Wrestling_Scoreboard_Standard
             }
         }
 
-        internal virtual MD.Options.PictureSelect psTeamLogoTeam2
+        internal virtual GALRARIX.Options.PictureSelect psTeamLogoTeam2
         {
             get { return _psTeamLogoTeam2; }
             [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
@@ -269,7 +269,7 @@ namespace Wrestling_Scoreboard_Standard
             }
         }
 
-        internal virtual MD.Options.PictureSelect psTeamLogoTeam1
+        internal virtual GALRARIX.Options.PictureSelect psTeamLogoTeam1
         {
             get { return _psTeamLogoTeam1; }
             [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
@@ -279,7 +279,7 @@ namespace Wrestling_Scoreboard_Standard
             }
         }
 
-        internal virtual MD.Options.TextSelect tsTeamNameTeam2
+        internal virtual GALRARIX.Options.TextSelect tsTeamNameTeam2
         {
             get { return _tsTeamNameTeam2; }
             [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
@@ -289,7 +289,7 @@ namespace Wrestling_Scoreboard_Standard
             }
         }
 
-        internal virtual MD.Options.TextSelect tsTeamNameTeam1
+        internal virtual GALRARIX.Options.TextSelect tsTeamNameTeam1
         {
             get { return _tsTeamNameTeam1; }
             [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
@@ -309,7 +309,7 @@ namespace Wrestling_Scoreboard_Standard
             }
         }
 
-        internal virtual MD.OptionsModularUI.VideoPlayerSelect vpsVideoPlayer
+        internal virtual GALRARIX.OptionsModularUI.VideoPlayerSelect vpsVideoPlayer
         {
             get { return _vpsVideoPlayer; }
             [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
@@ -415,7 +415,7 @@ namespace Wrestling_Scoreboard_Standard
             }
         }
 
-        internal virtual MD.OptionsModularUI.ContentDisplaySelect cdsTopDisplayContent
+        internal virtual GALRARIX.OptionsModularUI.ContentDisplaySelect cdsTopDisplayContent
         {
             get { return _cdsTopDisplayContent; }
             [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
@@ -425,7 +425,7 @@ namespace Wrestling_Scoreboard_Standard
             }
         }
 
-        internal virtual MD.Options.DigitTypeSelect dtsDigitType
+        internal virtual GALRARIX.Options.DigitTypeSelect dtsDigitType
         {
             get { return _dtsDigitType; }
             [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
@@ -435,7 +435,7 @@ namespace Wrestling_Scoreboard_Standard
             }
         }
 
-        internal virtual MD.Options.ClockDirectionSelect cdsPeriodClockDirection
+        internal virtual GALRARIX.Options.ClockDirectionSelect cdsPeriodClockDirection
         {
             get { return _cdsPeriodClockDirection; }
             [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
@@ -465,7 +465,7 @@ namespace Wrestling_Scoreboard_Standard
             }
         }
 
-        internal virtual MD.Options.TextSelect tsTextPeriod
+        internal virtual GALRARIX.Options.TextSelect tsTextPeriod
         {
             get { return _tsTextPeriod; }
             [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
@@ -475,7 +475,7 @@ namespace Wrestling_Scoreboard_Standard
             }
         }
 
-        internal virtual MD.Options.TextSelect tsTextMatchNumber
+        internal virtual GALRARIX.Options.TextSelect tsTextMatchNumber
         {
             get { return _tsTextMatchNumber; }
             [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
@@ -485,7 +485,7 @@ namespace Wrestling_Scoreboard_Standard
             }
         }
 
-        internal virtual MD.Options.TextSelect tsTextPossession
+        internal virtual GALRARIX.Options.TextSelect tsTextPossession
         {
             get { return _tsTextPossession; }
             [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
@@ -524,7 +524,7 @@ namespace Wrestling_Scoreboard_Standard
             }
         }
 
-        internal virtual MD.Options.ColorSelect csColorBackground
+        internal virtual GALRARIX.Options.ColorSelect csColorBackground
         {
             get { return _csColorBackground; }
             [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
@@ -534,7 +534,7 @@ namespace Wrestling_Scoreboard_Standard
             }
         }
 
-        internal virtual MD.Options.ColorSelect csColorTeam1Score
+        internal virtual GALRARIX.Options.ColorSelect csColorTeam1Score
         {
             get { return _csColorTeam1Score; }
             [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
@@ -544,7 +544,7 @@ namespace Wrestling_Scoreboard_Standard
             }
         }
 
-        internal virtual MD.Options.ColorSelect csColorMatchNumber
+        internal virtual GALRARIX.Options.ColorSelect csColorMatchNumber
         {
             get { return _csColorMatchNumber; }
             [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
@@ -554,7 +554,7 @@ namespace Wrestling_Scoreboard_Standard
             }
         }
 
-        internal virtual MD.Options.ColorSelect csColorPeriod
+        internal virtual GALRARIX.Options.ColorSelect csColorPeriod
         {
             get { return _csColorPeriod; }
             [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
@@ -564,7 +564,7 @@ namespace Wrestling_Scoreboard_Standard
             }
         }
 
-        internal virtual MD.Options.ColorSelect csColorPeriodClock
+        internal virtual GALRARIX.Options.ColorSelect csColorPeriodClock
         {
             get { return _csColorPeriodClock; }
             [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
@@ -574,7 +574,7 @@ namespace Wrestling_Scoreboard_Standard
             }
         }
 
-        internal virtual MD.Options.ColorSelect csColorTextAndBorders
+        internal virtual GALRARIX.Options.ColorSelect csColorTextAndBorders
         {
             get { return _csColorTextAndBorders; }
             [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
@@ -584,7 +584,7 @@ namespace Wrestling_Scoreboard_Standard
             }
         }
 
-        internal virtual MD.Options.ColorSelect csColorNumberBackground
+        internal virtual GALRARIX.Options.ColorSelect csColorNumberBackground
         {
             get { return _csColorNumberBackground; }
             [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
@@ -613,7 +613,7 @@ namespace Wrestling_Scoreboard_Standard
             }
         }
 
-        internal virtual MD.Options.ColorSelect csColorTeam1Name
+        internal virtual GALRARIX.Options.ColorSelect csColorTeam1Name
         {
             get { return _csColorTeam1Name; }
             [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
@@ -623,7 +623,7 @@ namespace Wrestling_Scoreboard_Standard
             }
         }
 
-        internal virtual MD.Options.ColorSelect csColorTeam2Name
+        internal virtual GALRARIX.Options.ColorSelect csColorTeam2Name
         {
             get { return _csColorTeam2Name; }
             [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
@@ -633,7 +633,7 @@ namespace Wrestling_Scoreboard_Standard
             }
         }
 
-        internal virtual MD.OptionsModularUI.FontSelect fsFontOtherFieldHeaders
+        internal virtual GALRARIX.OptionsModularUI.FontSelect fsFontOtherFieldHeaders
         {
             get { return _fsFontOtherFieldHeaders; }
             [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
@@ -643,7 +643,7 @@ namespace Wrestling_Scoreboard_Standard
             }
         }
 
-        internal virtual MD.OptionsModularUI.FontSelect fsFontTeam2
+        internal virtual GALRARIX.OptionsModularUI.FontSelect fsFontTeam2
         {
             get { return _fsFontTeam2; }
             [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
@@ -653,7 +653,7 @@ namespace Wrestling_Scoreboard_Standard
             }
         }
 
-        internal virtual MD.OptionsModularUI.FontSelect fsFontTeam1
+        internal virtual GALRARIX.OptionsModularUI.FontSelect fsFontTeam1
         {
             get { return _fsFontTeam1; }
             [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
@@ -682,7 +682,7 @@ namespace Wrestling_Scoreboard_Standard
             }
         }
 
-        internal virtual MD.OptionsModularUI.FontSelect fsFontScoreboardTitle
+        internal virtual GALRARIX.OptionsModularUI.FontSelect fsFontScoreboardTitle
         {
             get { return _fsFontScoreboardTitle; }
             [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
@@ -712,7 +712,7 @@ namespace Wrestling_Scoreboard_Standard
             }
         }
 
-        internal virtual MD.Options.PictureSelect psPictureTopRightPicture
+        internal virtual GALRARIX.Options.PictureSelect psPictureTopRightPicture
         {
             get { return _psPictureTopRightPicture; }
             [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
@@ -722,7 +722,7 @@ namespace Wrestling_Scoreboard_Standard
             }
         }
 
-        internal virtual MD.Options.PictureSelect psPictureTopLeftPicture
+        internal virtual GALRARIX.Options.PictureSelect psPictureTopLeftPicture
         {
             get { return _psPictureTopLeftPicture; }
             [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
@@ -732,7 +732,7 @@ namespace Wrestling_Scoreboard_Standard
             }
         }
 
-        internal virtual MD.Options.PictureSelect psPictureBackgroundPictureDisplayScreen
+        internal virtual GALRARIX.Options.PictureSelect psPictureBackgroundPictureDisplayScreen
         {
             get { return _psPictureBackgroundPictureDisplayScreen; }
             [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
@@ -742,7 +742,7 @@ namespace Wrestling_Scoreboard_Standard
             }
         }
 
-        internal virtual MD.Options.TextSelect tsTextWeight
+        internal virtual GALRARIX.Options.TextSelect tsTextWeight
         {
             get { return _tsTextWeight; }
             [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
@@ -752,7 +752,7 @@ namespace Wrestling_Scoreboard_Standard
             }
         }
 
-        internal virtual MD.Options.KeySelect ksPossessionTeam2
+        internal virtual GALRARIX.Options.KeySelect ksPossessionTeam2
         {
             get { return _ksPossessionTeam2; }
             [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
@@ -762,7 +762,7 @@ namespace Wrestling_Scoreboard_Standard
             }
         }
 
-        internal virtual MD.Options.KeySelect ksPossessionTeam1
+        internal virtual GALRARIX.Options.KeySelect ksPossessionTeam1
         {
             get { return _ksPossessionTeam1; }
             [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
@@ -772,7 +772,7 @@ namespace Wrestling_Scoreboard_Standard
             }
         }
 
-        internal virtual MD.Options.KeySelect ksPeriodMinus1
+        internal virtual GALRARIX.Options.KeySelect ksPeriodMinus1
         {
             get { return _ksPeriodMinus1; }
             [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
@@ -782,7 +782,7 @@ namespace Wrestling_Scoreboard_Standard
             }
         }
 
-        internal virtual MD.Options.KeySelect ksPeriodPlus1
+        internal virtual GALRARIX.Options.KeySelect ksPeriodPlus1
         {
             get { return _ksPeriodPlus1; }
             [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
@@ -792,7 +792,7 @@ namespace Wrestling_Scoreboard_Standard
             }
         }
 
-        internal virtual MD.Options.KeySelect ksShowGameClockTimeOfDay
+        internal virtual GALRARIX.Options.KeySelect ksShowGameClockTimeOfDay
         {
             get { return _ksShowGameClockTimeOfDay; }
             [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
@@ -802,7 +802,7 @@ namespace Wrestling_Scoreboard_Standard
             }
         }
 
-        internal virtual MD.Options.KeySelect ksTimeout2
+        internal virtual GALRARIX.Options.KeySelect ksTimeout2
         {
             get { return _ksTimeout2; }
             [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
@@ -812,7 +812,7 @@ namespace Wrestling_Scoreboard_Standard
             }
         }
 
-        internal virtual MD.Options.KeySelect ksTimeout1
+        internal virtual GALRARIX.Options.KeySelect ksTimeout1
         {
             get { return _ksTimeout1; }
             [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
@@ -822,7 +822,7 @@ namespace Wrestling_Scoreboard_Standard
             }
         }
 
-        internal virtual MD.Options.KeySelect ksShowScoreboard
+        internal virtual GALRARIX.Options.KeySelect ksShowScoreboard
         {
             get { return _ksShowScoreboard; }
             [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
@@ -832,7 +832,7 @@ namespace Wrestling_Scoreboard_Standard
             }
         }
 
-        internal virtual MD.Options.KeySelect ksBuzzerSound
+        internal virtual GALRARIX.Options.KeySelect ksBuzzerSound
         {
             get { return _ksBuzzerSound; }
             [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
@@ -842,7 +842,7 @@ namespace Wrestling_Scoreboard_Standard
             }
         }
 
-        internal virtual MD.Options.KeySelect ksNewMatch
+        internal virtual GALRARIX.Options.KeySelect ksNewMatch
         {
             get { return _ksNewMatch; }
             [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
@@ -852,7 +852,7 @@ namespace Wrestling_Scoreboard_Standard
             }
         }
 
-        internal virtual MD.Options.KeySelect ksClearValue
+        internal virtual GALRARIX.Options.KeySelect ksClearValue
         {
             get { return _ksClearValue; }
             [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
@@ -862,7 +862,7 @@ namespace Wrestling_Scoreboard_Standard
             }
         }
 
-        internal virtual MD.Options.KeySelect ksPossessionNone
+        internal virtual GALRARIX.Options.KeySelect ksPossessionNone
         {
             get { return _ksPossessionNone; }
             [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
@@ -872,7 +872,7 @@ namespace Wrestling_Scoreboard_Standard
             }
         }
 
-        internal virtual MD.Options.KeySelect ksTeam1PlayerScorePlus1
+        internal virtual GALRARIX.Options.KeySelect ksTeam1PlayerScorePlus1
         {
             get { return _ksTeam1PlayerScorePlus1; }
             [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
@@ -882,7 +882,7 @@ namespace Wrestling_Scoreboard_Standard
             }
         }
 
-        internal virtual MD.Options.KeySelect ksMatchNumberMinus1
+        internal virtual GALRARIX.Options.KeySelect ksMatchNumberMinus1
         {
             get { return _ksMatchNumberMinus1; }
             [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
@@ -892,7 +892,7 @@ namespace Wrestling_Scoreboard_Standard
             }
         }
 
-        internal virtual MD.Options.KeySelect ksMatchNumberPlus1
+        internal virtual GALRARIX.Options.KeySelect ksMatchNumberPlus1
         {
             get { return _ksMatchNumberPlus1; }
             [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
@@ -902,7 +902,7 @@ namespace Wrestling_Scoreboard_Standard
             }
         }
 
-        internal virtual MD.Options.KeySelect ksTeam1PlayerScoreMinus1
+        internal virtual GALRARIX.Options.KeySelect ksTeam1PlayerScoreMinus1
         {
             get { return _ksTeam1PlayerScoreMinus1; }
             [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
@@ -912,7 +912,7 @@ namespace Wrestling_Scoreboard_Standard
             }
         }
 
-        internal virtual MD.Options.KeySelect ksTeam1PlayerScorePlus3
+        internal virtual GALRARIX.Options.KeySelect ksTeam1PlayerScorePlus3
         {
             get { return _ksTeam1PlayerScorePlus3; }
             [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
@@ -922,7 +922,7 @@ namespace Wrestling_Scoreboard_Standard
             }
         }
 
-        internal virtual MD.Options.KeySelect ksTeam1PlayerScorePlus2
+        internal virtual GALRARIX.Options.KeySelect ksTeam1PlayerScorePlus2
         {
             get { return _ksTeam1PlayerScorePlus2; }
             [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
@@ -932,7 +932,7 @@ namespace Wrestling_Scoreboard_Standard
             }
         }
 
-        internal virtual MD.Options.KeySelect ksTeam1TeamScoreMinus1
+        internal virtual GALRARIX.Options.KeySelect ksTeam1TeamScoreMinus1
         {
             get { return _ksTeam1TeamScoreMinus1; }
             [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
@@ -942,7 +942,7 @@ namespace Wrestling_Scoreboard_Standard
             }
         }
 
-        internal virtual MD.Options.KeySelect ksTeam1TeamScorePlus1
+        internal virtual GALRARIX.Options.KeySelect ksTeam1TeamScorePlus1
         {
             get { return _ksTeam1TeamScorePlus1; }
             [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
@@ -952,7 +952,7 @@ namespace Wrestling_Scoreboard_Standard
             }
         }
 
-        internal virtual MD.Options.KeySelect ksTeam2TeamScoreMinus1
+        internal virtual GALRARIX.Options.KeySelect ksTeam2TeamScoreMinus1
         {
             get { return _ksTeam2TeamScoreMinus1; }
             [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
@@ -962,7 +962,7 @@ namespace Wrestling_Scoreboard_Standard
             }
         }
 
-        internal virtual MD.Options.KeySelect ksTeam2TeamScorePlus1
+        internal virtual GALRARIX.Options.KeySelect ksTeam2TeamScorePlus1
         {
             get { return _ksTeam2TeamScorePlus1; }
             [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
@@ -972,7 +972,7 @@ namespace Wrestling_Scoreboard_Standard
             }
         }
 
-        internal virtual MD.Options.KeySelect ksWeightMinus1
+        internal virtual GALRARIX.Options.KeySelect ksWeightMinus1
         {
             get { return _ksWeightMinus1; }
             [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]

@@ -4,23 +4,18 @@ using System.Windows.Forms;
 using System.Runtime.CompilerServices;
 using System.Net.NetworkInformation;
 
-using GALRARIX.ONS.Win.ThirdParty;
 
 using NoticeLog;
 using GALRARIX.Common;
-using GALRARIX.UI;
 using GALRARIX.OptionsModularUI;
-using GALRARIX.DiagnosticsUtility;
 using GALRARIX.Options;
 using GALRARIX.OptionsModular;
 using GALRARIX.NetworkScoreboard;
 using GALRARIX.HttpRemote2;
-using GALRARIX.HttpRemote2.Plugins.Drivers;
 using GALRARIX.ScoreBanner;
 
 namespace Wrestling_Scoreboard_Standard 
 {
-[Microsoft.VisualBasic.CompilerServices.DesignerGenerated()]
 partial class frmOptions: System.Windows.Forms.Form
 {
 	//Form overrides dispose to clean up the component list.
@@ -222,75 +217,6 @@ partial class frmOptions: System.Windows.Forms.Form
 	private BooleanOption _m_oVideosEnabled;
 	private PictureOption _m_oPictureTopLeftPicture;
 	private PictureOption _m_oPictureTopRightPicture;
-	private BooleanOption m_oSelectedElementDisplayScreenEnabled
-	{
-		// Synchronized locks on this form instance for every get and set, so these five option
-		// properties share one lock with anything else that locks the form; a long-held lock
-		// elsewhere on the form blocks these accessors.
-		[MethodImpl(MethodImplOptions.Synchronized)]
-		get
-		{
-			return _m_oSelectedElementDisplayScreenEnabled;
-		}
-		[MethodImpl(MethodImplOptions.Synchronized)]
-		set
-		{
-			_m_oSelectedElementDisplayScreenEnabled = value;
-		}
-	}
-	private BooleanOption m_oDataOutputEnabled
-	{
-		[MethodImpl(MethodImplOptions.Synchronized)]
-		get
-		{
-			return _m_oDataOutputEnabled;
-		}
-		[MethodImpl(MethodImplOptions.Synchronized)]
-		set
-		{
-			_m_oDataOutputEnabled = value;
-		}
-	}
-	private BooleanOption m_oVideosEnabled
-	{
-		[MethodImpl(MethodImplOptions.Synchronized)]
-		get
-		{
-			return _m_oVideosEnabled;
-		}
-		[MethodImpl(MethodImplOptions.Synchronized)]
-		set
-		{
-			_m_oVideosEnabled = value;
-		}
-	}
-	
-	private PictureOption m_oPictureTopLeftPicture
-	{
-		[MethodImpl(MethodImplOptions.Synchronized)]
-		get
-		{
-			return _m_oPictureTopLeftPicture;
-		}
-		[MethodImpl(MethodImplOptions.Synchronized)]
-		set
-		{
-			_m_oPictureTopLeftPicture = value;
-		}
-	}
-	private PictureOption m_oPictureTopRightPicture
-	{
-		[MethodImpl(MethodImplOptions.Synchronized)]
-		get
-		{
-			return _m_oPictureTopRightPicture;
-		}
-		[MethodImpl(MethodImplOptions.Synchronized)]
-		set
-		{
-			_m_oPictureTopRightPicture = value;
-		}
-	}
 	/// <summary>
 	/// Holds the previous enabled state of the top left and top right picture selectors, starting
 	/// false, so a change can be detected by comparing against it rather than reacting on every
