@@ -13,6 +13,8 @@ Friend Class frmController
         ' Closing the control screen goes through the scoreboard's yes/no prompt: Yes exits the
         ' whole application, No cancels this close.
         frmScoreboard.CloseScoreboard(e)
+        ' Mono's Application.Exit closes this form without raising FormClosed, so the state is saved here.
+        If e.CloseReason = CloseReason.ApplicationExitCall AndAlso Type.GetType("Mono.Runtime") IsNot Nothing Then frmController_FormClosed(sender, Nothing)
     End Sub
 
     Private Sub frmController_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown

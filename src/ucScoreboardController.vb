@@ -75,7 +75,7 @@ Friend Class ucScoreboardController
     Private Sub btnTeamScorePlus1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTeamScoreHomePlus1.Click
 
         ' Value is text, so it is parsed, stepped by one and written back as a string; a
-        ' non-numeric Value makes CDbl throw, and nothing here stops it going below zero.
+        ' non-numeric Value makes CDbl throw; the handler keeps the result within its range.
         My.Forms.frmScoreboard.ScoreboardControl.hTeamScoreH.Value = CStr(CDbl(My.Forms.frmScoreboard.ScoreboardControl.hTeamScoreH.Value) + 1)
 
     End Sub
@@ -197,7 +197,7 @@ Friend Class ucScoreboardController
 
     Private Sub btnScoreHomeMinus1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnScoreHomeMinus1.Click
 
-        ' Same parse-and-step as the team scores; a score of 0 becomes -1.
+        ' Same parse-and-step as the team scores; the handler keeps a score of 0 at 0.
         My.Forms.frmScoreboard.ScoreboardControl.hPlayerScoreH.Value = CStr(CDbl(My.Forms.frmScoreboard.ScoreboardControl.hPlayerScoreH.Value) - 1)
 
     End Sub

@@ -46,17 +46,19 @@ Public Class HandlersTests
     End Sub
 
     <Fact>
-    Public Sub UpDownStopAtTheLimitsButTheProgramMaySetAnyValue()
+    Public Sub UpDownAndTheProgramStayWithinTheLimits()
         Dim oLED As KeyLEDNumber = Nothing
         Dim h = NumberOn(1, 9, False, True, oLED)
         oLED.Press(Keys.Down)
         Assert.Equal("1", h.Value)
         oLED.Press(Keys.D8, Keys.Up, Keys.Up)
         Assert.Equal("9", h.Value)
-        h.Value = 10
-        Assert.Equal("10", h.Value)
+        h.Value = h.Value + 1
+        Assert.Equal("9", h.Value)
         h.Value = h.Value - 11
-        Assert.Equal("-1", oLED.Text)
+        Assert.Equal("1", oLED.Text)
+        h.Value = ""
+        Assert.Equal("", h.Value)
     End Sub
 
     <Theory>

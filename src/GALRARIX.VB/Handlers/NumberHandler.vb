@@ -4,7 +4,7 @@ Namespace GALRARIX.Handlers
     ''' <summary>
     ''' A number held as text and shown on one or more LEDNumbers, with keyboard entry on them: typed
     ''' digits, Up/Down, minus (if NegativeAllowed) and Delete/Backspace to clear. Entry stays within
-    ''' MinValue..MaxValue (-MaxValue..MaxValue when NegativeAllowed); the program may set any Value.
+    ''' MinValue..MaxValue (-MaxValue..MaxValue when NegativeAllowed); so does a number the program sets.
     ''' </summary>
     Public Class NumberHandler
         Public Enum ValueChangedReason
@@ -56,6 +56,8 @@ Namespace GALRARIX.Handlers
 
         Private Sub SetValue(ByVal NewValue As String, ByVal Reason As ValueChangedReason)
             If NewValue Is Nothing Then NewValue = ""
+            If IsNumeric(NewValue) AndAlso CDbl(NewValue) < LowerLimit() Then NewValue = CStr(LowerLimit())
+            If IsNumeric(NewValue) AndAlso CDbl(NewValue) > m_lMaxValue Then NewValue = CStr(m_lMaxValue)
             If NewValue = m_sValue Then Exit Sub
             m_sValue = NewValue
             For Each oLED As LEDNumber In m_oLEDs
