@@ -1,3 +1,4 @@
+using System;
 using System.Collections.Generic;
 using System.Drawing;
 using System.IO;
@@ -36,6 +37,7 @@ namespace Wrestling_Scoreboard_Standard
         private NumberFormatter m_oMatchNumberFormatter;
         private NumberFormatter m_oWeightFormatter;
         private NumberFormatter m_oPeriodFormatter;
+        private HashSet<string> m_oMissingFilesNoticed = new HashSet<string>();
 
         /// <summary>The clocks advance every 50 ms, as v2 refreshed its display.</summary>
         private const int CLOCK_TIMER_INTERVAL = 50;
@@ -78,7 +80,7 @@ namespace Wrestling_Scoreboard_Standard
             m_oInteractiveOptionsStorage.Load();
 
             // Services that need no scoreboard value.
-            m_oNoticeLogger = new NoticeLogger();
+            m_oNoticeLogger = new NoticeLogger { Options = m_oOptions.NoticeLogger };
             m_oActionSender = new NetworkActionSender(this);
             m_oHelp = new HelpFile(My.Resources.Resources.Scoreboard_Icon, ProgramName, Path.Combine(Application.StartupPath, "Wrestling Scoreboard Standard.rtf"));
             m_oOptionsUpgradePrompt = new OptionsUpgradePrompt(ProgramName, new OptionsUpgraderWrestlingStandardV2());
@@ -212,10 +214,20 @@ namespace Wrestling_Scoreboard_Standard
             // the period changed so that the page can ask about the period time.
             m_oPeriodControllerWebRemote = new PeriodControllerBackend(PeriodController);
             m_oPeriodWebRemote = new CommandReceiverNumber(m_oWebRemoteServer, "period", m_oPeriodControllerWebRemote);
-            m_oVideoPlayerWebRemote = new CommandReceiverVideoPlayer(m_oWebRemoteServer, "video-player", VideoPlayerController);
+            m_oVideoPlayerWebRemote = new CommandReceiverVideoPlayer(m_oWebRemoteServer, "videos", VideoPlayerController);
             m_oWebRemoteServerManager = new HttpRemoteServerManager(m_oWebRemoteServer, m_oInteractiveOptions.WebRemoteOptions);
-            m_oWebRemoteServerManager.MakeServerUseOptions();
+            // A remote that cannot listen (its port taken) is noted; the scoreboard starts without it.
+            try
+            {
+                m_oWebRemoteServerManager.MakeServerUseOptions();
+            }
+            catch (Exception ex)
+            {
+                m_oNoticeLogger.Add("The web remote could not start: " + ex.Message);
+            }
 
+            // Each options apply notes the files they name that are not there (pictures, sounds, videos).
+            OptionsChanged += sender => NoticeMissingFiles();
             // Everything above exists: the options are applied once, and the period clock starts
             // from the first period's length (or zero when it counts up) until a saved state loads.
             ScoreboardOptionsChanged();
@@ -268,6 +280,16 @@ namespace Wrestling_Scoreboard_Standard
         public override Image GetImageIcon()
         {
             return My.Resources.Resources.Scoreboard_Logo;
+        }
+
+        /// <summary>Notes each missing file once per run.</summary>
+        private void NoticeMissingFiles()
+        {
+            foreach (FileOption TheFile in FileOption.GetFilesFromOptionsStructure(m_oOptions))
+            {
+                if (TheFile.Value != "" && !File.Exists(TheFile.Value) && m_oMissingFilesNoticed.Add(TheFile.Value))
+                    m_oNoticeLogger.Add("File not found: " + TheFile.Value);
+            }
         }
 
         /// <summary>A sound that follows its option's file.</summary>

@@ -61,7 +61,8 @@ namespace GALRARIX.Common
                 Document.Text = "The help document was not found: " + m_sHelpFilePath;
             }
 
-            m_oPurchaseLink = new LinkLabel { Text = "Purchase information", Dock = DockStyle.Bottom, Height = 24, TextAlign = ContentAlignment.MiddleCenter };
+            // Left-aligned: Mono draws no text for a centred link.
+            m_oPurchaseLink = new LinkLabel { Text = "Purchase information", Dock = DockStyle.Bottom, Height = 24, TextAlign = ContentAlignment.MiddleLeft };
             m_oPurchaseLink.LinkClicked += (sender, e) => PurchaseInformationClicked?.Invoke(this, HelpForm);
 
             HelpForm.Controls.Add(Document);

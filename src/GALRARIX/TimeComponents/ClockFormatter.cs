@@ -35,11 +35,13 @@ namespace GALRARIX.TimeComponents
                 if (m_oClock != null)
                 {
                     m_oClock.CurrentTimeChanged -= m_oClock_CurrentTimeChanged;
+                    m_oClock.RunningChanged -= m_oClock_RunningChanged;
                 }
                 m_oClock = value;
                 if (m_oClock != null)
                 {
                     m_oClock.CurrentTimeChanged += m_oClock_CurrentTimeChanged;
+                    m_oClock.RunningChanged += m_oClock_RunningChanged;
                 }
             }
         }
@@ -48,6 +50,12 @@ namespace GALRARIX.TimeComponents
         {
             CacheSourceInfo();
             FormatCachedValue();
+        }
+
+        /// <summary>The data output sends again: its packets carry whether the clock runs.</summary>
+        private void m_oClock_RunningChanged(Clock source, bool NewRunning)
+        {
+            Raise_IScoreboardDataOutputItem_StateChanged();
         }
 
         protected override void CacheSourceInfo()
