@@ -28,9 +28,14 @@ namespace Wrestling_Scoreboard_Standard
 
         protected abstract void ApplyOptions();
 
+        /// <summary>
+        /// A control the form replaced during this same change (its layout option changed) is
+        /// disposed by then, and is skipped.
+        /// </summary>
         private void m_oScoreboard_OptionsChanged(WrestlingScoreboardStandard sender)
         {
-            ApplyOptions();
+            if (!IsDisposed)
+                ApplyOptions();
         }
 
         /// <summary>True while the form's size is being set by code; raises CodeResizingChanged on a change.</summary>

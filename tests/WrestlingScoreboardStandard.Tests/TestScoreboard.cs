@@ -40,6 +40,10 @@ namespace WrestlingScoreboardStandard.Tests
             TestScoreboard Result = new TestScoreboard(Name ?? "WSS Tests " + Guid.NewGuid().ToString("N"));
             BeforeLaunch?.Invoke(Result);
             Result.Launch();
+            // Application.StartupPath is the test runner's folder: the sounds shipped beside the
+            // program are taken from the program's own folder (Mono ends the process on a missing one).
+            foreach (GALRARIX.OptionsModular.SoundOption Sound in new[] { Result.Options.SoundBuzzer, Result.Options.SoundEndOfPeriod, Result.Options.SoundEndOfTimeout })
+                Sound.Value = System.IO.Path.Combine(System.IO.Path.GetDirectoryName(typeof(TestScoreboard).Assembly.Location), System.IO.Path.GetFileName(Sound.Value));
             Pump.Until(() => Result.Screens.Count() >= 2);
             return Result;
         }
