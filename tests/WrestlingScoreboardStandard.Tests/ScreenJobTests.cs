@@ -181,7 +181,7 @@ namespace WrestlingScoreboardStandard.Tests
                 frmControlScreen C = S.Screen<frmControlScreen>();
                 C.btnMainClockToggleTimeOfDay.PerformClick();
                 Assert.Equal("Time of Day", C.lblMainClockSource.Text);
-                Assert.Equal(DateTime.Now.ToString("h:mm"), Drive.Landscape(S).ledtMainClock.Text);
+                Assert.Contains(Drive.Landscape(S).ledtMainClock.Text, new[] { DateTime.Now.AddMinutes(-1).ToString("h:mm"), DateTime.Now.ToString("h:mm") });
                 Assert.False(C.btnMainClockStart.Enabled);
                 C.btnMainClockToggleTimeOfDay.PerformClick();
                 Assert.Equal("2:00", C.ledtMainClock.Text);
