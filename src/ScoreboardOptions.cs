@@ -48,6 +48,8 @@ namespace Wrestling_Scoreboard_Standard
         public GALRARIX.DataOutput.DataOutputOptions DataOutput;
         public NoticeLog.NoticeLoggerOptions NoticeLogger;
         public VideoPlayerOptions VideoPlayer;
+        /// <summary>Edited on the options dialog's score banner tabs.</summary>
+        public GALRARIX.ScoreBanner.ScoreBannerOptions ScoreBanner;
 
         public ScoreboardOptions()
         {
@@ -144,6 +146,7 @@ namespace Wrestling_Scoreboard_Standard
             DataOutput = new GALRARIX.DataOutput.DataOutputOptions();
             NoticeLogger = new NoticeLog.NoticeLoggerOptions();
             VideoPlayer = new VideoPlayerOptions();
+            ScoreBanner = new GALRARIX.ScoreBanner.ScoreBannerOptions();
         }
 
         private KeyOption Key(Keys DefaultKey)

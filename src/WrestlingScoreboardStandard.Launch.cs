@@ -242,6 +242,8 @@ namespace Wrestling_Scoreboard_Standard
                 {
                     Upgrader.InsertPreviousVersionOptions(m_oOptions, this, null);
                     SaveAndApplyOptions();
+                    // The clock starts from the imported first period's length.
+                    PeriodTimeReset();
                     ImportInfo = new ShowOptionsInfo { NeedToShowOptions = true, ShowImportCompletedMessageProgramName = Upgrader.PreviousVersionProgramName, ShowImportReviewMessage = true };
                 }
 

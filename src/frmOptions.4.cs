@@ -235,6 +235,7 @@ namespace Wrestling_Scoreboard_Standard
         private void RefreshAfterImport()
         {
             vpsVideoPlayer.Options = vpsVideoPlayer.Options;
+            pssScreens.Scoreboard = m_oScoreboard;
             if (m_oWebRemoteSelectManager != null) m_oWebRemoteSelectManager.LoadOptionsToSelect();
         }
         #endregion

@@ -88,10 +88,13 @@ namespace GALRARIX.Stretch
 				{
 					p.Control.Bounds = Scale(p.Bounds, rx, ry);
 				}
+				// Only the size is stretched: the family and style the screen set since (from its
+				// font options) stay.
 				float Size = p.Font.Size * rf;
-				if (p.Control.Font.Size != Size || !p.Control.Font.FontFamily.Equals(p.Font.FontFamily) || p.Control.Font.Style != p.Font.Style)
+				Font Current = p.Control.Font;
+				if (Current.Size != Size)
 				{
-					p.Control.Font = new Font(p.Font.FontFamily, Size, p.Font.Style, p.Font.Unit);
+					p.Control.Font = new Font(Current.FontFamily, Size, Current.Style, p.Font.Unit);
 				}
 			}
 			foreach (ShapeProps p in m_oShapes)

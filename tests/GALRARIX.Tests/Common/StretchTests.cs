@@ -39,11 +39,15 @@ namespace GALRARIX.Tests.Common
 				// The shape container fills its parent by itself.
 				Assert.Equal(Container.ClientSize, Shapes.Size);
 
-				// Going back to the recorded size restores the recorded layout exactly.
+				// Going back to the recorded size restores the recorded layout exactly; a font
+				// family and style set since (from a font option) stay.
+				Text.Font = new Font(FontFamily.GenericMonospace, 5f, FontStyle.Italic);
 				Container.ClientSize = new Size(200, 100);
 				s.StretchProps();
 				Assert.Equal(new Rectangle(10, 10, 50, 20), Text.Bounds);
 				Assert.Equal(10f, Text.Font.Size);
+				Assert.Equal(FontStyle.Italic, Text.Font.Style);
+				Assert.Equal(FontFamily.GenericMonospace.Name, Text.Font.FontFamily.Name);
 				Assert.Equal(new Rectangle(40, 40, 20, 20), new Rectangle(Border.Location, Border.Size));
 			}
 		}
