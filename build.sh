@@ -9,11 +9,15 @@ dotnet build Scoreboard.slnx -nologo -v quiet -clp:ErrorsOnly
 
 runner=$(ls "${NUGET_PACKAGES:-$HOME/.nuget/packages}"/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
 export MONO_IOMAP=all
+# The tests run in a home of their own: Mono's registry starts empty there, and ALSA gets a null
+# sound device (without a sound card, Mono's sound playback never ends and keeps a thread busy).
+home=$(mktemp -d)
+printf 'pcm.!default { type null }\n' > "$home/.asoundrc"
 passed=0; failed=0; status=0
 for dll in tests/*/bin/Debug/net48/*.Tests.dll; do
   out=$(mktemp)
   # Windows Forms under Mono is not safe across threads: the tests run one at a time.
-  timeout 900 xvfb-run -a -s "-screen 0 1280x1024x24" mono "$runner" "$dll" -noshadow -nologo -parallel none 2>&1 | tee "$out" || status=1
+  timeout 900 env HOME="$home" xvfb-run -a -s "-screen 0 1280x1024x24" mono "$runner" "$dll" -noshadow -nologo -parallel none 2>&1 | tee "$out" || status=1
   line=$(grep -E 'Total: [0-9]+, Errors: [0-9]+, Failed: [0-9]+' "$out" | tail -1 || true)
   if [ -z "$line" ]; then echo "no result from $dll"; status=1; continue; fi
   total=$(sed -E 's/.*Total: ([0-9]+).*/\1/' <<<"$line")

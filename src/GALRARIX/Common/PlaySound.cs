@@ -1,4 +1,5 @@
 using System.Media;
+using System.Threading;
 
 namespace GALRARIX.Common
 {
@@ -7,6 +8,8 @@ namespace GALRARIX.Common
 	{
 		private readonly SoundPlayer m_oPlayer = new SoundPlayer();
 		private bool m_bIsLooping;
+		// Counts the plays and stops: a looping playback runs while the count is the one it started with.
+		private volatile int m_iPlayCount;
 
 		public string SoundLocation
 		{
@@ -22,19 +25,28 @@ namespace GALRARIX.Common
 		public void PlayOnce()
 		{
 			m_bIsLooping = false;
+			m_iPlayCount++;
 			m_oPlayer.Play();
 		}
 
 		public void PlayLooping()
 		{
 			m_bIsLooping = true;
-			m_oPlayer.PlayLooping();
+			int PlayCount = ++m_iPlayCount;
+			// Looped here, not by SoundPlayer.PlayLooping: under Mono that loop never ends when Stop
+			// comes before it has started, as on a short press of the buzzer.
+			ThreadPool.QueueUserWorkItem(State =>
+			{
+				while (PlayCount == m_iPlayCount)
+					m_oPlayer.PlaySync();
+			});
 		}
 
 		/// <summary>Ends playback of either kind.</summary>
 		public void StopPlaying()
 		{
 			m_bIsLooping = false;
+			m_iPlayCount++;
 			m_oPlayer.Stop();
 		}
 	}
