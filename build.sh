@@ -4,6 +4,11 @@
 #                     the last line is "N passed, N failed"
 set -euo pipefail
 cd "$(dirname "$0")"
+# The tests share one X server (Xvfb): a server for each test assembly could race the shutdown of
+# the one before it.
+if [ "${1:-}" = test ] && [ -z "${BUILD_SH_UNDER_XVFB:-}" ]; then
+  BUILD_SH_UNDER_XVFB=1 exec xvfb-run -a -s "-screen 0 1280x1024x24" ./build.sh "$@"
+fi
 dotnet build Scoreboard.slnx -nologo -v quiet -clp:ErrorsOnly
 [ "${1:-}" = test ] || exit 0
 
@@ -17,7 +22,7 @@ passed=0; failed=0; status=0
 for dll in tests/*/bin/Debug/net48/*.Tests.dll; do
   out=$(mktemp)
   # Windows Forms under Mono is not safe across threads: the tests run one at a time.
-  timeout 900 env HOME="$home" xvfb-run -a -s "-screen 0 1280x1024x24" mono "$runner" "$dll" -noshadow -nologo -parallel none 2>&1 | tee "$out" || status=1
+  timeout 900 env HOME="$home" mono "$runner" "$dll" -noshadow -nologo -parallel none 2>&1 | tee "$out" || status=1
   line=$(grep -E 'Total: [0-9]+, Errors: [0-9]+, Failed: [0-9]+' "$out" | tail -1 || true)
   if [ -z "$line" ]; then echo "no result from $dll"; status=1; continue; fi
   total=$(sed -E 's/.*Total: ([0-9]+).*/\1/' <<<"$line")
