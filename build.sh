@@ -4,10 +4,10 @@
 #                     the last line is "N passed, N failed"
 set -euo pipefail
 cd "$(dirname "$0")"
-# The tests share one X server (Xvfb): a server for each test assembly could race the shutdown of
-# the one before it.
+# The tests share one X server (Xvfb), which does not reset when its last client leaves: a new test
+# process connecting during a reset could not open the display.
 if [ "${1:-}" = test ] && [ -z "${BUILD_SH_UNDER_XVFB:-}" ]; then
-  BUILD_SH_UNDER_XVFB=1 exec xvfb-run -a -s "-screen 0 1280x1024x24" ./build.sh "$@"
+  BUILD_SH_UNDER_XVFB=1 exec xvfb-run -a -s "-screen 0 1280x1024x24 -noreset" ./build.sh "$@"
 fi
 dotnet build Scoreboard.slnx -nologo -v quiet -clp:ErrorsOnly
 [ "${1:-}" = test ] || exit 0

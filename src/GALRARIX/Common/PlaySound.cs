@@ -35,10 +35,14 @@ namespace GALRARIX.Common
 			int PlayCount = ++m_iPlayCount;
 			// Looped here, not by SoundPlayer.PlayLooping: under Mono that loop never ends when Stop
 			// comes before it has started, as on a short press of the buzzer.
+			// One loop plays at a time: the one a quick new press starts waits for the last to end.
 			ThreadPool.QueueUserWorkItem(State =>
 			{
-				while (PlayCount == m_iPlayCount)
-					m_oPlayer.PlaySync();
+				lock (m_oPlayer)
+				{
+					while (PlayCount == m_iPlayCount)
+						m_oPlayer.PlaySync();
+				}
 			});
 		}
 
