@@ -233,7 +233,6 @@ namespace Wrestling_Scoreboard_Standard
             ScoreboardOptionsChanged();
             PeriodTimeReset();
 
-            m_oFileOptionAppliers = new List<FileOptionApplier>();
             m_oScoreboardIntro = new ScoreboardIntro.ScoreboardIntro(ProgramName, GetImageIcon(), m_oOptions.ShowIntroScreenAtStartup, LaunchAfterIntro);
             m_oScoreboardIntro.Show();
         }

@@ -9,7 +9,7 @@ namespace Wrestling_Scoreboard_Standard
     /// <summary>
     /// Correction screen: shows the scoreboard's numbers in number boxes and, on OK, writes back
     /// through the scoreboard's controllers the ones the operator changed; Cancel writes nothing.
-    /// An empty box clears its value, as in the new match dialog.
+    /// An empty box clears its value: the values pass through the new match dialog's helpers.
     /// </summary>
     internal partial class frmCorrection : Form
     {
@@ -118,7 +118,7 @@ namespace Wrestling_Scoreboard_Standard
             };
             foreach (KeyValuePair<NumberSelect, NumberContainer.ExternalController> Number in m_oNumbers)
             {
-                NumberContainerControllerToNumberSelect(Number.Value, Number.Key);
+                frmNewMatch.NumberContainerControllerToNumberSelect(Number.Value, Number.Key);
                 Number.Key.ValueChanged += (s, ev) => m_oChanged.Add((NumberSelect)s);
             }
 
@@ -152,7 +152,7 @@ namespace Wrestling_Scoreboard_Standard
         {
             foreach (NumberSelect Changed in m_oChanged)
             {
-                SetForNumberSelect(m_oNumbers[Changed], Changed);
+                frmNewMatch.SetForNumberSelect(m_oNumbers[Changed], Changed);
             }
 
             Close();
@@ -174,26 +174,6 @@ namespace Wrestling_Scoreboard_Standard
         private void frmCorrection_Disposed(object sender, EventArgs e)
         {
             Scoreboard = null;
-        }
-
-        /// <summary>The controller's value and its empty flag into the select; Value before IsEmpty.</summary>
-        private void NumberContainerControllerToNumberSelect(NumberContainer.ExternalController TheNumberContainerController, NumberSelect TheNumberSelect)
-        {
-            TheNumberSelect.Value = new decimal(TheNumberContainerController.Value);
-            TheNumberSelect.IsEmpty = TheNumberContainerController.IsEmpty;
-        }
-
-        /// <summary>An empty select clears the controller, otherwise its whole number is set.</summary>
-        private void SetForNumberSelect(NumberContainer.ExternalController TheNumberContainerController, NumberSelect TheNumberSelect)
-        {
-            if (TheNumberSelect.IsEmpty)
-            {
-                TheNumberContainerController.ClearValue();
-            }
-            else
-            {
-                TheNumberContainerController.SetValue(Convert.ToInt64(TheNumberSelect.Value));
-            }
         }
     }
 }

@@ -171,8 +171,7 @@ namespace Wrestling_Scoreboard_Standard
         /// The landscape and portrait forms are built on this one. The display control is made
         /// here once; later options changes rebuild it only when its kind changes.
         /// </summary>
-        protected
-        frmDisplayScreen(WrestlingScoreboardStandard TheScoreboard) : this()
+        protected frmDisplayScreen(WrestlingScoreboardStandard TheScoreboard) : this()
         {
             m_oScoreboard = TheScoreboard;
             m_oCover = new RedrawCover(this);

@@ -1255,7 +1255,7 @@ namespace Wrestling_Scoreboard_Standard
         /// This does the reverse of SetForNumberSelect. It copies the controller's value and its
         /// empty flag into the select, and Value is assigned before IsEmpty.
         /// </summary>
-        private void NumberContainerControllerToNumberSelect(GALRARIX.NumberComponents.NumberContainer.ExternalController TheNumberContainerController, NumberSelect TheNumberSelect)
+        internal static void NumberContainerControllerToNumberSelect(GALRARIX.NumberComponents.NumberContainer.ExternalController TheNumberContainerController, NumberSelect TheNumberSelect)
         {
             TheNumberSelect.Value = new decimal(TheNumberContainerController.Value);
             TheNumberSelect.IsEmpty = TheNumberContainerController.IsEmpty;
@@ -1267,7 +1267,7 @@ namespace Wrestling_Scoreboard_Standard
         /// Increment 1 the values are already whole, for example 152 becomes 152. The ranges of
         /// 0–999 and 0–9999 fit easily in a long.
         /// </summary>
-        private void SetForNumberSelect(GALRARIX.NumberComponents.NumberContainer.ExternalController TheNumberContainerController, NumberSelect TheNumberSelect)
+        internal static void SetForNumberSelect(GALRARIX.NumberComponents.NumberContainer.ExternalController TheNumberContainerController, NumberSelect TheNumberSelect)
         {
             if (TheNumberSelect.IsEmpty)
             {

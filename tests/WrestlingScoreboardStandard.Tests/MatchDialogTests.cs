@@ -149,20 +149,10 @@ namespace WrestlingScoreboardStandard.Tests
         {
             WhenShown<Form>(Dialog =>
             {
-                Control[] All = AllControls(Dialog).ToArray();
+                Control[] All = DialogAnswerer.AllControls(Dialog).ToArray();
                 All.OfType<ComboBox>().First(Box => Box.DropDownStyle == ComboBoxStyle.DropDown).Text = FileName;
                 All.OfType<Button>().First(Button => Button.Text.Replace("&", "") == "Save" || Button.Text.Replace("&", "") == "Open").PerformClick();
             });
-        }
-
-        private static System.Collections.Generic.IEnumerable<Control> AllControls(Control Parent)
-        {
-            foreach (Control Child in Parent.Controls)
-            {
-                yield return Child;
-                foreach (Control Grandchild in AllControls(Child))
-                    yield return Grandchild;
-            }
         }
 
         [Fact]

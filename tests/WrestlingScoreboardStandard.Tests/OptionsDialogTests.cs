@@ -29,15 +29,6 @@ namespace WrestlingScoreboardStandard.Tests
             TheButton.PerformClick();
         }
 
-        private static IEnumerable<string> Texts(Control Parent)
-        {
-            foreach (Control Child in Parent.Controls)
-            {
-                yield return Child.Text;
-                foreach (string Text in Texts(Child)) yield return Text;
-            }
-        }
-
         [Fact]
         public void ApplyReachesTheScreensOkKeepsTheOptionsAcrossARestart()
         {
@@ -52,7 +43,7 @@ namespace WrestlingScoreboardStandard.Tests
 
             frmDisplayScreenLandscape Display = Scoreboard.Screen<frmDisplayScreenLandscape>();
             Assert.Equal(Color.Navy, Display.BackColor);
-            Assert.Contains("Round", Texts(Display));
+            Assert.Contains("Round", DialogAnswerer.AllControls(Display).Select(Control => Control.Text));
             Options.btnOk.PerformClick();
             Assert.True(Options.IsDisposed);
             Scoreboard.Close(true);

@@ -126,7 +126,7 @@ namespace WrestlingScoreboardStandard.Tests
             {
                 if (Window is BaseScoreboardForm || !Window.Visible || Window.IsDisposed || m_oAnswered.Contains(Window))
                     continue;
-                List<Button> Buttons = Controls(Window).OfType<Button>().Where(Button => Button.Visible && Button.Enabled).ToList();
+                List<Button> Buttons = AllControls(Window).OfType<Button>().Where(Button => Button.Visible && Button.Enabled).ToList();
                 bool IsMessageBox = Window.GetType().Name.Contains("MessageBox");
                 string Wanted = IsMessageBox ? (Answers.Count > 0 ? Answers.Peek() : Buttons.Any(Button => Clean(Button.Text) == "No") ? "No" : "OK") : "Continue";
                 Button Choice = Buttons.FirstOrDefault(Button => Clean(Button.Text) == Wanted);
@@ -148,7 +148,7 @@ namespace WrestlingScoreboardStandard.Tests
             System.Reflection.FieldInfo Message = Window.GetType().GetField("msgbox_text", System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance);
             if (Message != null)
                 return (string)Message.GetValue(Window);
-            return string.Join(" ", Controls(Window).Where(Control => !(Control is Button)).Select(Control =>
+            return string.Join(" ", AllControls(Window).Where(Control => !(Control is Button)).Select(Control =>
                 Control is ListBox ? string.Join(" ", ((ListBox)Control).Items.Cast<object>()) : Control.Text));
         }
 
@@ -157,12 +157,13 @@ namespace WrestlingScoreboardStandard.Tests
             return Text.Replace("&", "");
         }
 
-        private static IEnumerable<Control> Controls(Control Parent)
+        /// <summary>Every control inside Parent, at any depth.</summary>
+        internal static IEnumerable<Control> AllControls(Control Parent)
         {
             foreach (Control Child in Parent.Controls)
             {
                 yield return Child;
-                foreach (Control Grandchild in Controls(Child))
+                foreach (Control Grandchild in AllControls(Child))
                     yield return Grandchild;
             }
         }
