@@ -22,15 +22,10 @@ namespace GALRARIX.Common
 		public StringOption Message;
 		public PictureOption Picture;
 
-		public ContentDisplayOptions() : this("")
-		{
-		}
-
-		/// <param name="DefaultMessage">The message shown until another is set.</param>
-		public ContentDisplayOptions(string DefaultMessage)
+		public ContentDisplayOptions()
 		{
 			ContentType = new ContentTypeOption(ContentTypeEnum.Message);
-			Message = new StringOption(DefaultMessage);
+			Message = new StringOption();
 			Picture = new PictureOption();
 		}
 	}

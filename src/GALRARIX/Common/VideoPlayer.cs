@@ -172,12 +172,6 @@ namespace GALRARIX.Common
 				set { m_oPlayer.SetMediaPlayer(value); }
 			}
 
-			/// <summary>The player's options, whose queues PlayQueue(Index) counts.</summary>
-			public VideoPlayerOptions Options
-			{
-				get { return m_oPlayer.Options; }
-			}
-
 			public bool IsPlaying
 			{
 				get { return m_oPlayer.IsPlaying; }
@@ -195,19 +189,12 @@ namespace GALRARIX.Common
 				return m_oPlayer.TriggerQueue(TheQueue);
 			}
 
-			/// <summary>Plays the queue at Index of the options' queues; false when there is none.</summary>
+			/// <summary>Plays the queue at Index of the player's options' queues; false when there is none.</summary>
 			public bool PlayQueue(int Index)
 			{
+				VideoPlayerOptions Options = m_oPlayer.Options;
 				if (Options == null || Index < 0 || Index >= Options.Queues.Count) return false;
 				return PlayQueue(Options.Queues[Index]);
-			}
-
-			/// <summary>Plays the first queue named Name; false when there is none.</summary>
-			public bool PlayQueue(string Name)
-			{
-				if (Options == null) return false;
-				VideoPlayerOptionVideoQueue TheQueue = Options.Queues.Find(q => q.Name.Value == Name);
-				return TheQueue != null && PlayQueue(TheQueue);
 			}
 
 			public void StopPlayback()

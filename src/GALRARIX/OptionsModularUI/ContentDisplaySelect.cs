@@ -1,5 +1,4 @@
 using System;
-using System.Collections.Generic;
 using System.Drawing;
 using System.Windows.Forms;
 using GALRARIX.Common;
@@ -21,7 +20,7 @@ namespace GALRARIX.OptionsModularUI
 		private TextSelect m_oMessage = new TextSelect();
 		private PictureSelect m_oPicture = new PictureSelect();
 		private ContentDisplayOptions m_oOptions;
-		private List<IDisposable> m_oBindings = new List<IDisposable>();
+		private DisposableList m_oBindings = new DisposableList();
 
 		public ContentDisplaySelect()
 		{
@@ -35,8 +34,7 @@ namespace GALRARIX.OptionsModularUI
 			get { return m_oOptions; }
 			set
 			{
-				foreach (IDisposable TheBinding in m_oBindings) TheBinding.Dispose();
-				m_oBindings.Clear();
+				m_oBindings.Dispose();
 				m_oOptions = value;
 				if (m_oOptions == null) return;
 				m_oBindings.Add(new OptionBinding<string>(m_oOptions.Message, () => m_oMessage.Text, v => m_oMessage.Text = v,

@@ -1,6 +1,7 @@
 using System;
 using System.Drawing;
 using System.Windows.Forms;
+using GALRARIX.Common;
 using GALRARIX.DataOutput;
 
 namespace GALRARIX.OptionsModularUI
@@ -17,7 +18,7 @@ namespace GALRARIX.OptionsModularUI
         private Label m_oFileLabel = new Label();
         private TextBox m_oFilePath = new TextBox();
         private DataOutputOptions m_oOptions;
-        private IDisposable[] m_oBindings;
+        private DisposableList m_oBindings = new DisposableList();
 
         public DataOutputSelect()
         {
@@ -38,12 +39,10 @@ namespace GALRARIX.OptionsModularUI
             get { return m_oOptions; }
             set
             {
-                if (m_oBindings != null)
-                    foreach (IDisposable TheBinding in m_oBindings) TheBinding.Dispose();
-                m_oBindings = null;
+                m_oBindings.Dispose();
                 m_oOptions = value;
                 if (m_oOptions == null) return;
-                m_oBindings = new IDisposable[]
+                m_oBindings.AddRange(new IDisposable[]
                 {
                     new OptionBinding<bool>(m_oOptions.DataOutputEnabled, () => m_oEnabled.Checked, v => m_oEnabled.Checked = v,
                         h => m_oEnabled.CheckedChanged += h, h => m_oEnabled.CheckedChanged -= h),
@@ -53,7 +52,7 @@ namespace GALRARIX.OptionsModularUI
                         h => m_oSportzcast.CheckedChanged += h, h => m_oSportzcast.CheckedChanged -= h),
                     new OptionBinding<string>(m_oOptions.FilePath, () => m_oFilePath.Text, v => m_oFilePath.Text = v,
                         h => m_oFilePath.TextChanged += h, h => m_oFilePath.TextChanged -= h)
-                };
+                });
             }
         }
 

@@ -12,7 +12,7 @@ namespace GALRARIX.ScoreBanner
         private string m_sProgramName = "";
         private ScoreBannerOptions m_oOptions;
         private BaseBindingList m_oBindings;
-        protected Label m_oHeading = new Label();
+        private Label m_oHeading = new Label();
 
         protected ScoreBannerSettingsControl()
         {

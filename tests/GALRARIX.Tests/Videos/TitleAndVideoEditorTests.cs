@@ -12,7 +12,7 @@ namespace GALRARIX.Tests.Videos
 		[Fact]
 		public void TitleDisplayFollowsTheChoiceMadeInItsEditor()
 		{
-			ContentDisplayOptions Options = new ContentDisplayOptions("Finals");
+			ContentDisplayOptions Options = new ContentDisplayOptions { Message = { Value = "Finals" } };
 			using (Form f = new Form())
 			{
 				ContentDisplay Display = new ContentDisplay { Options = Options };

@@ -70,7 +70,7 @@ namespace GALRARIX.Tests.Videos
 			m_oPlayer.ExternalTriggerQueue += (VideoPlayer s, VideoPlayerOptionVideoQueue q, ref bool Cancel) => { Asked.Add(q.Name.Value); Cancel = true; };
 			// The key still belongs to the videos, so it is handled.
 			Assert.True(m_oPlayer.TriggerKeyPressed(Keys.F6));
-			Assert.False(m_oPlayer.GetExternalController().PlayQueue("Intro"));
+			Assert.False(m_oPlayer.GetExternalController().PlayQueue(0));
 			Assert.Equal(new[] { "Break", "Intro" }, Asked);
 			Assert.False(m_oPlayer.IsPlaying);
 			Assert.False(m_oMedia.IsPlaying);
@@ -92,7 +92,7 @@ namespace GALRARIX.Tests.Videos
 		public void ControllerSkipsFilesAndLosingTheMediaPlayerEndsPlayback()
 		{
 			VideoPlayer.ExternalController Controller = m_oPlayer.GetExternalController();
-			Assert.True(Controller.PlayQueue("Intro"));
+			Assert.True(Controller.PlayQueue(0));
 			Controller.PlayNext();
 			Assert.Equal("b.mp4", m_oMedia.URL);
 			// Another queue replaces the one playing.
