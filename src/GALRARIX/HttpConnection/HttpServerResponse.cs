@@ -1,4 +1,3 @@
-using System;
 using System.Collections.Specialized;
 using System.Net;
 using System.Text;
@@ -12,7 +11,6 @@ namespace GALRARIX.HttpConnection
     public class HttpServerResponse
     {
         private HttpListenerResponse m_oResponse;
-        private NameValueCollection m_oHeaders = new NameValueCollection();
         private bool m_bSent;
 
         public HttpStatusCode StatusCode = HttpStatusCode.OK;
@@ -28,7 +26,7 @@ namespace GALRARIX.HttpConnection
         /// <summary>Header values by name (names are not case-sensitive).</summary>
         public NameValueCollection Headers
         {
-            get { return m_oHeaders; }
+            get { return m_oResponse.Headers; }
         }
 
         public void Send()
@@ -36,11 +34,6 @@ namespace GALRARIX.HttpConnection
             if (m_bSent) return;
             m_bSent = true;
             m_oResponse.StatusCode = (int)StatusCode;
-            foreach (string Name in m_oHeaders)
-            {
-                if (string.Equals(Name, "content-type", StringComparison.OrdinalIgnoreCase)) m_oResponse.ContentType = m_oHeaders[Name];
-                else m_oResponse.Headers[Name] = m_oHeaders[Name];
-            }
             byte[] Content = Encoding.UTF8.GetBytes(Body ?? "");
             m_oResponse.ContentLength64 = Content.Length;
             if (Content.Length > 0) m_oResponse.OutputStream.Write(Content, 0, Content.Length);

@@ -64,7 +64,7 @@ namespace GALRARIX.HttpRemote2
         public void Start(HttpRemoteServerOption Options)
         {
             string Address = Options.Address.Value.Trim();
-            string Prefix = "http://" + (string.IsNullOrEmpty(Address) ? "+" : Address) + ":" + Options.Port.Value + "/";
+            string Prefix = "http://" + (Address == "" ? "+" : Address) + ":" + Options.Port.Value + "/";
             if (Prefix == m_sPrefix) return;
             Stop();
             if (m_oInvoker == null)

@@ -23,8 +23,7 @@ namespace GALRARIX.HttpRemote2
         private TextBox m_oUrl = new TextBox();
         private Label m_oProblem = new Label();
         private HttpRemoteServerOption m_oOptions;
-        private OptionBinding<int> m_oPortBinding;
-        private OptionBinding<string> m_oAddressBinding;
+        private GenericBindingList<object> m_oBindings = new GenericBindingList<object>();
         private IPEndPoint m_oLocalEndPoint;
 
         public HttpRemoteServerSelect()
@@ -58,21 +57,11 @@ namespace GALRARIX.HttpRemote2
             get { return m_oOptions; }
             set
             {
-                if (m_oPortBinding != null)
-                {
-                    m_oPortBinding.Dispose();
-                    m_oAddressBinding.Dispose();
-                }
-                m_oPortBinding = null;
-                m_oAddressBinding = null;
+                m_oBindings.Dispose();
                 m_oOptions = value;
-                if (m_oOptions != null)
-                {
-                    m_oPortBinding = new OptionBinding<int>(m_oOptions.Port, () => (int)m_oPort.Value, v => m_oPort.Value = v,
-                        h => m_oPort.ValueChanged += h, h => m_oPort.ValueChanged -= h);
-                    m_oAddressBinding = new OptionBinding<string>(m_oOptions.Address, () => m_oAddress.Text, v => m_oAddress.Text = v,
-                        h => m_oAddress.TextChanged += h, h => m_oAddress.TextChanged -= h);
-                }
+                if (m_oOptions == null) return;
+                m_oBindings.Add(m_oOptions.Port, m_oPort, "Value");
+                m_oBindings.Add(m_oOptions.Address, m_oAddress, "Text");
             }
         }
 

@@ -22,13 +22,13 @@ namespace GALRARIX.HttpRemote2
             m_oSelect = Select;
             m_oManager = Manager;
             m_oSelect.m_oRunning.CheckedChanged += Running_CheckedChanged;
+            m_oSelect.Options = m_oManager.Options;
             LoadOptionsToSelect();
         }
 
-        /// <summary>Shows the options and the server's state again (after an import).</summary>
+        /// <summary>Shows the server's state again (after an import: the bound options show themselves).</summary>
         public void LoadOptionsToSelect()
         {
-            m_oSelect.Options = m_oManager.Options;
             ShowRunning(null);
         }
 
