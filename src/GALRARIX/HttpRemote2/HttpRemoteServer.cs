@@ -2,7 +2,7 @@ using System;
 using System.Collections.Generic;
 using System.Net;
 using System.Text.RegularExpressions;
-using System.Web.Script.Serialization;
+using Newtonsoft.Json;
 using System.Windows.Forms;
 using GALRARIX.HttpConnection;
 
@@ -165,7 +165,7 @@ namespace GALRARIX.HttpRemote2
             if (Reply != null)
             {
                 Response.Headers["content-type"] = "application/json";
-                Response.Body = new JavaScriptSerializer().Serialize(Reply);
+                Response.Body = JsonConvert.SerializeObject(Reply);
             }
             else if (Response.StatusCode == HttpStatusCode.OK)
             {
