@@ -117,34 +117,12 @@ namespace GALRARIX.NetworkScoreboard
             return (BaseScoreboardForm)Activator.CreateInstance(ScreenType, true);
         }
 
-        /// <summary>Closes the screen's form without asking.</summary>
-        internal static void CloseScreen(ReplaceProfileScreen Screen)
-        {
-            BaseScoreboardForm Form = Screen.Form;
-            if (Form == null) return;
-            Screen.Form = null;
-            Form.IsClosing = true;
-            Form.Close();
-        }
-
-        /// <summary>An interactive screen takes the current bounds and state of its open form.</summary>
-        internal static void UpdateFromForm(ReplaceProfileScreen Screen)
-        {
-            if (Screen.Form == null || Screen.FormStateMode != FormState.FormStateModeEnum.Interactive) return;
-            Screen.CurrentBounds = Screen.Form.NormalBounds;
-            Screen.IsMaximized = Screen.Form.IsNormalMaximized;
-            Screen.IsFullScreen = Screen.Form.IsFullScreen;
-        }
-
         /// <summary>Stores the profile, with the current bounds and state of the open interactive screens.</summary>
         public void SaveProfile()
         {
             ProfileOptions Stored = new ProfileOptions();
-            foreach (ReplaceProfileScreen Screen in Profile)
-            {
-                UpdateFromForm(Screen);
+            foreach (ReplaceProfileScreen Screen in CopyProfile())
                 Stored.Screens.Add(ProfileScreenOption.FromScreen(Screen));
-            }
             ProfileStorage.SaveOptions(Stored);
         }
 
@@ -154,7 +132,7 @@ namespace GALRARIX.NetworkScoreboard
             ReplaceProfileScreenList Result = new ReplaceProfileScreenList();
             foreach (ReplaceProfileScreen Screen in Profile)
             {
-                UpdateFromForm(Screen);
+                Screen.UpdateFromForm();
                 Result.Add(Screen.Clone());
             }
             return Result;
@@ -164,7 +142,7 @@ namespace GALRARIX.NetworkScoreboard
         internal void ApplyProfile(ReplaceProfileScreenList NewProfileScreens)
         {
             foreach (ReplaceProfileScreen Screen in Profile)
-                CloseScreen(Screen);
+                Screen.CloseForm();
             m_oProfile = new ReplaceProfileScreenList();
             foreach (ReplaceProfileScreen Screen in NewProfileScreens)
                 m_oProfile.Add(Screen.Clone());
@@ -195,7 +173,7 @@ namespace GALRARIX.NetworkScoreboard
             {
                 if (!Group.HasScreenType(Screen.ScreenTypeId)) continue;
                 Screen.Enabled = false;
-                CloseScreen(Screen);
+                Screen.CloseForm();
             }
             if (!Profile.Exists(Screen => Screen.Enabled))
             {

@@ -191,7 +191,7 @@ namespace GALRARIX.NetworkScoreboard
         private void RemoveScreen(ReplaceProfileScreen Screen)
         {
             if (Screen.Enabled && !CanChangeEnabled(Screen, false)) return;
-            BaseNetworkScoreboard.CloseScreen(Screen);
+            Screen.CloseForm();
             m_oScoreboard.Profile.Remove(Screen);
             ProfileChanged(null, ProfileScreenChangeTypeEnum.Remove);
         }
@@ -210,7 +210,7 @@ namespace GALRARIX.NetworkScoreboard
             if (NewEnabled)
                 m_oScoreboard.OpenScreen(Screen);
             else
-                BaseNetworkScoreboard.CloseScreen(Screen);
+                Screen.CloseForm();
             m_Changed = true;
             UpdateButtons();
             ProfileScreenChanged?.Invoke(this, new ProfileScreenChangedEventArgs(ProfileScreenChangeTypeEnum.Edit));
@@ -285,7 +285,7 @@ namespace GALRARIX.NetworkScoreboard
                         Screen.IsMaximized = false;
                         Screen.IsFullScreen = false;
                     }
-                    BaseNetworkScoreboard.UpdateFromForm(Screen);
+                    Screen.UpdateFromForm();
                 }
                 SizePositionWizardVisibleChanged?.Invoke(this, false);
                 ProfileChanged(Screen, ProfileScreenChangeTypeEnum.Edit);

@@ -28,6 +28,25 @@ namespace GALRARIX.NetworkScoreboard
             Result.Form = null;
             return Result;
         }
+
+        /// <summary>Closes the open form without asking.</summary>
+        internal void CloseForm()
+        {
+            BaseScoreboardForm Closed = Form;
+            if (Closed == null) return;
+            Form = null;
+            Closed.IsClosing = true;
+            Closed.Close();
+        }
+
+        /// <summary>An interactive screen takes the current bounds and state of its open form.</summary>
+        internal void UpdateFromForm()
+        {
+            if (Form == null || FormStateMode != FormState.FormStateModeEnum.Interactive) return;
+            CurrentBounds = Form.NormalBounds;
+            IsMaximized = Form.IsNormalMaximized;
+            IsFullScreen = Form.IsFullScreen;
+        }
     }
 
     /// <summary>The screens of a whole profile.</summary>

@@ -40,7 +40,7 @@ namespace GALRARIX.Scoreboard
         }
 
         /// <summary>A short program name, as in window captions.</summary>
-        public virtual string VersionSignatureCheckShortName
+        public string VersionSignatureCheckShortName
         {
             get { return ProgramName; }
         }
@@ -89,16 +89,13 @@ namespace GALRARIX.Scoreboard
             CloseScoreboard();
         }
 
-        /// <summary>Closes the remaining screens and ends the message loop.</summary>
+        /// <summary>Closes the remaining screens (marked closing by DoCloseScoreboardProcess) and ends the message loop.</summary>
         protected virtual void CloseScoreboard()
         {
+            // The screen whose own close started this finishes closing by itself.
             foreach (BaseScoreboardForm Screen in m_oScreens.ToArray())
-            {
-                Screen.IsClosing = true;
-                // The screen whose own close started this finishes closing by itself.
                 if (!Screen.InFormClosing && !Screen.IsDisposed)
                     Screen.Close();
-            }
             if (m_oContext != null)
                 m_oContext.ExitThread();
         }

@@ -25,7 +25,7 @@ namespace GALRARIX.Scoreboard
         private FormBorderStyle m_lBorderStyleBeforeFullScreen;
 
         /// <summary>The scoreboard this screen belongs to; its screens close with it.</summary>
-        public virtual BaseScoreboard Scoreboard
+        public BaseScoreboard Scoreboard
         {
             get { return m_oScoreboard; }
             set
