@@ -62,8 +62,8 @@ namespace GALRARIX.Common
 		/// <summary>Saves the form's state; in full screen the state it will go back to is saved as normal.</summary>
 		public void Save()
 		{
-			Rectangle Normal = m_bFullScreen ? m_oNormalBounds : GetNormalBounds();
-			bool Maximized = m_bFullScreen ? m_bMaximizedBeforeFullScreen : m_oForm.WindowState == FormWindowState.Maximized;
+			Rectangle Normal = NormalBounds;
+			bool Maximized = IsNormalMaximized;
 			using (RegistryKey Key = Registry.CurrentUser.CreateSubKey(GetKeyPath(m_sProgramName, m_sWindowName)))
 			{
 				Key.SetValue("Maximized", Maximized.ToString());
@@ -80,19 +80,45 @@ namespace GALRARIX.Common
 		{
 			WindowStateOption Saved = GetWindowStateNormalForm(m_sProgramName, m_sWindowName);
 			if (Saved == null) return false;
-			Rectangle Normal = new Rectangle(Saved.WindowLeft.Value, Saved.WindowTop.Value, Saved.WindowWidth.Value, Saved.WindowHeight.Value);
-			m_oForm.StartPosition = FormStartPosition.Manual;
+			Apply(new Rectangle(Saved.WindowLeft.Value, Saved.WindowTop.Value, Saved.WindowWidth.Value, Saved.WindowHeight.Value), Saved.Maximized.Value, Saved.FullScreen.Value);
+			return true;
+		}
+
+		/// <summary>Gives the form a state; empty bounds keep the form's own size and position.</summary>
+		public void Apply(Rectangle Normal, bool Maximized, bool FullScreen)
+		{
+			if (m_bFullScreen) FlipFullScreen();
 			m_oForm.WindowState = FormWindowState.Normal;
-			m_oForm.Bounds = Normal;
-			if (Saved.FullScreen.Value)
+			if (Normal.Width > 0 && Normal.Height > 0)
 			{
-				EnterFullScreen(Normal, Saved.Maximized.Value);
+				m_oForm.StartPosition = FormStartPosition.Manual;
+				m_oForm.Bounds = Normal;
 			}
-			else if (Saved.Maximized.Value)
+			if (FullScreen)
+			{
+				EnterFullScreen(m_oForm.Bounds, Maximized);
+			}
+			else if (Maximized)
 			{
 				m_oForm.WindowState = FormWindowState.Maximized;
 			}
-			return true;
+		}
+
+		/// <summary>The bounds the form has when neither maximized nor full screen.</summary>
+		public Rectangle NormalBounds
+		{
+			get { return m_bFullScreen ? m_oNormalBounds : m_oForm.WindowState == FormWindowState.Normal ? m_oForm.Bounds : m_oForm.RestoreBounds; }
+		}
+
+		/// <summary>Maximized, or maximized before going full screen.</summary>
+		public bool IsNormalMaximized
+		{
+			get { return m_bFullScreen ? m_bMaximizedBeforeFullScreen : m_oForm.WindowState == FormWindowState.Maximized; }
+		}
+
+		public bool IsFullScreen
+		{
+			get { return m_bFullScreen; }
 		}
 
 		/// <summary>Full screen covers the form's screen without a border; flipping back restores the state before.</summary>
@@ -110,7 +136,7 @@ namespace GALRARIX.Common
 			}
 			else
 			{
-				EnterFullScreen(GetNormalBounds(), m_oForm.WindowState == FormWindowState.Maximized);
+				EnterFullScreen(NormalBounds, m_oForm.WindowState == FormWindowState.Maximized);
 			}
 		}
 
@@ -123,11 +149,6 @@ namespace GALRARIX.Common
 			m_oForm.WindowState = FormWindowState.Normal;
 			m_oForm.FormBorderStyle = FormBorderStyle.None;
 			m_oForm.Bounds = Screen.FromControl(m_oForm).Bounds;
-		}
-
-		private Rectangle GetNormalBounds()
-		{
-			return m_oForm.WindowState == FormWindowState.Normal ? m_oForm.Bounds : m_oForm.RestoreBounds;
 		}
 	}
 }

@@ -1,5 +1,6 @@
 using System.Drawing;
 using System.Windows.Forms;
+using GALRARIX.Common;
 
 namespace GALRARIX.Scoreboard
 {
@@ -18,11 +19,13 @@ namespace GALRARIX.Scoreboard
         private bool m_IsClosing;
         private bool m_CodeResizing;
         private bool m_InFormClosing;
-        private bool m_FullScreen;
-        // While full screen: the state to go back to.
-        private Rectangle m_oNormalBounds;
-        private bool m_MaximizedBeforeFullScreen;
-        private FormBorderStyle m_lBorderStyleBeforeFullScreen;
+        // Normal bounds, maximized and full screen, kept as every window's state is.
+        private readonly WindowState m_oWindowState;
+
+        public BaseScoreboardForm()
+        {
+            m_oWindowState = new WindowState(null, null, this);
+        }
 
         /// <summary>The scoreboard this screen belongs to; its screens close with it.</summary>
         public BaseScoreboard Scoreboard
@@ -63,66 +66,34 @@ namespace GALRARIX.Scoreboard
 
         internal bool IsFullScreen
         {
-            get { return m_FullScreen; }
+            get { return m_oWindowState.IsFullScreen; }
         }
 
         /// <summary>The bounds the screen has when neither maximized nor full screen.</summary>
         internal Rectangle NormalBounds
         {
-            get { return m_FullScreen ? m_oNormalBounds : WindowState == FormWindowState.Normal ? Bounds : RestoreBounds; }
+            get { return m_oWindowState.NormalBounds; }
         }
 
         /// <summary>Maximized, or maximized before going full screen.</summary>
         internal bool IsNormalMaximized
         {
-            get { return m_FullScreen ? m_MaximizedBeforeFullScreen : WindowState == FormWindowState.Maximized; }
+            get { return m_oWindowState.IsNormalMaximized; }
         }
 
         /// <summary>Full screen covers the screen's display without a border; flipping back restores the state before.</summary>
         public void FlipFullScreen()
         {
             CodeResizing = true;
-            if (m_FullScreen)
-                ExitFullScreen();
-            else
-                EnterFullScreen(NormalBounds, WindowState == FormWindowState.Maximized);
+            m_oWindowState.FlipFullScreen();
             CodeResizing = false;
-        }
-
-        private void EnterFullScreen(Rectangle NormalBounds, bool Maximized)
-        {
-            m_oNormalBounds = NormalBounds;
-            m_MaximizedBeforeFullScreen = Maximized;
-            m_lBorderStyleBeforeFullScreen = FormBorderStyle;
-            m_FullScreen = true;
-            WindowState = FormWindowState.Normal;
-            FormBorderStyle = FormBorderStyle.None;
-            Bounds = Screen.FromRectangle(NormalBounds).Bounds;
-        }
-
-        private void ExitFullScreen()
-        {
-            m_FullScreen = false;
-            FormBorderStyle = m_lBorderStyleBeforeFullScreen;
-            Bounds = m_oNormalBounds;
-            if (m_MaximizedBeforeFullScreen) WindowState = FormWindowState.Maximized;
         }
 
         /// <summary>Gives the screen its profile state; empty bounds keep the screen's own size and position.</summary>
         internal void ApplyState(Rectangle NormalBounds, bool Maximized, bool FullScreen)
         {
             CodeResizing = true;
-            if (m_FullScreen) ExitFullScreen();
-            WindowState = FormWindowState.Normal;
-            if (NormalBounds.Width > 0 && NormalBounds.Height > 0)
-            {
-                StartPosition = FormStartPosition.Manual;
-                Bounds = NormalBounds;
-            }
-            if (FullScreen)
-                EnterFullScreen(Bounds, Maximized);
-            else if (Maximized)
-                WindowState = FormWindowState.Maximized;
+            m_oWindowState.Apply(NormalBounds, Maximized, FullScreen);
             CodeResizing = false;
         }
 
