@@ -113,13 +113,17 @@ namespace Wrestling_Scoreboard_Standard
             pssScreens.Scoreboard = m_oScoreboard;
             m_oWebRemoteSelectManager = new HttpRemoteServerSelectManager(hrssWebRemote, m_oScoreboard.WebRemoteServerManager);
             btnUpgradeOptions.Enabled = m_oScoreboard.CanUpgradeOptionsFromPreviousVersion();
-            // Names that New Match or the web remote set while the dialog is open reach the copy,
-            // so OK does not put the old ones back.
+            // Names that New Match or the web remote set, and features that the licence notice turns
+            // off, while the dialog is open reach the copy, so OK does not put the old ones back.
             ScoreboardOptions Live = m_oScoreboard.Options;
-            m_oOptionsSyncingFromMainScoreboard.Add(new OptionFollower(Live.TextTeam1Player, o.TextTeam1Player));
-            m_oOptionsSyncingFromMainScoreboard.Add(new OptionFollower(Live.TextTeam2Player, o.TextTeam2Player));
-            m_oOptionsSyncingFromMainScoreboard.Add(new OptionFollower(Live.Team1.Name, o.Team1.Name));
-            m_oOptionsSyncingFromMainScoreboard.Add(new OptionFollower(Live.Team2.Name, o.Team2.Name));
+            m_oOptionsSyncingFromMainScoreboard.Add(new OptionFollower<string>(Live.TextTeam1Player, o.TextTeam1Player));
+            m_oOptionsSyncingFromMainScoreboard.Add(new OptionFollower<string>(Live.TextTeam2Player, o.TextTeam2Player));
+            m_oOptionsSyncingFromMainScoreboard.Add(new OptionFollower<string>(Live.Team1.Name, o.Team1.Name));
+            m_oOptionsSyncingFromMainScoreboard.Add(new OptionFollower<string>(Live.Team2.Name, o.Team2.Name));
+            m_oOptionsSyncingFromMainScoreboard.Add(new OptionFollower<bool>(Live.DataOutput.DataOutputEnabled, o.DataOutput.DataOutputEnabled));
+            m_oOptionsSyncingFromMainScoreboard.Add(new OptionFollower<bool>(Live.VideosEnabled, o.VideosEnabled));
+            m_oOptionsSyncingFromMainScoreboard.Add(new OptionFollower<string>(Live.PictureTopLeftPicture, o.PictureTopLeftPicture));
+            m_oOptionsSyncingFromMainScoreboard.Add(new OptionFollower<string>(Live.PictureTopRightPicture, o.PictureTopRightPicture));
             m_Loading = false;
         }
 
@@ -197,19 +201,19 @@ namespace Wrestling_Scoreboard_Standard
         }
 
         /// <summary>Copies each new value of a scoreboard option into the dialog's copy of it.</summary>
-        private sealed class OptionFollower : IDisposable
+        private sealed class OptionFollower<T> : IDisposable
         {
-            private readonly StringOption m_oSource;
-            private readonly StringOption m_oTarget;
+            private readonly BaseOptionValue<T> m_oSource;
+            private readonly BaseOptionValue<T> m_oTarget;
 
-            public OptionFollower(StringOption Source, StringOption Target)
+            public OptionFollower(BaseOptionValue<T> Source, BaseOptionValue<T> Target)
             {
                 m_oSource = Source;
                 m_oTarget = Target;
                 m_oSource.ValueChanged += Source_ValueChanged;
             }
 
-            private void Source_ValueChanged(BaseOptionValue<string> sender, string NewValue)
+            private void Source_ValueChanged(BaseOptionValue<T> sender, T NewValue)
             {
                 m_oTarget.Value = NewValue;
             }

@@ -75,7 +75,7 @@ Friend Class ucScoreboardController
     Private Sub btnTeamScorePlus1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTeamScoreHomePlus1.Click
 
         ' Value is text, so it is parsed, stepped by one and written back as a string; a
-        ' non-numeric Value makes CDbl throw; the handler keeps the result within its range.
+        ' cleared Value is Nothing, which CDbl reads as 0; the handler keeps the result within its range.
         My.Forms.frmScoreboard.ScoreboardControl.hTeamScoreH.Value = CStr(CDbl(My.Forms.frmScoreboard.ScoreboardControl.hTeamScoreH.Value) + 1)
 
     End Sub

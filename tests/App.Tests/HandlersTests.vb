@@ -57,12 +57,17 @@ Public Class HandlersTests
         Assert.Equal("9", h.Value)
         h.Value = h.Value - 11
         Assert.Equal("1", oLED.Text)
-        h.Value = ""
-        Assert.Equal("", h.Value)
+        oLED.Press(Keys.Delete)
+        Assert.Equal("", oLED.Text)
+        h.Value = h.Value + 1
+        Assert.Equal("1", h.Value)
+        oLED.Press(Keys.Back)
+        h.Value = CStr(CDbl(h.Value) - 1)
+        Assert.Equal("1", oLED.Text)
     End Sub
 
     <Theory>
-    <InlineData(True, "")>
+    <InlineData(True, Nothing)>
     <InlineData(False, "0")>
     Public Sub ClearEmptiesOrSetsMinimum(ByVal EmptyAllowed As Boolean, ByVal Expected As String)
         Dim oLED As KeyLEDNumber = Nothing

@@ -77,6 +77,37 @@ namespace WrestlingScoreboardStandard.Tests
         }
 
         [Fact]
+        public void FeaturesTurnedOffInPurchaseInformationShowOffAndStayOffAfterOk()
+        {
+            using (TestScoreboard Scoreboard = TestScoreboard.Start())
+            using (Timer Ticker = new Timer { Interval = 50 })
+            {
+                Scoreboard.Options.DataOutput.FilePath.Value = System.IO.Path.GetTempFileName();
+                Scoreboard.Options.DataOutput.DataOutputEnabled.Value = true;
+                Scoreboard.Options.VideosEnabled.Value = true;
+                frmOptions Options = Open(Scoreboard);
+                // The user ticks Data Output and Videos in the notice, then closes it.
+                Ticker.Tick += (sender, e) =>
+                {
+                    Form Notice = Application.OpenForms.Cast<Form>().FirstOrDefault(Window => Window.Text.EndsWith("Registration") && Window.Visible);
+                    if (Notice == null) return;
+                    Ticker.Stop();
+                    CheckedListBox Features = DialogAnswerer.AllControls(Notice).OfType<CheckedListBox>().Single();
+                    for (int i = 0; i < Features.Items.Count; i++)
+                        if (!Features.Items[i].ToString().StartsWith("Control Screen")) Features.SetItemChecked(i, true);
+                    DialogAnswerer.AllControls(Notice).OfType<Button>().Single(Button => Button.Text == "Close").PerformClick();
+                };
+                Ticker.Start();
+                Options.btnRegistration.PerformClick();
+                Assert.False(Options.chkVideosEnabled.Checked);
+
+                Options.btnOk.PerformClick();
+                Assert.False(Scoreboard.Options.DataOutput.DataOutputEnabled.Value);
+                Assert.False(Scoreboard.Options.VideosEnabled.Value);
+            }
+        }
+
+        [Fact]
         public void EachResetAsksAndOnlyYesPutsItsTabBackToTheDefaults()
         {
             using (TestScoreboard Scoreboard = TestScoreboard.Start())

@@ -5,6 +5,7 @@ Namespace GALRARIX.Handlers
     ''' A number held as text and shown on one or more LEDNumbers, with keyboard entry on them: typed
     ''' digits, Up/Down, minus (if NegativeAllowed) and Delete/Backspace to clear. Entry stays within
     ''' MinValue..MaxValue (-MaxValue..MaxValue when NegativeAllowed); so does a number the program sets.
+    ''' An empty value is Nothing, which the program's arithmetic reads as 0, so it steps into the range.
     ''' </summary>
     Public Class NumberHandler
         Public Enum ValueChangedReason
@@ -55,7 +56,7 @@ Namespace GALRARIX.Handlers
         End Sub
 
         Private Sub SetValue(ByVal NewValue As String, ByVal Reason As ValueChangedReason)
-            If NewValue Is Nothing Then NewValue = ""
+            If NewValue = "" Then NewValue = Nothing
             If IsNumeric(NewValue) AndAlso CDbl(NewValue) < LowerLimit() Then NewValue = CStr(LowerLimit())
             If IsNumeric(NewValue) AndAlso CDbl(NewValue) > m_lMaxValue Then NewValue = CStr(m_lMaxValue)
             If NewValue = m_sValue Then Exit Sub

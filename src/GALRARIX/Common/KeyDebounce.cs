@@ -7,9 +7,10 @@ namespace GALRARIX.Common
 	/// <summary>
 	/// Turns the KeyDown/KeyUp stream of a form into one DebouncedKeyDown per press: a key held
 	/// down (auto-repeat) must be released before it counts again, and a press within the debounce
-	/// time of the key's last press or release is taken for switch bounce and ignored.
+	/// time of the key's last press or release is taken for switch bounce and ignored. A release
+	/// counts wherever it goes, such as to a dialog that the key's press opened.
 	/// </summary>
-	public class KeyDebounce : IDisposable
+	public class KeyDebounce : IMessageFilter, IDisposable
 	{
 		public delegate void DebouncedKeyDownEventHandler(object sender, Keys TheKey);
 
@@ -23,6 +24,18 @@ namespace GALRARIX.Common
 
 		/// <summary>With no options no press is taken for bounce.</summary>
 		public KeyDebounceOption Options { get; set; }
+
+		public KeyDebounce()
+		{
+			Application.AddMessageFilter(this);
+		}
+
+		bool IMessageFilter.PreFilterMessage(ref Message m)
+		{
+			const int WM_KEYUP = 0x101, WM_SYSKEYUP = 0x105;
+			if (m.Msg == WM_KEYUP || m.Msg == WM_SYSKEYUP) KeyUp((Keys)(int)m.WParam);
+			return false;
+		}
 
 		public void KeyDown(Keys TheKey)
 		{
@@ -54,6 +67,7 @@ namespace GALRARIX.Common
 
 		public void Dispose()
 		{
+			Application.RemoveMessageFilter(this);
 			DebouncedKeyDown = null;
 			m_oKeysDown.Clear();
 		}

@@ -46,6 +46,19 @@ namespace GALRARIX.Tests.Common
 			Assert.Equal(new[] { Keys.A, Keys.B, Keys.A, Keys.B }, m_oRaised.ToArray());
 		}
 
+		[Fact]
+		public void ReleaseThatWentToADialogCountsToo()
+		{
+			KeyDebounce d = Create(-1);
+			d.KeyDown(Keys.O);
+			// The message loop of a dialog that the press opened passes the release on to the filters.
+			Message Release = Message.Create(IntPtr.Zero, 0x101, (IntPtr)Keys.O, IntPtr.Zero);
+			Application.FilterMessage(ref Release);
+			d.KeyDown(Keys.O);
+			d.Dispose();
+			Assert.Equal(new[] { Keys.O, Keys.O }, m_oRaised.ToArray());
+		}
+
 		[Theory]
 		[InlineData(50, 99, false)]
 		[InlineData(50, 100, true)]
