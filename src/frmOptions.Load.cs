@@ -112,6 +112,7 @@ namespace Wrestling_Scoreboard_Standard
             }
             pssScreens.Scoreboard = m_oScoreboard;
             m_oWebRemoteSelectManager = new HttpRemoteServerSelectManager(hrssWebRemote, m_oScoreboard.WebRemoteServerManager);
+            m_oOptionsSyncingFromMainScoreboard.Add(m_oWebRemoteSelectManager);
             btnUpgradeOptions.Enabled = m_oScoreboard.CanUpgradeOptionsFromPreviousVersion();
             // Names that New Match or the web remote set, and features that the licence notice turns
             // off, while the dialog is open reach the copy, so OK does not put the old ones back.

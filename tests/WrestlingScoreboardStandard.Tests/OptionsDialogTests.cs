@@ -85,21 +85,23 @@ namespace WrestlingScoreboardStandard.Tests
                 Scoreboard.Options.DataOutput.FilePath.Value = System.IO.Path.GetTempFileName();
                 Scoreboard.Options.DataOutput.DataOutputEnabled.Value = true;
                 Scoreboard.Options.VideosEnabled.Value = true;
+                ServiceTests.UseWebRemote(Scoreboard, ServiceTests.FreePort(), true);
                 frmOptions Options = Open(Scoreboard);
-                // The user ticks Data Output and Videos in the notice, then closes it.
+                // The user ticks every feature in the notice, then closes it.
                 Ticker.Tick += (sender, e) =>
                 {
                     Form Notice = Application.OpenForms.Cast<Form>().FirstOrDefault(Window => Window.Text.EndsWith("Registration") && Window.Visible);
                     if (Notice == null) return;
                     Ticker.Stop();
                     CheckedListBox Features = DialogAnswerer.AllControls(Notice).OfType<CheckedListBox>().Single();
-                    for (int i = 0; i < Features.Items.Count; i++)
-                        if (!Features.Items[i].ToString().StartsWith("Control Screen")) Features.SetItemChecked(i, true);
+                    for (int i = 0; i < Features.Items.Count; i++) Features.SetItemChecked(i, true);
                     DialogAnswerer.AllControls(Notice).OfType<Button>().Single(Button => Button.Text == "Close").PerformClick();
                 };
                 Ticker.Start();
                 Options.btnRegistration.PerformClick();
                 Assert.False(Options.chkVideosEnabled.Checked);
+                Assert.False(Options.hrssWebRemote.Controls.OfType<CheckBox>().Single().Checked);
+                Assert.False(Options.pssScreens.Controls.OfType<CheckedListBox>().Single().GetItemChecked(0));
 
                 Options.btnOk.PerformClick();
                 Assert.False(Scoreboard.Options.DataOutput.DataOutputEnabled.Value);

@@ -20,7 +20,7 @@ namespace WrestlingScoreboardStandard.Tests
     /// <summary>The program's services as its start-up joins them.</summary>
     public class ServiceTests
     {
-        private static int FreePort()
+        internal static int FreePort()
         {
             TcpListener Free = new TcpListener(IPAddress.Loopback, 0);
             Free.Start();
@@ -30,7 +30,7 @@ namespace WrestlingScoreboardStandard.Tests
         }
 
         /// <summary>Runs the web remote at 127.0.0.1:Port, or stops it, as its options tab does.</summary>
-        private static void UseWebRemote(TestScoreboard Scoreboard, int Port, bool Running)
+        internal static void UseWebRemote(TestScoreboard Scoreboard, int Port, bool Running)
         {
             HttpRemoteServerOption Options = Scoreboard.InteractiveOptions.WebRemoteOptions;
             Options.Address.Value = "127.0.0.1";

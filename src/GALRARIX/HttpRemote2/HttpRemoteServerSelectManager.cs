@@ -7,7 +7,7 @@ namespace GALRARIX.HttpRemote2
     /// server runs; ticking or clearing its running box asks RunningChanging, then applies the
     /// change at once (a cancel puts the box back).
     /// </summary>
-    public class HttpRemoteServerSelectManager
+    public class HttpRemoteServerSelectManager : IDisposable
     {
         public delegate void RunningChangingEventHandler(HttpRemoteServerSelectManager sender, bool NewRunning, ref bool Cancel);
 
@@ -22,6 +22,7 @@ namespace GALRARIX.HttpRemote2
             m_oSelect = Select;
             m_oManager = Manager;
             m_oSelect.m_oRunning.CheckedChanged += Running_CheckedChanged;
+            m_oManager.SaveOptions += Manager_SaveOptions;
             m_oSelect.Options = m_oManager.Options;
             LoadOptionsToSelect();
         }
@@ -37,6 +38,17 @@ namespace GALRARIX.HttpRemote2
             m_bLoading = true;
             m_oSelect.ShowRunning(m_oManager.Server.IsRunning, Problem);
             m_bLoading = false;
+        }
+
+        /// <summary>The server's state shows again whenever its options are applied, also by a licence notice.</summary>
+        private void Manager_SaveOptions(HttpRemoteServerManager sender)
+        {
+            ShowRunning(null);
+        }
+
+        public void Dispose()
+        {
+            m_oManager.SaveOptions -= Manager_SaveOptions;
         }
 
         private void Running_CheckedChanged(object sender, EventArgs e)

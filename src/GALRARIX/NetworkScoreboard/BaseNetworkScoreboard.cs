@@ -14,6 +14,11 @@ namespace GALRARIX.NetworkScoreboard
     /// </summary>
     public abstract partial class BaseNetworkScoreboard : BaseScoreboard
     {
+        public delegate void ProfileSavedEventHandler(BaseNetworkScoreboard sender);
+
+        /// <summary>Raised after the profile is stored, also when a licence notice turns screens off.</summary>
+        public event ProfileSavedEventHandler ProfileSaved;
+
         private readonly ProfileScreenTypeGroupList m_oProfileScreenTypeGroups;
         private ReplaceProfileScreenList m_oProfile;
         private bool m_ProfileOpen;
@@ -124,6 +129,7 @@ namespace GALRARIX.NetworkScoreboard
             foreach (ReplaceProfileScreen Screen in CopyProfile())
                 Stored.Screens.Add(ProfileScreenOption.FromScreen(Screen));
             ProfileStorage.SaveOptions(Stored);
+            ProfileSaved?.Invoke(this);
         }
 
         /// <summary>A copy of the profile with its current state, as a restore point.</summary>

@@ -85,10 +85,12 @@ namespace GALRARIX.NetworkScoreboard
             get { return m_oScoreboard; }
             set
             {
+                if (m_oScoreboard != null) m_oScoreboard.ProfileSaved -= Scoreboard_ProfileSaved;
                 m_oScoreboard = value;
                 m_oAddMenu.Items.Clear();
                 if (value != null)
                 {
+                    value.ProfileSaved += Scoreboard_ProfileSaved;
                     foreach (ProfileScreenTypeGroup Group in value.ProfileScreenTypeGroups)
                         foreach (ProfileScreenType TheType in Group.Types)
                             m_oAddMenu.Items.Add(new ToolStripMenuItem(Group.Name + ": " + TheType.Name, null, (sender, e) => AddScreen(TheType)) { ToolTipText = Group.Description });
@@ -112,6 +114,12 @@ namespace GALRARIX.NetworkScoreboard
             if (m_oScoreboard == null || !m_Changed) return;
             m_oScoreboard.ApplyProfile(m_oRestoreState);
             m_Changed = false;
+            RefreshList(null);
+        }
+
+        /// <summary>A change the scoreboard made itself, such as a licence notice turning screens off, shows at once.</summary>
+        private void Scoreboard_ProfileSaved(BaseNetworkScoreboard sender)
+        {
             RefreshList(null);
         }
 
@@ -140,6 +148,8 @@ namespace GALRARIX.NetworkScoreboard
                     m_oList.Items.Add(GetScreenText(Screen), Screen.Enabled);
                 m_oList.SelectedIndex = Selected == null ? -1 : m_oScoreboard.Profile.IndexOf(Selected);
             }
+            // Mono draws ticked items added after a Clear as unticked until the list is painted again.
+            m_oList.Invalidate();
             m_Loading = false;
             UpdateButtons();
         }
@@ -299,6 +309,7 @@ namespace GALRARIX.NetworkScoreboard
         protected override void Dispose(bool disposing)
         {
             if (disposing && m_oWizard != null) m_oWizard.Close();
+            if (disposing && m_oScoreboard != null) m_oScoreboard.ProfileSaved -= Scoreboard_ProfileSaved;
             base.Dispose(disposing);
         }
     }
