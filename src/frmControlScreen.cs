@@ -380,6 +380,7 @@ namespace Wrestling_Scoreboard_Standard
 			btnRightTeamScorePlus1.Visible = oOptions.UseTeamScores.Value;
 
 			oOptions = null;
+			m_oAutoSizeLabels.RefreshFont();
 
 			// Hiding the team score controls can leave a hidden control focused, so focus is moved
 			// on before uncovering.

@@ -70,10 +70,12 @@ Partial Class ucScoreboard
     End Sub
 
     ''' <summary>
-    ''' A reset is refused during a timeout or the time-of-day display. Counting down reloads the
-    ''' current period's length, and counting up returns to zero.
+    ''' The count-up limit always takes the current period's length, so it follows every period
+    ''' change. A reset is refused during a timeout or the time-of-day display. Counting down reloads
+    ''' the current period's length, and counting up returns to zero.
     ''' </summary>
     Friend Sub PeriodClockReset()
+        hPeriodTime.CountUpToTime = GetCurrentPeriodLength()
         If Not CanResetPeriodClock() Then Exit Sub
 
         If SBOptions.ClockDirection("PeriodDirection") = TimeKeeper.CountDirectionEnum.Down Then
@@ -131,6 +133,7 @@ Partial Class ucScoreboard
         If ShowMode <> ucScoreboard.ShowModeEnum.Period Then
             ShowMode = ucScoreboard.ShowModeEnum.Period
             hPeriodTime.Enabled = True
+            UpdateControlScreenInterface()
         End If
 
         hPlayerScoreH.Value = 0

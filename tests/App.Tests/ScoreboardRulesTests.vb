@@ -67,6 +67,15 @@ Public Class ScoreboardRulesTests
         Assert.Equal(Started, m_oBoard.hPeriodTime.Running)
     End Sub
 
+    <Fact>
+    Public Sub CountingUpTheEndFollowsThePeriod()
+        SetDirection(TimeKeeper.CountDirectionEnum.Up)
+        m_oBoard.PeriodPlus1()
+        m_oBoard.hPeriodTime.Time = TimeSpan.FromSeconds(10)
+
+        Assert.True(m_oBoard.PeriodClockSetRunning(True))
+    End Sub
+
     ''' <summary>
     ''' The clock stops when a tick crosses the end of the period (0.3 s long here), and runs on
     ''' while it has not reached it.
@@ -138,6 +147,7 @@ Public Class ScoreboardRulesTests
 
         Assert.Equal(ucScoreboard.ShowModeEnum.Period, m_oBoard.ShowMode)
         Assert.True(m_oBoard.hPeriodTime.Enabled)
+        Assert.True(My.MyProject.Forms.frmController.ScoreboardController.btnPeriodClockStartStop.Enabled)
         Assert.False(m_oBoard.hTimeOutTime.Running)
         Assert.Equal("0", m_oBoard.hPlayerScoreH.Value)
         Assert.Equal("0", m_oBoard.hPlayerScoreV.Value)
