@@ -1,4 +1,4 @@
-// Stand-in for the scoreboard host's networked mode (a scoreboard commanding other machines is not rebuilt): it always runs Standalone.
+// Stand-in for the scoreboard host's networked mode (a scoreboard commanding other machines): it always runs Standalone.
 using GALRARIX.OptionsModular;
 
 namespace GALRARIX.NetworkScoreboard

@@ -1,4 +1,4 @@
-// Stand-in for the Sportzcast device (not rebuilt here): it appends each packet it receives as one line to the file the data output options name, where it can be read back.
+// Stand-in for the Sportzcast device: it appends each packet it receives as one line to the file the data output options name, where it can be read back.
 using System;
 using System.IO;
 
