@@ -31,7 +31,7 @@ namespace GALRARIX.HttpRemote2
             m_oRunning.Text = "Run the web remote";
             m_oPortLabel.Text = "Port:";
             m_oPort.Minimum = 1;
-            m_oPort.Maximum = 65535;
+            m_oPort.Maximum = IPEndPoint.MaxPort;
             m_oPort.BoxWidth = 60;
             m_oAddressLabel.Text = "Listen at address (empty: every address of this computer):";
             m_oUrlLabel.Text = "Open this address in a browser on the same network:";
