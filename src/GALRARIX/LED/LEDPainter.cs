@@ -139,7 +139,7 @@ namespace GALRARIX.LED
                     // A narrow place can only show a "1": one bar or one column of dots.
                     if (C != '1') return;
                     if (DigitType == LEDTypeEnum.Dots59) DrawDots(G, oBrush, R, "#|#|#|#|#|#|#|#|#", 1);
-                    else DrawSegments(G, oBrush, new RectangleF(R.X, R.Y, R.Width, R.Height), 6, R.Width);
+                    else DrawSegments(G, oBrush, R, 6, R.Width);
                     return;
                 }
                 if (DigitType == LEDTypeEnum.Dots59)
