@@ -4,13 +4,6 @@ Imports GALRARIX.LED
 Imports GALRARIX.Common.CommonFunctions
 Imports GALRARIX.Common
 Imports GALRARIX.Options
-Imports GALRARIX.Text
-Imports GALRARIX.Common.StringUtils
-Imports GALRARIX.SortAndSearch
-Imports GALRARIX.Common.Security
-Imports GALRARIX.Common.SystemInformation
-Imports GALRARIX.Common.Crypto
-Imports GALRARIX.MathUtils
 
 Namespace Wrestling_Scoreboard_Standard
 Partial Class ucScoreboard
