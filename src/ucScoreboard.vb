@@ -74,7 +74,7 @@ Partial Class ucScoreboard
         If SBOptions.ClockDirection("PeriodDirection") = TimeKeeper.CountDirectionEnum.Down Then
             hPeriodTime.Time = GetCurrentPeriodLength()
         Else
-            hPeriodTime.Time = New TimeSpan(0, 0, 0, 0, 0)
+            hPeriodTime.Time = TimeSpan.Zero
         End If
     End Sub
 
