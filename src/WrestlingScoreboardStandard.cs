@@ -56,16 +56,15 @@ namespace Wrestling_Scoreboard_Standard
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                HttpRemoteServer.RequestReceivedEventHandler obj = m_oWebRemoteServer_RequestReceived;
                 if (_m_oWebRemoteServer != null)
                 {
-                    _m_oWebRemoteServer.RequestReceived -= obj;
+                    _m_oWebRemoteServer.RequestReceived -= m_oWebRemoteServer_RequestReceived;
                 }
 
                 _m_oWebRemoteServer = value;
                 if (_m_oWebRemoteServer != null)
                 {
-                    _m_oWebRemoteServer.RequestReceived += obj;
+                    _m_oWebRemoteServer.RequestReceived += m_oWebRemoteServer_RequestReceived;
                 }
             }
         }
@@ -82,16 +81,15 @@ namespace Wrestling_Scoreboard_Standard
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                ContentTokenHandler.TokenContentRequestedEventHandler obj = m_oContentTokenHandler_TokenContentRequested;
                 if (_m_oContentTokenHandler != null)
                 {
-                    _m_oContentTokenHandler.TokenContentRequested -= obj;
+                    _m_oContentTokenHandler.TokenContentRequested -= m_oContentTokenHandler_TokenContentRequested;
                 }
 
                 _m_oContentTokenHandler = value;
                 if (_m_oContentTokenHandler != null)
                 {
-                    _m_oContentTokenHandler.TokenContentRequested += obj;
+                    _m_oContentTokenHandler.TokenContentRequested += m_oContentTokenHandler_TokenContentRequested;
                 }
             }
         }
@@ -108,16 +106,15 @@ namespace Wrestling_Scoreboard_Standard
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                HttpRemoteServerManager.SaveOptionsEventHandler obj = m_oWebRemoteServerManager_SaveOptions;
                 if (_m_oWebRemoteServerManager != null)
                 {
-                    _m_oWebRemoteServerManager.SaveOptions -= obj;
+                    _m_oWebRemoteServerManager.SaveOptions -= m_oWebRemoteServerManager_SaveOptions;
                 }
 
                 _m_oWebRemoteServerManager = value;
                 if (_m_oWebRemoteServerManager != null)
                 {
-                    _m_oWebRemoteServerManager.SaveOptions += obj;
+                    _m_oWebRemoteServerManager.SaveOptions += m_oWebRemoteServerManager_SaveOptions;
                 }
             }
         }
@@ -136,16 +133,15 @@ namespace Wrestling_Scoreboard_Standard
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                NetworkTimer.TickEventHandler obj = m_oSaveStateTimer_Tick;
                 if (_m_oSaveStateTimer != null)
                 {
-                    _m_oSaveStateTimer.Tick -= obj;
+                    _m_oSaveStateTimer.Tick -= m_oSaveStateTimer_Tick;
                 }
 
                 _m_oSaveStateTimer = value;
                 if (_m_oSaveStateTimer != null)
                 {
-                    _m_oSaveStateTimer.Tick += obj;
+                    _m_oSaveStateTimer.Tick += m_oSaveStateTimer_Tick;
                 }
             }
         }
@@ -164,16 +160,15 @@ namespace Wrestling_Scoreboard_Standard
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                DataOutput.SportzcastDataNeededEventHandler obj = m_oDataOutput_SportzcastDataNeeded;
                 if (_m_oDataOutput != null)
                 {
-                    _m_oDataOutput.SportzcastDataNeeded -= obj;
+                    _m_oDataOutput.SportzcastDataNeeded -= m_oDataOutput_SportzcastDataNeeded;
                 }
 
                 _m_oDataOutput = value;
                 if (_m_oDataOutput != null)
                 {
-                    _m_oDataOutput.SportzcastDataNeeded += obj;
+                    _m_oDataOutput.SportzcastDataNeeded += m_oDataOutput_SportzcastDataNeeded;
                 }
             }
         }
@@ -190,16 +185,15 @@ namespace Wrestling_Scoreboard_Standard
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                NetworkTimer.TickEventHandler obj = m_oClockTimer_Tick;
                 if (_m_oClockTimer != null)
                 {
-                    _m_oClockTimer.Tick -= obj;
+                    _m_oClockTimer.Tick -= m_oClockTimer_Tick;
                 }
 
                 _m_oClockTimer = value;
                 if (_m_oClockTimer != null)
                 {
-                    _m_oClockTimer.Tick += obj;
+                    _m_oClockTimer.Tick += m_oClockTimer_Tick;
                 }
             }
         }
@@ -216,37 +210,29 @@ namespace Wrestling_Scoreboard_Standard
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                Clock.RunningChangedEventHandler obj = m_oPeriodTime_RunningChanged;
-                Clock.ExternalToggleRunningEventHandler obj2 = m_oPeriodTime_ExternalToggleRunning;
-                Clock.ExternalSetTimeEventHandler obj3 = m_oPeriodTime_ExternalSetTime;
-                Clock.ExternalChangeTimeEventHandler obj4 = m_oPeriodTime_ExternalChangeTime;
-                Clock.ExternalClearTimeEventHandler obj5 = m_oPeriodTime_ExternalClearTime;
-
-                Clock.CountToTimeReachedEventHandler obj6 = m_oPeriodTime_CountToTimeReached;
-                Clock.CanChangeRunningChangedEventHandler obj7 = m_oPeriodTime_CanChangeRunningChanged;
                 if (_m_oPeriodTime != null)
                 {
-                    _m_oPeriodTime.RunningChanged -= obj;
-                    _m_oPeriodTime.ExternalToggleRunning -= obj2;
-                    _m_oPeriodTime.ExternalSetTime -= obj3;
-                    _m_oPeriodTime.ExternalChangeTime -= obj4;
-                    _m_oPeriodTime.ExternalClearTime -= obj5;
+                    _m_oPeriodTime.RunningChanged -= m_oPeriodTime_RunningChanged;
+                    _m_oPeriodTime.ExternalToggleRunning -= m_oPeriodTime_ExternalToggleRunning;
+                    _m_oPeriodTime.ExternalSetTime -= m_oPeriodTime_ExternalSetTime;
+                    _m_oPeriodTime.ExternalChangeTime -= m_oPeriodTime_ExternalChangeTime;
+                    _m_oPeriodTime.ExternalClearTime -= m_oPeriodTime_ExternalClearTime;
 
-                    _m_oPeriodTime.CountToTimeReached -= obj6;
-                    _m_oPeriodTime.CanChangeRunningChanged -= obj7;
+                    _m_oPeriodTime.CountToTimeReached -= m_oPeriodTime_CountToTimeReached;
+                    _m_oPeriodTime.CanChangeRunningChanged -= m_oPeriodTime_CanChangeRunningChanged;
                 }
 
                 _m_oPeriodTime = value;
                 if (_m_oPeriodTime != null)
                 {
-                    _m_oPeriodTime.RunningChanged += obj;
-                    _m_oPeriodTime.ExternalToggleRunning += obj2;
-                    _m_oPeriodTime.ExternalSetTime += obj3;
-                    _m_oPeriodTime.ExternalChangeTime += obj4;
-                    _m_oPeriodTime.ExternalClearTime += obj5;
+                    _m_oPeriodTime.RunningChanged += m_oPeriodTime_RunningChanged;
+                    _m_oPeriodTime.ExternalToggleRunning += m_oPeriodTime_ExternalToggleRunning;
+                    _m_oPeriodTime.ExternalSetTime += m_oPeriodTime_ExternalSetTime;
+                    _m_oPeriodTime.ExternalChangeTime += m_oPeriodTime_ExternalChangeTime;
+                    _m_oPeriodTime.ExternalClearTime += m_oPeriodTime_ExternalClearTime;
 
-                    _m_oPeriodTime.CountToTimeReached += obj6;
-                    _m_oPeriodTime.CanChangeRunningChanged += obj7;
+                    _m_oPeriodTime.CountToTimeReached += m_oPeriodTime_CountToTimeReached;
+                    _m_oPeriodTime.CanChangeRunningChanged += m_oPeriodTime_CanChangeRunningChanged;
                 }
             }
         }
@@ -266,16 +252,15 @@ namespace Wrestling_Scoreboard_Standard
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                Clock.CountToTimeReachedEventHandler obj = m_oTimeoutTime_CountToTimeReached;
                 if (_m_oTimeoutTime != null)
                 {
-                    _m_oTimeoutTime.CountToTimeReached -= obj;
+                    _m_oTimeoutTime.CountToTimeReached -= m_oTimeoutTime_CountToTimeReached;
                 }
 
                 _m_oTimeoutTime = value;
                 if (_m_oTimeoutTime != null)
                 {
-                    _m_oTimeoutTime.CountToTimeReached += obj;
+                    _m_oTimeoutTime.CountToTimeReached += m_oTimeoutTime_CountToTimeReached;
                 }
             }
         }
@@ -311,16 +296,15 @@ namespace Wrestling_Scoreboard_Standard
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                ISourceGeneric<MainClockSourceEnum>.DataChangedEventHandler obj = m_oMainClockSource_DataChanged;
                 if (_m_oMainClockSource != null)
                 {
-                    _m_oMainClockSource.DataChanged -= obj;
+                    _m_oMainClockSource.DataChanged -= m_oMainClockSource_DataChanged;
                 }
 
                 _m_oMainClockSource = value;
                 if (_m_oMainClockSource != null)
                 {
-                    _m_oMainClockSource.DataChanged += obj;
+                    _m_oMainClockSource.DataChanged += m_oMainClockSource_DataChanged;
                 }
             }
         }
@@ -341,16 +325,15 @@ namespace Wrestling_Scoreboard_Standard
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                DependentSingleValueGeneric<bool>.UpdateNeededEventHandler obj = m_oCanStartStopMainClock_UpdateNeeded;
                 if (_m_oCanStartStopMainClock != null)
                 {
-                    _m_oCanStartStopMainClock.UpdateNeeded -= obj;
+                    _m_oCanStartStopMainClock.UpdateNeeded -= m_oCanStartStopMainClock_UpdateNeeded;
                 }
 
                 _m_oCanStartStopMainClock = value;
                 if (_m_oCanStartStopMainClock != null)
                 {
-                    _m_oCanStartStopMainClock.UpdateNeeded += obj;
+                    _m_oCanStartStopMainClock.UpdateNeeded += m_oCanStartStopMainClock_UpdateNeeded;
                 }
             }
         }
@@ -367,16 +350,15 @@ namespace Wrestling_Scoreboard_Standard
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                DependentSingleValueGeneric<bool>.UpdateNeededEventHandler obj = m_oCanStartMainClock_UpdateNeeded;
                 if (_m_oCanStartMainClock != null)
                 {
-                    _m_oCanStartMainClock.UpdateNeeded -= obj;
+                    _m_oCanStartMainClock.UpdateNeeded -= m_oCanStartMainClock_UpdateNeeded;
                 }
 
                 _m_oCanStartMainClock = value;
                 if (_m_oCanStartMainClock != null)
                 {
-                    _m_oCanStartMainClock.UpdateNeeded += obj;
+                    _m_oCanStartMainClock.UpdateNeeded += m_oCanStartMainClock_UpdateNeeded;
                 }
             }
         }
@@ -393,16 +375,15 @@ namespace Wrestling_Scoreboard_Standard
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                DependentSingleValueGeneric<bool>.UpdateNeededEventHandler obj = m_oCanStopMainClock_UpdateNeeded;
                 if (_m_oCanStopMainClock != null)
                 {
-                    _m_oCanStopMainClock.UpdateNeeded -= obj;
+                    _m_oCanStopMainClock.UpdateNeeded -= m_oCanStopMainClock_UpdateNeeded;
                 }
 
                 _m_oCanStopMainClock = value;
                 if (_m_oCanStopMainClock != null)
                 {
-                    _m_oCanStopMainClock.UpdateNeeded += obj;
+                    _m_oCanStopMainClock.UpdateNeeded += m_oCanStopMainClock_UpdateNeeded;
                 }
             }
         }
@@ -419,16 +400,15 @@ namespace Wrestling_Scoreboard_Standard
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                DependentSingleValueGeneric<bool>.UpdateNeededEventHandler obj = m_oCanSetMainClock_UpdateNeeded;
                 if (_m_oCanSetMainClock != null)
                 {
-                    _m_oCanSetMainClock.UpdateNeeded -= obj;
+                    _m_oCanSetMainClock.UpdateNeeded -= m_oCanSetMainClock_UpdateNeeded;
                 }
 
                 _m_oCanSetMainClock = value;
                 if (_m_oCanSetMainClock != null)
                 {
-                    _m_oCanSetMainClock.UpdateNeeded += obj;
+                    _m_oCanSetMainClock.UpdateNeeded += m_oCanSetMainClock_UpdateNeeded;
                 }
             }
         }
@@ -445,16 +425,15 @@ namespace Wrestling_Scoreboard_Standard
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                DependentSingleValueGeneric<bool>.UpdateNeededEventHandler obj = m_oCanResetMainClock_UpdateNeeded;
                 if (_m_oCanResetMainClock != null)
                 {
-                    _m_oCanResetMainClock.UpdateNeeded -= obj;
+                    _m_oCanResetMainClock.UpdateNeeded -= m_oCanResetMainClock_UpdateNeeded;
                 }
 
                 _m_oCanResetMainClock = value;
                 if (_m_oCanResetMainClock != null)
                 {
-                    _m_oCanResetMainClock.UpdateNeeded += obj;
+                    _m_oCanResetMainClock.UpdateNeeded += m_oCanResetMainClock_UpdateNeeded;
                 }
             }
         }
@@ -471,16 +450,15 @@ namespace Wrestling_Scoreboard_Standard
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                DependentSingleValueGeneric<bool>.UpdateNeededEventHandler obj = m_oCanToggleTimeOfDay_UpdateNeeded;
                 if (_m_oCanToggleTimeOfDay != null)
                 {
-                    _m_oCanToggleTimeOfDay.UpdateNeeded -= obj;
+                    _m_oCanToggleTimeOfDay.UpdateNeeded -= m_oCanToggleTimeOfDay_UpdateNeeded;
                 }
 
                 _m_oCanToggleTimeOfDay = value;
                 if (_m_oCanToggleTimeOfDay != null)
                 {
-                    _m_oCanToggleTimeOfDay.UpdateNeeded += obj;
+                    _m_oCanToggleTimeOfDay.UpdateNeeded += m_oCanToggleTimeOfDay_UpdateNeeded;
                 }
             }
         }
@@ -603,16 +581,15 @@ namespace Wrestling_Scoreboard_Standard
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                INumberSource.ValueChangedEventHandler obj = m_oPeriod_ValueChanged;
                 if (_m_oPeriod != null)
                 {
-                    _m_oPeriod.ValueChanged -= obj;
+                    _m_oPeriod.ValueChanged -= m_oPeriod_ValueChanged;
                 }
 
                 _m_oPeriod = value;
                 if (_m_oPeriod != null)
                 {
-                    _m_oPeriod.ValueChanged += obj;
+                    _m_oPeriod.ValueChanged += m_oPeriod_ValueChanged;
                 }
             }
         }
@@ -629,16 +606,15 @@ namespace Wrestling_Scoreboard_Standard
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                PeriodControllerBackend.AfterUpdateEventHandler obj = m_oPeriodControllerWebRemote_AfterUpdate;
                 if (_m_oPeriodControllerWebRemote != null)
                 {
-                    _m_oPeriodControllerWebRemote.AfterUpdate -= obj;
+                    _m_oPeriodControllerWebRemote.AfterUpdate -= m_oPeriodControllerWebRemote_AfterUpdate;
                 }
 
                 _m_oPeriodControllerWebRemote = value;
                 if (_m_oPeriodControllerWebRemote != null)
                 {
-                    _m_oPeriodControllerWebRemote.AfterUpdate += obj;
+                    _m_oPeriodControllerWebRemote.AfterUpdate += m_oPeriodControllerWebRemote_AfterUpdate;
                 }
             }
         }
@@ -661,22 +637,19 @@ namespace Wrestling_Scoreboard_Standard
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                VideoPlayer.PlaybackStartedEventHandler obj = m_oVideoPlayer_PlaybackStarted;
-                VideoPlayer.PlaybackEndedEventHandler obj2 = m_oVideoPlayer_PlaybackEnded;
-                VideoPlayer.ExternalTriggerQueueEventHandler obj3 = m_oVideoPlayer_ExternalTriggerQueue;
                 if (_m_oVideoPlayer != null)
                 {
-                    _m_oVideoPlayer.PlaybackStarted -= obj;
-                    _m_oVideoPlayer.PlaybackEnded -= obj2;
-                    _m_oVideoPlayer.ExternalTriggerQueue -= obj3;
+                    _m_oVideoPlayer.PlaybackStarted -= m_oVideoPlayer_PlaybackStarted;
+                    _m_oVideoPlayer.PlaybackEnded -= m_oVideoPlayer_PlaybackEnded;
+                    _m_oVideoPlayer.ExternalTriggerQueue -= m_oVideoPlayer_ExternalTriggerQueue;
                 }
 
                 _m_oVideoPlayer = value;
                 if (_m_oVideoPlayer != null)
                 {
-                    _m_oVideoPlayer.PlaybackStarted += obj;
-                    _m_oVideoPlayer.PlaybackEnded += obj2;
-                    _m_oVideoPlayer.ExternalTriggerQueue += obj3;
+                    _m_oVideoPlayer.PlaybackStarted += m_oVideoPlayer_PlaybackStarted;
+                    _m_oVideoPlayer.PlaybackEnded += m_oVideoPlayer_PlaybackEnded;
+                    _m_oVideoPlayer.ExternalTriggerQueue += m_oVideoPlayer_ExternalTriggerQueue;
                 }
             }
         }
@@ -696,16 +669,15 @@ namespace Wrestling_Scoreboard_Standard
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                DependentSingleValueGeneric<bool>.UpdateNeededEventHandler obj = m_oCanShowScoreboard_UpdateNeeded;
                 if (_m_oCanShowScoreboard != null)
                 {
-                    _m_oCanShowScoreboard.UpdateNeeded -= obj;
+                    _m_oCanShowScoreboard.UpdateNeeded -= m_oCanShowScoreboard_UpdateNeeded;
                 }
 
                 _m_oCanShowScoreboard = value;
                 if (_m_oCanShowScoreboard != null)
                 {
-                    _m_oCanShowScoreboard.UpdateNeeded += obj;
+                    _m_oCanShowScoreboard.UpdateNeeded += m_oCanShowScoreboard_UpdateNeeded;
                 }
             }
         }
