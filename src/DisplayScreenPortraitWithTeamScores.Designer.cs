@@ -579,19 +579,17 @@ namespace Wrestling_Scoreboard_Standard
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                EventHandler handlerLeave = new EventHandler(HighlightElement_Leave);
-                EventHandler handlerEnter = new EventHandler(HighlightElement_Enter);
                 if (this._lednRightTeamScore != null)
                 {
-                    this._lednRightTeamScore.Leave -= handlerLeave;
-                    this._lednRightTeamScore.Enter -= handlerEnter;
+                    this._lednRightTeamScore.Leave -= HighlightElement_Leave;
+                    this._lednRightTeamScore.Enter -= HighlightElement_Enter;
                 }
 
                 this._lednRightTeamScore = value;
                 if (this._lednRightTeamScore != null)
                 {
-                    this._lednRightTeamScore.Leave += handlerLeave;
-                    this._lednRightTeamScore.Enter += handlerEnter;
+                    this._lednRightTeamScore.Leave += HighlightElement_Leave;
+                    this._lednRightTeamScore.Enter += HighlightElement_Enter;
                 }
             }
         }
@@ -606,19 +604,17 @@ namespace Wrestling_Scoreboard_Standard
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                EventHandler handlerLeave = new EventHandler(HighlightElement_Leave);
-                EventHandler handlerEnter = new EventHandler(HighlightElement_Enter);
                 if (this._lednLeftTeamScore != null)
                 {
-                    this._lednLeftTeamScore.Leave -= handlerLeave;
-                    this._lednLeftTeamScore.Enter -= handlerEnter;
+                    this._lednLeftTeamScore.Leave -= HighlightElement_Leave;
+                    this._lednLeftTeamScore.Enter -= HighlightElement_Enter;
                 }
 
                 this._lednLeftTeamScore = value;
                 if (this._lednLeftTeamScore != null)
                 {
-                    this._lednLeftTeamScore.Leave += handlerLeave;
-                    this._lednLeftTeamScore.Enter += handlerEnter;
+                    this._lednLeftTeamScore.Leave += HighlightElement_Leave;
+                    this._lednLeftTeamScore.Enter += HighlightElement_Enter;
                 }
             }
         }
@@ -829,19 +825,17 @@ namespace Wrestling_Scoreboard_Standard
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                EventHandler handlerLeave = new EventHandler(HighlightElement_Leave);
-                EventHandler handlerEnter = new EventHandler(HighlightElement_Enter);
                 if (this._ledtMainClock != null)
                 {
-                    this._ledtMainClock.Leave -= handlerLeave;
-                    this._ledtMainClock.Enter -= handlerEnter;
+                    this._ledtMainClock.Leave -= HighlightElement_Leave;
+                    this._ledtMainClock.Enter -= HighlightElement_Enter;
                 }
 
                 this._ledtMainClock = value;
                 if (this._ledtMainClock != null)
                 {
-                    this._ledtMainClock.Leave += handlerLeave;
-                    this._ledtMainClock.Enter += handlerEnter;
+                    this._ledtMainClock.Leave += HighlightElement_Leave;
+                    this._ledtMainClock.Enter += HighlightElement_Enter;
                 }
             }
         }
@@ -856,19 +850,17 @@ namespace Wrestling_Scoreboard_Standard
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                EventHandler handlerLeave = new EventHandler(HighlightElement_Leave);
-                EventHandler handlerEnter = new EventHandler(HighlightElement_Enter);
                 if (this._lednMatchNumber != null)
                 {
-                    this._lednMatchNumber.Leave -= handlerLeave;
-                    this._lednMatchNumber.Enter -= handlerEnter;
+                    this._lednMatchNumber.Leave -= HighlightElement_Leave;
+                    this._lednMatchNumber.Enter -= HighlightElement_Enter;
                 }
 
                 this._lednMatchNumber = value;
                 if (this._lednMatchNumber != null)
                 {
-                    this._lednMatchNumber.Leave += handlerLeave;
-                    this._lednMatchNumber.Enter += handlerEnter;
+                    this._lednMatchNumber.Leave += HighlightElement_Leave;
+                    this._lednMatchNumber.Enter += HighlightElement_Enter;
                 }
             }
         }
@@ -911,19 +903,17 @@ namespace Wrestling_Scoreboard_Standard
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                EventHandler handlerLeave = new EventHandler(HighlightElement_Leave);
-                EventHandler handlerEnter = new EventHandler(HighlightElement_Enter);
                 if (this._lednLeftPlayerScore != null)
                 {
-                    this._lednLeftPlayerScore.Leave -= handlerLeave;
-                    this._lednLeftPlayerScore.Enter -= handlerEnter;
+                    this._lednLeftPlayerScore.Leave -= HighlightElement_Leave;
+                    this._lednLeftPlayerScore.Enter -= HighlightElement_Enter;
                 }
 
                 this._lednLeftPlayerScore = value;
                 if (this._lednLeftPlayerScore != null)
                 {
-                    this._lednLeftPlayerScore.Leave += handlerLeave;
-                    this._lednLeftPlayerScore.Enter += handlerEnter;
+                    this._lednLeftPlayerScore.Leave += HighlightElement_Leave;
+                    this._lednLeftPlayerScore.Enter += HighlightElement_Enter;
                 }
             }
         }
@@ -938,19 +928,17 @@ namespace Wrestling_Scoreboard_Standard
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                EventHandler handlerLeave = new EventHandler(HighlightElement_Leave);
-                EventHandler handlerEnter = new EventHandler(HighlightElement_Enter);
                 if (this._lednWeight != null)
                 {
-                    this._lednWeight.Leave -= handlerLeave;
-                    this._lednWeight.Enter -= handlerEnter;
+                    this._lednWeight.Leave -= HighlightElement_Leave;
+                    this._lednWeight.Enter -= HighlightElement_Enter;
                 }
 
                 this._lednWeight = value;
                 if (this._lednWeight != null)
                 {
-                    this._lednWeight.Leave += handlerLeave;
-                    this._lednWeight.Enter += handlerEnter;
+                    this._lednWeight.Leave += HighlightElement_Leave;
+                    this._lednWeight.Enter += HighlightElement_Enter;
                 }
             }
         }
@@ -993,19 +981,17 @@ namespace Wrestling_Scoreboard_Standard
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                EventHandler handlerLeave = new EventHandler(HighlightElement_Leave);
-                EventHandler handlerEnter = new EventHandler(HighlightElement_Enter);
                 if (this._lednRightPlayerScore != null)
                 {
-                    this._lednRightPlayerScore.Leave -= handlerLeave;
-                    this._lednRightPlayerScore.Enter -= handlerEnter;
+                    this._lednRightPlayerScore.Leave -= HighlightElement_Leave;
+                    this._lednRightPlayerScore.Enter -= HighlightElement_Enter;
                 }
 
                 this._lednRightPlayerScore = value;
                 if (this._lednRightPlayerScore != null)
                 {
-                    this._lednRightPlayerScore.Leave += handlerLeave;
-                    this._lednRightPlayerScore.Enter += handlerEnter;
+                    this._lednRightPlayerScore.Leave += HighlightElement_Leave;
+                    this._lednRightPlayerScore.Enter += HighlightElement_Enter;
                 }
             }
         }
@@ -1048,19 +1034,17 @@ namespace Wrestling_Scoreboard_Standard
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                EventHandler handlerLeave = new EventHandler(HighlightElement_Leave);
-                EventHandler handlerEnter = new EventHandler(HighlightElement_Enter);
                 if (this._lednPeriod != null)
                 {
-                    this._lednPeriod.Leave -= handlerLeave;
-                    this._lednPeriod.Enter -= handlerEnter;
+                    this._lednPeriod.Leave -= HighlightElement_Leave;
+                    this._lednPeriod.Enter -= HighlightElement_Enter;
                 }
 
                 this._lednPeriod = value;
                 if (this._lednPeriod != null)
                 {
-                    this._lednPeriod.Leave += handlerLeave;
-                    this._lednPeriod.Enter += handlerEnter;
+                    this._lednPeriod.Leave += HighlightElement_Leave;
+                    this._lednPeriod.Enter += HighlightElement_Enter;
                 }
             }
         }
@@ -1221,16 +1205,15 @@ namespace Wrestling_Scoreboard_Standard
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                SourceGenericWatcher<string>.DataChangedEventHandler handler = new SourceGenericWatcher<string>.DataChangedEventHandler(m_oCreatedByWatcher_DataChanged);
                 if (this._m_oCreatedByWatcher != null)
                 {
-                    this._m_oCreatedByWatcher.DataChanged -= handler;
+                    this._m_oCreatedByWatcher.DataChanged -= m_oCreatedByWatcher_DataChanged;
                 }
 
                 this._m_oCreatedByWatcher = value;
                 if (this._m_oCreatedByWatcher != null)
                 {
-                    this._m_oCreatedByWatcher.DataChanged += handler;
+                    this._m_oCreatedByWatcher.DataChanged += m_oCreatedByWatcher_DataChanged;
                 }
             }
         }

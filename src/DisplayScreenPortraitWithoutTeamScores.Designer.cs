@@ -611,18 +611,16 @@ namespace Wrestling_Scoreboard_Standard
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set
 			{
-				EventHandler __ledtMainClock_Leave = HighlightElement_Leave;
-				EventHandler __ledtMainClock_Enter = HighlightElement_Enter;
 				if (_ledtMainClock != null)
 				{
-					_ledtMainClock.Leave -= __ledtMainClock_Leave;
-					_ledtMainClock.Enter -= __ledtMainClock_Enter;
+					_ledtMainClock.Leave -= HighlightElement_Leave;
+					_ledtMainClock.Enter -= HighlightElement_Enter;
 				}
 				_ledtMainClock = value;
 				if (_ledtMainClock != null)
 				{
-					_ledtMainClock.Leave += __ledtMainClock_Leave;
-					_ledtMainClock.Enter += __ledtMainClock_Enter;
+					_ledtMainClock.Leave += HighlightElement_Leave;
+					_ledtMainClock.Enter += HighlightElement_Enter;
 				}
 			}
 		}
@@ -637,18 +635,16 @@ namespace Wrestling_Scoreboard_Standard
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set
 			{
-				EventHandler __lednMatchNumber_Leave = HighlightElement_Leave;
-				EventHandler __lednMatchNumber_Enter = HighlightElement_Enter;
 				if (_lednMatchNumber != null)
 				{
-					_lednMatchNumber.Leave -= __lednMatchNumber_Leave;
-					_lednMatchNumber.Enter -= __lednMatchNumber_Enter;
+					_lednMatchNumber.Leave -= HighlightElement_Leave;
+					_lednMatchNumber.Enter -= HighlightElement_Enter;
 				}
 				_lednMatchNumber = value;
 				if (_lednMatchNumber != null)
 				{
-					_lednMatchNumber.Leave += __lednMatchNumber_Leave;
-					_lednMatchNumber.Enter += __lednMatchNumber_Enter;
+					_lednMatchNumber.Leave += HighlightElement_Leave;
+					_lednMatchNumber.Enter += HighlightElement_Enter;
 				}
 			}
 		}
@@ -677,18 +673,16 @@ namespace Wrestling_Scoreboard_Standard
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set
 			{
-				EventHandler __lednLeftPlayerScore_Leave = HighlightElement_Leave;
-				EventHandler __lednLeftPlayerScore_Enter = HighlightElement_Enter;
 				if (_lednLeftPlayerScore != null)
 				{
-					_lednLeftPlayerScore.Leave -= __lednLeftPlayerScore_Leave;
-					_lednLeftPlayerScore.Enter -= __lednLeftPlayerScore_Enter;
+					_lednLeftPlayerScore.Leave -= HighlightElement_Leave;
+					_lednLeftPlayerScore.Enter -= HighlightElement_Enter;
 				}
 				_lednLeftPlayerScore = value;
 				if (_lednLeftPlayerScore != null)
 				{
-					_lednLeftPlayerScore.Leave += __lednLeftPlayerScore_Leave;
-					_lednLeftPlayerScore.Enter += __lednLeftPlayerScore_Enter;
+					_lednLeftPlayerScore.Leave += HighlightElement_Leave;
+					_lednLeftPlayerScore.Enter += HighlightElement_Enter;
 				}
 			}
 		}
@@ -703,18 +697,16 @@ namespace Wrestling_Scoreboard_Standard
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set
 			{
-				EventHandler __lednWeight_Leave = HighlightElement_Leave;
-				EventHandler __lednWeight_Enter = HighlightElement_Enter;
 				if (_lednWeight != null)
 				{
-					_lednWeight.Leave -= __lednWeight_Leave;
-					_lednWeight.Enter -= __lednWeight_Enter;
+					_lednWeight.Leave -= HighlightElement_Leave;
+					_lednWeight.Enter -= HighlightElement_Enter;
 				}
 				_lednWeight = value;
 				if (_lednWeight != null)
 				{
-					_lednWeight.Leave += __lednWeight_Leave;
-					_lednWeight.Enter += __lednWeight_Enter;
+					_lednWeight.Leave += HighlightElement_Leave;
+					_lednWeight.Enter += HighlightElement_Enter;
 				}
 			}
 		}
@@ -757,18 +749,16 @@ namespace Wrestling_Scoreboard_Standard
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set
 			{
-				EventHandler __lednRightPlayerScore_Leave = HighlightElement_Leave;
-				EventHandler __lednRightPlayerScore_Enter = HighlightElement_Enter;
 				if (_lednRightPlayerScore != null)
 				{
-					_lednRightPlayerScore.Leave -= __lednRightPlayerScore_Leave;
-					_lednRightPlayerScore.Enter -= __lednRightPlayerScore_Enter;
+					_lednRightPlayerScore.Leave -= HighlightElement_Leave;
+					_lednRightPlayerScore.Enter -= HighlightElement_Enter;
 				}
 				_lednRightPlayerScore = value;
 				if (_lednRightPlayerScore != null)
 				{
-					_lednRightPlayerScore.Leave += __lednRightPlayerScore_Leave;
-					_lednRightPlayerScore.Enter += __lednRightPlayerScore_Enter;
+					_lednRightPlayerScore.Leave += HighlightElement_Leave;
+					_lednRightPlayerScore.Enter += HighlightElement_Enter;
 				}
 			}
 		}
@@ -797,18 +787,16 @@ namespace Wrestling_Scoreboard_Standard
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set
 			{
-				EventHandler __lednPeriod_Leave = HighlightElement_Leave;
-				EventHandler __lednPeriod_Enter = HighlightElement_Enter;
 				if (_lednPeriod != null)
 				{
-					_lednPeriod.Leave -= __lednPeriod_Leave;
-					_lednPeriod.Enter -= __lednPeriod_Enter;
+					_lednPeriod.Leave -= HighlightElement_Leave;
+					_lednPeriod.Enter -= HighlightElement_Enter;
 				}
 				_lednPeriod = value;
 				if (_lednPeriod != null)
 				{
-					_lednPeriod.Leave += __lednPeriod_Leave;
-					_lednPeriod.Enter += __lednPeriod_Enter;
+					_lednPeriod.Leave += HighlightElement_Leave;
+					_lednPeriod.Enter += HighlightElement_Enter;
 				}
 			}
 		}

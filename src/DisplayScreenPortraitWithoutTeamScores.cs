@@ -112,15 +112,14 @@ namespace Wrestling_Scoreboard_Standard
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set
 			{
-				GALRARIX.ScoreboardComponentsGeneric.SourceGenericWatcher<string>.DataChangedEventHandler handler = m_oCreatedByWatcher_DataChanged;
 				if (_m_oCreatedByWatcher != null)
 				{
-					_m_oCreatedByWatcher.DataChanged -= handler;
+					_m_oCreatedByWatcher.DataChanged -= m_oCreatedByWatcher_DataChanged;
 				}
 				_m_oCreatedByWatcher = value;
 				if (_m_oCreatedByWatcher != null)
 				{
-					_m_oCreatedByWatcher.DataChanged += handler;
+					_m_oCreatedByWatcher.DataChanged += m_oCreatedByWatcher_DataChanged;
 				}
 			}
 		}

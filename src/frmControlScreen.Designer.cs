@@ -1054,18 +1054,16 @@ namespace Wrestling_Scoreboard_Standard
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set
 			{
-				EventHandler value1 = HighlightElement_Leave;
-				EventHandler value2 = HighlightElement_Enter;
 				if (_lednMatchNumber != null)
 				{
-					_lednMatchNumber.Leave -= value1;
-					_lednMatchNumber.Enter -= value2;
+					_lednMatchNumber.Leave -= HighlightElement_Leave;
+					_lednMatchNumber.Enter -= HighlightElement_Enter;
 				}
 				_lednMatchNumber = value;
 				if (_lednMatchNumber != null)
 				{
-					_lednMatchNumber.Leave += value1;
-					_lednMatchNumber.Enter += value2;
+					_lednMatchNumber.Leave += HighlightElement_Leave;
+					_lednMatchNumber.Enter += HighlightElement_Enter;
 				}
 			}
 		}
@@ -1079,18 +1077,16 @@ namespace Wrestling_Scoreboard_Standard
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set
 			{
-				EventHandler value1 = HighlightElement_Leave;
-				EventHandler value2 = HighlightElement_Enter;
 				if (_lednLeftTeamScore != null)
 				{
-					_lednLeftTeamScore.Leave -= value1;
-					_lednLeftTeamScore.Enter -= value2;
+					_lednLeftTeamScore.Leave -= HighlightElement_Leave;
+					_lednLeftTeamScore.Enter -= HighlightElement_Enter;
 				}
 				_lednLeftTeamScore = value;
 				if (_lednLeftTeamScore != null)
 				{
-					_lednLeftTeamScore.Leave += value1;
-					_lednLeftTeamScore.Enter += value2;
+					_lednLeftTeamScore.Leave += HighlightElement_Leave;
+					_lednLeftTeamScore.Enter += HighlightElement_Enter;
 				}
 			}
 		}
@@ -1130,15 +1126,14 @@ namespace Wrestling_Scoreboard_Standard
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set
 			{
-				EventHandler value1 = btnMatchNumberPlus1_Click;
 				if (_btnMatchNumberPlus1 != null)
 				{
-					_btnMatchNumberPlus1.Click -= value1;
+					_btnMatchNumberPlus1.Click -= btnMatchNumberPlus1_Click;
 				}
 				_btnMatchNumberPlus1 = value;
 				if (_btnMatchNumberPlus1 != null)
 				{
-					_btnMatchNumberPlus1.Click += value1;
+					_btnMatchNumberPlus1.Click += btnMatchNumberPlus1_Click;
 				}
 			}
 		}
@@ -1152,15 +1147,14 @@ namespace Wrestling_Scoreboard_Standard
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set
 			{
-				EventHandler value1 = btnMatchNumberMinus1_Click;
 				if (_btnMatchNumberMinus1 != null)
 				{
-					_btnMatchNumberMinus1.Click -= value1;
+					_btnMatchNumberMinus1.Click -= btnMatchNumberMinus1_Click;
 				}
 				_btnMatchNumberMinus1 = value;
 				if (_btnMatchNumberMinus1 != null)
 				{
-					_btnMatchNumberMinus1.Click += value1;
+					_btnMatchNumberMinus1.Click += btnMatchNumberMinus1_Click;
 				}
 			}
 		}
@@ -1174,15 +1168,14 @@ namespace Wrestling_Scoreboard_Standard
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set
 			{
-				EventHandler value1 = btnLeftTeamScoreMinus1_Click;
 				if (_btnLeftTeamScoreMinus1 != null)
 				{
-					_btnLeftTeamScoreMinus1.Click -= value1;
+					_btnLeftTeamScoreMinus1.Click -= btnLeftTeamScoreMinus1_Click;
 				}
 				_btnLeftTeamScoreMinus1 = value;
 				if (_btnLeftTeamScoreMinus1 != null)
 				{
-					_btnLeftTeamScoreMinus1.Click += value1;
+					_btnLeftTeamScoreMinus1.Click += btnLeftTeamScoreMinus1_Click;
 				}
 			}
 		}
@@ -1196,15 +1189,14 @@ namespace Wrestling_Scoreboard_Standard
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set
 			{
-				EventHandler value1 = btnLeftTeamScorePlus1_Click;
 				if (_btnLeftTeamScorePlus1 != null)
 				{
-					_btnLeftTeamScorePlus1.Click -= value1;
+					_btnLeftTeamScorePlus1.Click -= btnLeftTeamScorePlus1_Click;
 				}
 				_btnLeftTeamScorePlus1 = value;
 				if (_btnLeftTeamScorePlus1 != null)
 				{
-					_btnLeftTeamScorePlus1.Click += value1;
+					_btnLeftTeamScorePlus1.Click += btnLeftTeamScorePlus1_Click;
 				}
 			}
 		}
@@ -1218,18 +1210,16 @@ namespace Wrestling_Scoreboard_Standard
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set
 			{
-				EventHandler value1 = HighlightElement_Leave;
-				EventHandler value2 = HighlightElement_Enter;
 				if (_lednLeftPlayerScore != null)
 				{
-					_lednLeftPlayerScore.Leave -= value1;
-					_lednLeftPlayerScore.Enter -= value2;
+					_lednLeftPlayerScore.Leave -= HighlightElement_Leave;
+					_lednLeftPlayerScore.Enter -= HighlightElement_Enter;
 				}
 				_lednLeftPlayerScore = value;
 				if (_lednLeftPlayerScore != null)
 				{
-					_lednLeftPlayerScore.Leave += value1;
-					_lednLeftPlayerScore.Enter += value2;
+					_lednLeftPlayerScore.Leave += HighlightElement_Leave;
+					_lednLeftPlayerScore.Enter += HighlightElement_Enter;
 				}
 			}
 		}
@@ -1243,15 +1233,14 @@ namespace Wrestling_Scoreboard_Standard
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set
 			{
-				EventHandler value1 = btnLeftPlayerScorePlus2_Click;
 				if (_btnLeftPlayerScorePlus2 != null)
 				{
-					_btnLeftPlayerScorePlus2.Click -= value1;
+					_btnLeftPlayerScorePlus2.Click -= btnLeftPlayerScorePlus2_Click;
 				}
 				_btnLeftPlayerScorePlus2 = value;
 				if (_btnLeftPlayerScorePlus2 != null)
 				{
-					_btnLeftPlayerScorePlus2.Click += value1;
+					_btnLeftPlayerScorePlus2.Click += btnLeftPlayerScorePlus2_Click;
 				}
 			}
 		}
@@ -1265,15 +1254,14 @@ namespace Wrestling_Scoreboard_Standard
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set
 			{
-				EventHandler value1 = btnLeftPlayerScorePlus3_Click;
 				if (_btnLeftPlayerScorePlus3 != null)
 				{
-					_btnLeftPlayerScorePlus3.Click -= value1;
+					_btnLeftPlayerScorePlus3.Click -= btnLeftPlayerScorePlus3_Click;
 				}
 				_btnLeftPlayerScorePlus3 = value;
 				if (_btnLeftPlayerScorePlus3 != null)
 				{
-					_btnLeftPlayerScorePlus3.Click += value1;
+					_btnLeftPlayerScorePlus3.Click += btnLeftPlayerScorePlus3_Click;
 				}
 			}
 		}
@@ -1287,15 +1275,14 @@ namespace Wrestling_Scoreboard_Standard
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set
 			{
-				EventHandler value1 = btnLeftPlayerScorePlus1_Click;
 				if (_btnLeftPlayerScorePlus1 != null)
 				{
-					_btnLeftPlayerScorePlus1.Click -= value1;
+					_btnLeftPlayerScorePlus1.Click -= btnLeftPlayerScorePlus1_Click;
 				}
 				_btnLeftPlayerScorePlus1 = value;
 				if (_btnLeftPlayerScorePlus1 != null)
 				{
-					_btnLeftPlayerScorePlus1.Click += value1;
+					_btnLeftPlayerScorePlus1.Click += btnLeftPlayerScorePlus1_Click;
 				}
 			}
 		}
@@ -1309,15 +1296,14 @@ namespace Wrestling_Scoreboard_Standard
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set
 			{
-				EventHandler value1 = btnLeftPlayerScoreMinus1_Click;
 				if (_btnLeftPlayerScoreMinus1 != null)
 				{
-					_btnLeftPlayerScoreMinus1.Click -= value1;
+					_btnLeftPlayerScoreMinus1.Click -= btnLeftPlayerScoreMinus1_Click;
 				}
 				_btnLeftPlayerScoreMinus1 = value;
 				if (_btnLeftPlayerScoreMinus1 != null)
 				{
-					_btnLeftPlayerScoreMinus1.Click += value1;
+					_btnLeftPlayerScoreMinus1.Click += btnLeftPlayerScoreMinus1_Click;
 				}
 			}
 		}
@@ -1344,18 +1330,16 @@ namespace Wrestling_Scoreboard_Standard
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set
 			{
-				EventHandler value1 = HighlightElement_Leave;
-				EventHandler value2 = HighlightElement_Enter;
 				if (_lednWeight != null)
 				{
-					_lednWeight.Leave -= value1;
-					_lednWeight.Enter -= value2;
+					_lednWeight.Leave -= HighlightElement_Leave;
+					_lednWeight.Enter -= HighlightElement_Enter;
 				}
 				_lednWeight = value;
 				if (_lednWeight != null)
 				{
-					_lednWeight.Leave += value1;
-					_lednWeight.Enter += value2;
+					_lednWeight.Leave += HighlightElement_Leave;
+					_lednWeight.Enter += HighlightElement_Enter;
 				}
 			}
 		}
@@ -1369,18 +1353,16 @@ namespace Wrestling_Scoreboard_Standard
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set
 			{
-				EventHandler value1 = HighlightElement_Leave;
-				EventHandler value2 = HighlightElement_Enter;
 				if (_lednRightTeamScore != null)
 				{
-					_lednRightTeamScore.Leave -= value1;
-					_lednRightTeamScore.Enter -= value2;
+					_lednRightTeamScore.Leave -= HighlightElement_Leave;
+					_lednRightTeamScore.Enter -= HighlightElement_Enter;
 				}
 				_lednRightTeamScore = value;
 				if (_lednRightTeamScore != null)
 				{
-					_lednRightTeamScore.Leave += value1;
-					_lednRightTeamScore.Enter += value2;
+					_lednRightTeamScore.Leave += HighlightElement_Leave;
+					_lednRightTeamScore.Enter += HighlightElement_Enter;
 				}
 			}
 		}
@@ -1420,15 +1402,14 @@ namespace Wrestling_Scoreboard_Standard
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set
 			{
-				EventHandler value1 = btnWeightPlus1_Click;
 				if (_btnWeightPlus1 != null)
 				{
-					_btnWeightPlus1.Click -= value1;
+					_btnWeightPlus1.Click -= btnWeightPlus1_Click;
 				}
 				_btnWeightPlus1 = value;
 				if (_btnWeightPlus1 != null)
 				{
-					_btnWeightPlus1.Click += value1;
+					_btnWeightPlus1.Click += btnWeightPlus1_Click;
 				}
 			}
 		}
@@ -1442,15 +1423,14 @@ namespace Wrestling_Scoreboard_Standard
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set
 			{
-				EventHandler value1 = btnWeightMinus1_Click;
 				if (_btnWeightMinus1 != null)
 				{
-					_btnWeightMinus1.Click -= value1;
+					_btnWeightMinus1.Click -= btnWeightMinus1_Click;
 				}
 				_btnWeightMinus1 = value;
 				if (_btnWeightMinus1 != null)
 				{
-					_btnWeightMinus1.Click += value1;
+					_btnWeightMinus1.Click += btnWeightMinus1_Click;
 				}
 			}
 		}
@@ -1464,15 +1444,14 @@ namespace Wrestling_Scoreboard_Standard
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set
 			{
-				EventHandler value1 = btnRightTeamScoreMinus1_Click;
 				if (_btnRightTeamScoreMinus1 != null)
 				{
-					_btnRightTeamScoreMinus1.Click -= value1;
+					_btnRightTeamScoreMinus1.Click -= btnRightTeamScoreMinus1_Click;
 				}
 				_btnRightTeamScoreMinus1 = value;
 				if (_btnRightTeamScoreMinus1 != null)
 				{
-					_btnRightTeamScoreMinus1.Click += value1;
+					_btnRightTeamScoreMinus1.Click += btnRightTeamScoreMinus1_Click;
 				}
 			}
 		}
@@ -1486,15 +1465,14 @@ namespace Wrestling_Scoreboard_Standard
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set
 			{
-				EventHandler value1 = btnRightTeamScorePlus1_Click;
 				if (_btnRightTeamScorePlus1 != null)
 				{
-					_btnRightTeamScorePlus1.Click -= value1;
+					_btnRightTeamScorePlus1.Click -= btnRightTeamScorePlus1_Click;
 				}
 				_btnRightTeamScorePlus1 = value;
 				if (_btnRightTeamScorePlus1 != null)
 				{
-					_btnRightTeamScorePlus1.Click += value1;
+					_btnRightTeamScorePlus1.Click += btnRightTeamScorePlus1_Click;
 				}
 			}
 		}
@@ -1534,18 +1512,16 @@ namespace Wrestling_Scoreboard_Standard
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set
 			{
-				EventHandler value1 = HighlightElement_Leave;
-				EventHandler value2 = HighlightElement_Enter;
 				if (_lednRightPlayerScore != null)
 				{
-					_lednRightPlayerScore.Leave -= value1;
-					_lednRightPlayerScore.Enter -= value2;
+					_lednRightPlayerScore.Leave -= HighlightElement_Leave;
+					_lednRightPlayerScore.Enter -= HighlightElement_Enter;
 				}
 				_lednRightPlayerScore = value;
 				if (_lednRightPlayerScore != null)
 				{
-					_lednRightPlayerScore.Leave += value1;
-					_lednRightPlayerScore.Enter += value2;
+					_lednRightPlayerScore.Leave += HighlightElement_Leave;
+					_lednRightPlayerScore.Enter += HighlightElement_Enter;
 				}
 			}
 		}
@@ -1572,15 +1548,14 @@ namespace Wrestling_Scoreboard_Standard
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set
 			{
-				EventHandler value1 = btnRightPlayerScorePlus2_Click;
 				if (_btnRightPlayerScorePlus2 != null)
 				{
-					_btnRightPlayerScorePlus2.Click -= value1;
+					_btnRightPlayerScorePlus2.Click -= btnRightPlayerScorePlus2_Click;
 				}
 				_btnRightPlayerScorePlus2 = value;
 				if (_btnRightPlayerScorePlus2 != null)
 				{
-					_btnRightPlayerScorePlus2.Click += value1;
+					_btnRightPlayerScorePlus2.Click += btnRightPlayerScorePlus2_Click;
 				}
 			}
 		}
@@ -1594,18 +1569,16 @@ namespace Wrestling_Scoreboard_Standard
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set
 			{
-				EventHandler value1 = HighlightElement_Leave;
-				EventHandler value2 = HighlightElement_Enter;
 				if (_ledtMainClock != null)
 				{
-					_ledtMainClock.Leave -= value1;
-					_ledtMainClock.Enter -= value2;
+					_ledtMainClock.Leave -= HighlightElement_Leave;
+					_ledtMainClock.Enter -= HighlightElement_Enter;
 				}
 				_ledtMainClock = value;
 				if (_ledtMainClock != null)
 				{
-					_ledtMainClock.Leave += value1;
-					_ledtMainClock.Enter += value2;
+					_ledtMainClock.Leave += HighlightElement_Leave;
+					_ledtMainClock.Enter += HighlightElement_Enter;
 				}
 			}
 		}
@@ -1619,15 +1592,14 @@ namespace Wrestling_Scoreboard_Standard
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set
 			{
-				EventHandler value1 = btnRightPlayerScorePlus3_Click;
 				if (_btnRightPlayerScorePlus3 != null)
 				{
-					_btnRightPlayerScorePlus3.Click -= value1;
+					_btnRightPlayerScorePlus3.Click -= btnRightPlayerScorePlus3_Click;
 				}
 				_btnRightPlayerScorePlus3 = value;
 				if (_btnRightPlayerScorePlus3 != null)
 				{
-					_btnRightPlayerScorePlus3.Click += value1;
+					_btnRightPlayerScorePlus3.Click += btnRightPlayerScorePlus3_Click;
 				}
 			}
 		}
@@ -1641,15 +1613,14 @@ namespace Wrestling_Scoreboard_Standard
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set
 			{
-				EventHandler value1 = btnRightPlayerScorePlus1_Click;
 				if (_btnRightPlayerScorePlus1 != null)
 				{
-					_btnRightPlayerScorePlus1.Click -= value1;
+					_btnRightPlayerScorePlus1.Click -= btnRightPlayerScorePlus1_Click;
 				}
 				_btnRightPlayerScorePlus1 = value;
 				if (_btnRightPlayerScorePlus1 != null)
 				{
-					_btnRightPlayerScorePlus1.Click += value1;
+					_btnRightPlayerScorePlus1.Click += btnRightPlayerScorePlus1_Click;
 				}
 			}
 		}
@@ -1663,18 +1634,16 @@ namespace Wrestling_Scoreboard_Standard
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set
 			{
-				EventHandler value1 = HighlightElement_Leave;
-				EventHandler value2 = HighlightElement_Enter;
 				if (_lednPeriod != null)
 				{
-					_lednPeriod.Leave -= value1;
-					_lednPeriod.Enter -= value2;
+					_lednPeriod.Leave -= HighlightElement_Leave;
+					_lednPeriod.Enter -= HighlightElement_Enter;
 				}
 				_lednPeriod = value;
 				if (_lednPeriod != null)
 				{
-					_lednPeriod.Leave += value1;
-					_lednPeriod.Enter += value2;
+					_lednPeriod.Leave += HighlightElement_Leave;
+					_lednPeriod.Enter += HighlightElement_Enter;
 				}
 			}
 		}
@@ -1688,15 +1657,14 @@ namespace Wrestling_Scoreboard_Standard
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set
 			{
-				EventHandler value1 = btnRightPlayerScoreMinus1_Click;
 				if (_btnRightPlayerScoreMinus1 != null)
 				{
-					_btnRightPlayerScoreMinus1.Click -= value1;
+					_btnRightPlayerScoreMinus1.Click -= btnRightPlayerScoreMinus1_Click;
 				}
 				_btnRightPlayerScoreMinus1 = value;
 				if (_btnRightPlayerScoreMinus1 != null)
 				{
-					_btnRightPlayerScoreMinus1.Click += value1;
+					_btnRightPlayerScoreMinus1.Click += btnRightPlayerScoreMinus1_Click;
 				}
 			}
 		}
@@ -1710,15 +1678,14 @@ namespace Wrestling_Scoreboard_Standard
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set
 			{
-				EventHandler value1 = btnPeriodMinus1_Click;
 				if (_btnPeriodMinus1 != null)
 				{
-					_btnPeriodMinus1.Click -= value1;
+					_btnPeriodMinus1.Click -= btnPeriodMinus1_Click;
 				}
 				_btnPeriodMinus1 = value;
 				if (_btnPeriodMinus1 != null)
 				{
-					_btnPeriodMinus1.Click += value1;
+					_btnPeriodMinus1.Click += btnPeriodMinus1_Click;
 				}
 			}
 		}
@@ -1732,15 +1699,14 @@ namespace Wrestling_Scoreboard_Standard
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set
 			{
-				EventHandler value1 = btnPeriodPlus1_Click;
 				if (_btnPeriodPlus1 != null)
 				{
-					_btnPeriodPlus1.Click -= value1;
+					_btnPeriodPlus1.Click -= btnPeriodPlus1_Click;
 				}
 				_btnPeriodPlus1 = value;
 				if (_btnPeriodPlus1 != null)
 				{
-					_btnPeriodPlus1.Click += value1;
+					_btnPeriodPlus1.Click += btnPeriodPlus1_Click;
 				}
 			}
 		}
@@ -1754,15 +1720,14 @@ namespace Wrestling_Scoreboard_Standard
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set
 			{
-				EventHandler value1 = btnMainClockReset_Click;
 				if (_btnMainClockReset != null)
 				{
-					_btnMainClockReset.Click -= value1;
+					_btnMainClockReset.Click -= btnMainClockReset_Click;
 				}
 				_btnMainClockReset = value;
 				if (_btnMainClockReset != null)
 				{
-					_btnMainClockReset.Click += value1;
+					_btnMainClockReset.Click += btnMainClockReset_Click;
 				}
 			}
 		}
@@ -1776,18 +1741,16 @@ namespace Wrestling_Scoreboard_Standard
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set
 			{
-				MouseEventHandler value1 = btnSoundBuzzer_MouseUp;
-				MouseEventHandler value2 = btnSoundBuzzer_MouseDown;
 				if (_btnSoundBuzzer != null)
 				{
-					_btnSoundBuzzer.MouseUp -= value1;
-					_btnSoundBuzzer.MouseDown -= value2;
+					_btnSoundBuzzer.MouseUp -= btnSoundBuzzer_MouseUp;
+					_btnSoundBuzzer.MouseDown -= btnSoundBuzzer_MouseDown;
 				}
 				_btnSoundBuzzer = value;
 				if (_btnSoundBuzzer != null)
 				{
-					_btnSoundBuzzer.MouseUp += value1;
-					_btnSoundBuzzer.MouseDown += value2;
+					_btnSoundBuzzer.MouseUp += btnSoundBuzzer_MouseUp;
+					_btnSoundBuzzer.MouseDown += btnSoundBuzzer_MouseDown;
 				}
 			}
 		}
@@ -1801,15 +1764,14 @@ namespace Wrestling_Scoreboard_Standard
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set
 			{
-				EventHandler value1 = btnExit_Click;
 				if (_btnExit != null)
 				{
-					_btnExit.Click -= value1;
+					_btnExit.Click -= btnExit_Click;
 				}
 				_btnExit = value;
 				if (_btnExit != null)
 				{
-					_btnExit.Click += value1;
+					_btnExit.Click += btnExit_Click;
 				}
 			}
 		}
@@ -1823,15 +1785,14 @@ namespace Wrestling_Scoreboard_Standard
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set
 			{
-				EventHandler value1 = btnNewMatch_Click;
 				if (_btnNewMatch != null)
 				{
-					_btnNewMatch.Click -= value1;
+					_btnNewMatch.Click -= btnNewMatch_Click;
 				}
 				_btnNewMatch = value;
 				if (_btnNewMatch != null)
 				{
-					_btnNewMatch.Click += value1;
+					_btnNewMatch.Click += btnNewMatch_Click;
 				}
 			}
 		}
@@ -1897,15 +1858,14 @@ namespace Wrestling_Scoreboard_Standard
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set
 			{
-				EventHandler value1 = btnOptions_Click;
 				if (_btnOptions != null)
 				{
-					_btnOptions.Click -= value1;
+					_btnOptions.Click -= btnOptions_Click;
 				}
 				_btnOptions = value;
 				if (_btnOptions != null)
 				{
-					_btnOptions.Click += value1;
+					_btnOptions.Click += btnOptions_Click;
 				}
 			}
 		}
@@ -1919,15 +1879,14 @@ namespace Wrestling_Scoreboard_Standard
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set
 			{
-				EventHandler value1 = btnHelp_Click;
 				if (_btnHelp != null)
 				{
-					_btnHelp.Click -= value1;
+					_btnHelp.Click -= btnHelp_Click;
 				}
 				_btnHelp = value;
 				if (_btnHelp != null)
 				{
-					_btnHelp.Click += value1;
+					_btnHelp.Click += btnHelp_Click;
 				}
 			}
 		}
@@ -1941,15 +1900,14 @@ namespace Wrestling_Scoreboard_Standard
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set
 			{
-				EventHandler value1 = btnTimeout2_Click;
 				if (_btnTimeout2 != null)
 				{
-					_btnTimeout2.Click -= value1;
+					_btnTimeout2.Click -= btnTimeout2_Click;
 				}
 				_btnTimeout2 = value;
 				if (_btnTimeout2 != null)
 				{
-					_btnTimeout2.Click += value1;
+					_btnTimeout2.Click += btnTimeout2_Click;
 				}
 			}
 		}
@@ -1963,15 +1921,14 @@ namespace Wrestling_Scoreboard_Standard
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set
 			{
-				EventHandler value1 = btnTimeout1_Click;
 				if (_btnTimeout1 != null)
 				{
-					_btnTimeout1.Click -= value1;
+					_btnTimeout1.Click -= btnTimeout1_Click;
 				}
 				_btnTimeout1 = value;
 				if (_btnTimeout1 != null)
 				{
-					_btnTimeout1.Click += value1;
+					_btnTimeout1.Click += btnTimeout1_Click;
 				}
 			}
 		}
@@ -1985,15 +1942,14 @@ namespace Wrestling_Scoreboard_Standard
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set
 			{
-				EventHandler value1 = btnCorrection_Click;
 				if (_btnCorrection != null)
 				{
-					_btnCorrection.Click -= value1;
+					_btnCorrection.Click -= btnCorrection_Click;
 				}
 				_btnCorrection = value;
 				if (_btnCorrection != null)
 				{
-					_btnCorrection.Click += value1;
+					_btnCorrection.Click += btnCorrection_Click;
 				}
 			}
 		}
@@ -2007,15 +1963,14 @@ namespace Wrestling_Scoreboard_Standard
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set
 			{
-				EventHandler value1 = btnMainClockToggleTimeOfDay_Click;
 				if (_btnMainClockToggleTimeOfDay != null)
 				{
-					_btnMainClockToggleTimeOfDay.Click -= value1;
+					_btnMainClockToggleTimeOfDay.Click -= btnMainClockToggleTimeOfDay_Click;
 				}
 				_btnMainClockToggleTimeOfDay = value;
 				if (_btnMainClockToggleTimeOfDay != null)
 				{
-					_btnMainClockToggleTimeOfDay.Click += value1;
+					_btnMainClockToggleTimeOfDay.Click += btnMainClockToggleTimeOfDay_Click;
 				}
 			}
 		}
@@ -2068,15 +2023,14 @@ namespace Wrestling_Scoreboard_Standard
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set
 			{
-				GALRARIX.Common.VideoPlayerControl.ConfigureClickedEventHandler value1 = vpcVideoPlayerControl_ConfigureClicked;
 				if (_vpcVideoPlayerControl != null)
 				{
-					_vpcVideoPlayerControl.ConfigureClicked -= value1;
+					_vpcVideoPlayerControl.ConfigureClicked -= vpcVideoPlayerControl_ConfigureClicked;
 				}
 				_vpcVideoPlayerControl = value;
 				if (_vpcVideoPlayerControl != null)
 				{
-					_vpcVideoPlayerControl.ConfigureClicked += value1;
+					_vpcVideoPlayerControl.ConfigureClicked += vpcVideoPlayerControl_ConfigureClicked;
 				}
 			}
 		}
@@ -2090,15 +2044,14 @@ namespace Wrestling_Scoreboard_Standard
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set
 			{
-				EventHandler value1 = btnShowScoreboard_Click;
 				if (_btnShowScoreboard != null)
 				{
-					_btnShowScoreboard.Click -= value1;
+					_btnShowScoreboard.Click -= btnShowScoreboard_Click;
 				}
 				_btnShowScoreboard = value;
 				if (_btnShowScoreboard != null)
 				{
-					_btnShowScoreboard.Click += value1;
+					_btnShowScoreboard.Click += btnShowScoreboard_Click;
 				}
 			}
 		}
@@ -2125,15 +2078,14 @@ namespace Wrestling_Scoreboard_Standard
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set
 			{
-				EventHandler value1 = btnMainClockStart_Click;
 				if (_btnMainClockStart != null)
 				{
-					_btnMainClockStart.Click -= value1;
+					_btnMainClockStart.Click -= btnMainClockStart_Click;
 				}
 				_btnMainClockStart = value;
 				if (_btnMainClockStart != null)
 				{
-					_btnMainClockStart.Click += value1;
+					_btnMainClockStart.Click += btnMainClockStart_Click;
 				}
 			}
 		}
@@ -2147,15 +2099,14 @@ namespace Wrestling_Scoreboard_Standard
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set
 			{
-				EventHandler value1 = btnMainClockStop_Click;
 				if (_btnMainClockStop != null)
 				{
-					_btnMainClockStop.Click -= value1;
+					_btnMainClockStop.Click -= btnMainClockStop_Click;
 				}
 				_btnMainClockStop = value;
 				if (_btnMainClockStop != null)
 				{
-					_btnMainClockStop.Click += value1;
+					_btnMainClockStop.Click += btnMainClockStop_Click;
 				}
 			}
 		}
@@ -2182,15 +2133,14 @@ namespace Wrestling_Scoreboard_Standard
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set
 			{
-				GALRARIX.TimeComponents.IClockSource.RunningChangedEventHandler value1 = m_oMainClockRunningStateClock_RunningChanged;
 				if (_m_oMainClockRunningStateClock != null)
 				{
-					_m_oMainClockRunningStateClock.RunningChanged -= value1;
+					_m_oMainClockRunningStateClock.RunningChanged -= m_oMainClockRunningStateClock_RunningChanged;
 				}
 				_m_oMainClockRunningStateClock = value;
 				if (_m_oMainClockRunningStateClock != null)
 				{
-					_m_oMainClockRunningStateClock.RunningChanged += value1;
+					_m_oMainClockRunningStateClock.RunningChanged += m_oMainClockRunningStateClock_RunningChanged;
 				}
 			}
 		}
@@ -2308,15 +2258,14 @@ namespace Wrestling_Scoreboard_Standard
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set
 			{
-				GALRARIX.ScoreboardComponentsGeneric.SourceGenericWatcher<string>.DataChangedEventHandler value1 = m_oCreatedByWatcher_DataChanged;
 				if (_m_oCreatedByWatcher != null)
 				{
-					_m_oCreatedByWatcher.DataChanged -= value1;
+					_m_oCreatedByWatcher.DataChanged -= m_oCreatedByWatcher_DataChanged;
 				}
 				_m_oCreatedByWatcher = value;
 				if (_m_oCreatedByWatcher != null)
 				{
-					_m_oCreatedByWatcher.DataChanged += value1;
+					_m_oCreatedByWatcher.DataChanged += m_oCreatedByWatcher_DataChanged;
 				}
 			}
 		}
@@ -2330,15 +2279,14 @@ namespace Wrestling_Scoreboard_Standard
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set
 			{
-				GALRARIX.Common.KeyDebounce.DebouncedKeyDownEventHandler value1 = m_oKeyDebounce_DebouncedKeyDown;
 				if (_m_oKeyDebounce != null)
 				{
-					_m_oKeyDebounce.DebouncedKeyDown -= value1;
+					_m_oKeyDebounce.DebouncedKeyDown -= m_oKeyDebounce_DebouncedKeyDown;
 				}
 				_m_oKeyDebounce = value;
 				if (_m_oKeyDebounce != null)
 				{
-					_m_oKeyDebounce.DebouncedKeyDown += value1;
+					_m_oKeyDebounce.DebouncedKeyDown += m_oKeyDebounce_DebouncedKeyDown;
 				}
 			}
 		}
@@ -2352,15 +2300,14 @@ namespace Wrestling_Scoreboard_Standard
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set
 			{
-				GALRARIX.ScoreboardComponentsGeneric.SourceGenericWatcher<bool>.DataChangedEventHandler value1 = m_oCanStartMainClockWatcher_DataChanged;
 				if (_m_oCanStartMainClockWatcher != null)
 				{
-					_m_oCanStartMainClockWatcher.DataChanged -= value1;
+					_m_oCanStartMainClockWatcher.DataChanged -= m_oCanStartMainClockWatcher_DataChanged;
 				}
 				_m_oCanStartMainClockWatcher = value;
 				if (_m_oCanStartMainClockWatcher != null)
 				{
-					_m_oCanStartMainClockWatcher.DataChanged += value1;
+					_m_oCanStartMainClockWatcher.DataChanged += m_oCanStartMainClockWatcher_DataChanged;
 				}
 			}
 		}
@@ -2374,15 +2321,14 @@ namespace Wrestling_Scoreboard_Standard
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set
 			{
-				GALRARIX.ScoreboardComponentsGeneric.SourceGenericWatcher<bool>.DataChangedEventHandler value1 = m_oCanStopMainClockWatcher_DataChanged;
 				if (_m_oCanStopMainClockWatcher != null)
 				{
-					_m_oCanStopMainClockWatcher.DataChanged -= value1;
+					_m_oCanStopMainClockWatcher.DataChanged -= m_oCanStopMainClockWatcher_DataChanged;
 				}
 				_m_oCanStopMainClockWatcher = value;
 				if (_m_oCanStopMainClockWatcher != null)
 				{
-					_m_oCanStopMainClockWatcher.DataChanged += value1;
+					_m_oCanStopMainClockWatcher.DataChanged += m_oCanStopMainClockWatcher_DataChanged;
 				}
 			}
 		}
@@ -2396,15 +2342,14 @@ namespace Wrestling_Scoreboard_Standard
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set
 			{
-				GALRARIX.ScoreboardComponentsGeneric.SourceGenericWatcher<bool>.DataChangedEventHandler value1 = m_oCanResetMainClockWatcher_DataChanged;
 				if (_m_oCanResetMainClockWatcher != null)
 				{
-					_m_oCanResetMainClockWatcher.DataChanged -= value1;
+					_m_oCanResetMainClockWatcher.DataChanged -= m_oCanResetMainClockWatcher_DataChanged;
 				}
 				_m_oCanResetMainClockWatcher = value;
 				if (_m_oCanResetMainClockWatcher != null)
 				{
-					_m_oCanResetMainClockWatcher.DataChanged += value1;
+					_m_oCanResetMainClockWatcher.DataChanged += m_oCanResetMainClockWatcher_DataChanged;
 				}
 			}
 		}
@@ -2418,15 +2363,14 @@ namespace Wrestling_Scoreboard_Standard
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set
 			{
-				GALRARIX.ScoreboardComponentsGeneric.SourceGenericWatcher<WrestlingScoreboardStandard.TimeoutTypeEnum>.DataChangedEventHandler value1 = m_oTimeoutTypeWatcher_DataChanged;
 				if (_m_oTimeoutTypeWatcher != null)
 				{
-					_m_oTimeoutTypeWatcher.DataChanged -= value1;
+					_m_oTimeoutTypeWatcher.DataChanged -= m_oTimeoutTypeWatcher_DataChanged;
 				}
 				_m_oTimeoutTypeWatcher = value;
 				if (_m_oTimeoutTypeWatcher != null)
 				{
-					_m_oTimeoutTypeWatcher.DataChanged += value1;
+					_m_oTimeoutTypeWatcher.DataChanged += m_oTimeoutTypeWatcher_DataChanged;
 				}
 			}
 		}
@@ -2440,15 +2384,14 @@ namespace Wrestling_Scoreboard_Standard
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set
 			{
-				GALRARIX.ScoreboardComponentsGeneric.SourceGenericWatcher<bool>.DataChangedEventHandler value1 = m_oCanToggleTimeOfDayWatcher_DataChanged;
 				if (_m_oCanToggleTimeOfDayWatcher != null)
 				{
-					_m_oCanToggleTimeOfDayWatcher.DataChanged -= value1;
+					_m_oCanToggleTimeOfDayWatcher.DataChanged -= m_oCanToggleTimeOfDayWatcher_DataChanged;
 				}
 				_m_oCanToggleTimeOfDayWatcher = value;
 				if (_m_oCanToggleTimeOfDayWatcher != null)
 				{
-					_m_oCanToggleTimeOfDayWatcher.DataChanged += value1;
+					_m_oCanToggleTimeOfDayWatcher.DataChanged += m_oCanToggleTimeOfDayWatcher_DataChanged;
 				}
 			}
 		}
@@ -2462,15 +2405,14 @@ namespace Wrestling_Scoreboard_Standard
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set
 			{
-				GALRARIX.ScoreboardComponentsGeneric.SourceGenericWatcher<bool>.DataChangedEventHandler value1 = m_oCanShowScoreboardWatcher_DataChanged;
 				if (_m_oCanShowScoreboardWatcher != null)
 				{
-					_m_oCanShowScoreboardWatcher.DataChanged -= value1;
+					_m_oCanShowScoreboardWatcher.DataChanged -= m_oCanShowScoreboardWatcher_DataChanged;
 				}
 				_m_oCanShowScoreboardWatcher = value;
 				if (_m_oCanShowScoreboardWatcher != null)
 				{
-					_m_oCanShowScoreboardWatcher.DataChanged += value1;
+					_m_oCanShowScoreboardWatcher.DataChanged += m_oCanShowScoreboardWatcher_DataChanged;
 				}
 			}
 		}

@@ -69,15 +69,14 @@ namespace Wrestling_Scoreboard_Standard
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set
 			{
-				OptionsChangedEventHandler value1 = m_oScoreboard_OptionsChanged;
 				if (_m_oScoreboard != null)
 				{
-					_m_oScoreboard.OptionsChanged -= value1;
+					_m_oScoreboard.OptionsChanged -= m_oScoreboard_OptionsChanged;
 				}
 				_m_oScoreboard = value;
 				if (_m_oScoreboard != null)
 				{
-					_m_oScoreboard.OptionsChanged += value1;
+					_m_oScoreboard.OptionsChanged += m_oScoreboard_OptionsChanged;
 				}
 			}
 		}

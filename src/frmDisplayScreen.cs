@@ -52,12 +52,10 @@ namespace Wrestling_Scoreboard_Standard
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set
 			{
-				WrestlingScoreboardStandard.OptionsChangedEventHandler OptionsChangedEventHandler = m_oScoreboard_OptionsChanged;
-
 				//Unsubscribe
 				if (_m_oScoreboard != null)
 				{
-					_m_oScoreboard.OptionsChanged -= OptionsChangedEventHandler;
+					_m_oScoreboard.OptionsChanged -= m_oScoreboard_OptionsChanged;
 				}
 
 				_m_oScoreboard = value;
@@ -65,7 +63,7 @@ namespace Wrestling_Scoreboard_Standard
 				//Subscribe
 				if (_m_oScoreboard != null)
 				{
-					_m_oScoreboard.OptionsChanged += OptionsChangedEventHandler;
+					_m_oScoreboard.OptionsChanged += m_oScoreboard_OptionsChanged;
 				}
 			}
 		}

@@ -31,16 +31,15 @@ namespace Wrestling_Scoreboard_Standard
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                EventHandler handler = btnSet_Click;
                 if (_btnSet != null)
                 {
-                    _btnSet.Click -= handler;
+                    _btnSet.Click -= btnSet_Click;
                 }
 
                 _btnSet = value;
                 if (_btnSet != null)
                 {
-                    _btnSet.Click += handler;
+                    _btnSet.Click += btnSet_Click;
                 }
             }
         }
@@ -56,16 +55,15 @@ namespace Wrestling_Scoreboard_Standard
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                EventHandler handler = btnCancel_Click;
                 if (_btnCancel != null)
                 {
-                    _btnCancel.Click -= handler;
+                    _btnCancel.Click -= btnCancel_Click;
                 }
 
                 _btnCancel = value;
                 if (_btnCancel != null)
                 {
-                    _btnCancel.Click += handler;
+                    _btnCancel.Click += btnCancel_Click;
                 }
             }
         }
@@ -204,16 +202,15 @@ namespace Wrestling_Scoreboard_Standard
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                EventHandler handler = btnTeam2Import_Click;
                 if (_btnTeam2Import != null)
                 {
-                    _btnTeam2Import.Click -= handler;
+                    _btnTeam2Import.Click -= btnTeam2Import_Click;
                 }
 
                 _btnTeam2Import = value;
                 if (_btnTeam2Import != null)
                 {
-                    _btnTeam2Import.Click += handler;
+                    _btnTeam2Import.Click += btnTeam2Import_Click;
                 }
             }
         }
@@ -229,16 +226,15 @@ namespace Wrestling_Scoreboard_Standard
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                EventHandler handler = btnTeam2Export_Click;
                 if (_btnTeam2Export != null)
                 {
-                    _btnTeam2Export.Click -= handler;
+                    _btnTeam2Export.Click -= btnTeam2Export_Click;
                 }
 
                 _btnTeam2Export = value;
                 if (_btnTeam2Export != null)
                 {
-                    _btnTeam2Export.Click += handler;
+                    _btnTeam2Export.Click += btnTeam2Export_Click;
                 }
             }
         }
@@ -299,16 +295,15 @@ namespace Wrestling_Scoreboard_Standard
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                EventHandler handler = btnTeam1Import_Click;
                 if (_btnTeam1Import != null)
                 {
-                    _btnTeam1Import.Click -= handler;
+                    _btnTeam1Import.Click -= btnTeam1Import_Click;
                 }
 
                 _btnTeam1Import = value;
                 if (_btnTeam1Import != null)
                 {
-                    _btnTeam1Import.Click += handler;
+                    _btnTeam1Import.Click += btnTeam1Import_Click;
                 }
             }
         }
@@ -324,16 +319,15 @@ namespace Wrestling_Scoreboard_Standard
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                EventHandler handler = btnTeam1Export_Click;
                 if (_btnTeam1Export != null)
                 {
-                    _btnTeam1Export.Click -= handler;
+                    _btnTeam1Export.Click -= btnTeam1Export_Click;
                 }
 
                 _btnTeam1Export = value;
                 if (_btnTeam1Export != null)
                 {
-                    _btnTeam1Export.Click += handler;
+                    _btnTeam1Export.Click += btnTeam1Export_Click;
                 }
             }
         }
@@ -1166,16 +1160,15 @@ namespace Wrestling_Scoreboard_Standard
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                WrestlingScoreboardStandard.OptionsChangedEventHandler handler = m_oScoreboard_OptionsChanged;
                 if (_m_oScoreboard != null)
                 {
-                    _m_oScoreboard.OptionsChanged -= handler;
+                    _m_oScoreboard.OptionsChanged -= m_oScoreboard_OptionsChanged;
                 }
 
                 _m_oScoreboard = value;
                 if (_m_oScoreboard != null)
                 {
-                    _m_oScoreboard.OptionsChanged += handler;
+                    _m_oScoreboard.OptionsChanged += m_oScoreboard_OptionsChanged;
                 }
             }
         }

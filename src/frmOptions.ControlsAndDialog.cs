@@ -130,14 +130,13 @@ namespace Wrestling_Scoreboard_Standard
 				// The handler is detached from the old button before the field is replaced and
 				// attached to the new one. Swapping or clearing the control therefore never leaves
 				// Click wired twice or on a discarded button; a null value leaves it unwired.
-				EventHandler _btnKeysResetClickEventHandler = btnKeysReset_Click;
 				if (_btnKeysReset != null) {
-					_btnKeysReset.Click -= _btnKeysResetClickEventHandler;
+					_btnKeysReset.Click -= btnKeysReset_Click;
 				}
 
 				_btnKeysReset = value;
 				if (_btnKeysReset != null) {
-					_btnKeysReset.Click += _btnKeysResetClickEventHandler;
+					_btnKeysReset.Click += btnKeysReset_Click;
 				}
 			}
 		}
@@ -148,14 +147,13 @@ namespace Wrestling_Scoreboard_Standard
 
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set {
-				EventHandler _btnKeysPrintClickEventHandler = btnKeysPrint_Click;
 				if (_btnKeysPrint != null) {
-					_btnKeysPrint.Click -= _btnKeysPrintClickEventHandler;
+					_btnKeysPrint.Click -= btnKeysPrint_Click;
 				}
 
 				_btnKeysPrint = value;
 				if (_btnKeysPrint != null) {
-					_btnKeysPrint.Click += _btnKeysPrintClickEventHandler;
+					_btnKeysPrint.Click += btnKeysPrint_Click;
 				}
 			}
 		}
@@ -418,14 +416,13 @@ namespace Wrestling_Scoreboard_Standard
 
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set {
-				EventHandler _btnUpgradeOptionsClickEventHandler = btnUpgradeOptions_Click;
 				if (_btnUpgradeOptions != null) {
-					_btnUpgradeOptions.Click -= _btnUpgradeOptionsClickEventHandler;
+					_btnUpgradeOptions.Click -= btnUpgradeOptions_Click;
 				}
 
 				_btnUpgradeOptions = value;
 				if (_btnUpgradeOptions != null) {
-					_btnUpgradeOptions.Click += _btnUpgradeOptionsClickEventHandler;
+					_btnUpgradeOptions.Click += btnUpgradeOptions_Click;
 				}
 			}
 		}
@@ -436,14 +433,13 @@ namespace Wrestling_Scoreboard_Standard
 
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set {
-				EventHandler _btnApplyClickEventHandler = btnApply_Click;
 				if (_btnApply != null) {
-					_btnApply.Click -= _btnApplyClickEventHandler;
+					_btnApply.Click -= btnApply_Click;
 				}
 
 				_btnApply = value;
 				if (_btnApply != null) {
-					_btnApply.Click += _btnApplyClickEventHandler;
+					_btnApply.Click += btnApply_Click;
 				}
 			}
 		}
@@ -646,13 +642,12 @@ namespace Wrestling_Scoreboard_Standard
 			set {
 				// RunningChanging is moved from the old manager to the new one, so only the
 				// current manager raises it into this form. Setting null unsubscribes.
-				GALRARIX.HttpRemote2.HttpRemoteServerSelectManager.RunningChangingEventHandler _RunningChangingEventHandler = m_oWebRemoteSelectManager_RunningChanging;
 				if (_m_oWebRemoteSelectManager != null) {
-					_m_oWebRemoteSelectManager.RunningChanging -= _RunningChangingEventHandler;
+					_m_oWebRemoteSelectManager.RunningChanging -= m_oWebRemoteSelectManager_RunningChanging;
 				}
 				_m_oWebRemoteSelectManager = value;
 				if (_m_oWebRemoteSelectManager != null) {
-					_m_oWebRemoteSelectManager.RunningChanging += _RunningChangingEventHandler;
+					_m_oWebRemoteSelectManager.RunningChanging += m_oWebRemoteSelectManager_RunningChanging;
 				}
 			}
 		}
@@ -664,13 +659,12 @@ namespace Wrestling_Scoreboard_Standard
 			set {
 				// ValueChanged follows the current option object. A replaced option no longer
 				// calls back into this form, and null leaves nothing subscribed.
-				GALRARIX.OptionsModular.BaseOptionValue<bool>.ValueChangedEventHandler _ValueChangedEventHandler = m_oSelectedElementDisplayScreenEnabled_ValueChanged;
 				if (_m_oSelectedElementDisplayScreenEnabled != null) {
-					_m_oSelectedElementDisplayScreenEnabled.ValueChanged -= _ValueChangedEventHandler;
+					_m_oSelectedElementDisplayScreenEnabled.ValueChanged -= m_oSelectedElementDisplayScreenEnabled_ValueChanged;
 				}
 				_m_oSelectedElementDisplayScreenEnabled = value;
 				if (_m_oSelectedElementDisplayScreenEnabled != null) {
-					_m_oSelectedElementDisplayScreenEnabled.ValueChanged += _ValueChangedEventHandler;
+					_m_oSelectedElementDisplayScreenEnabled.ValueChanged += m_oSelectedElementDisplayScreenEnabled_ValueChanged;
 				}
 			}
 		}
@@ -680,13 +674,12 @@ namespace Wrestling_Scoreboard_Standard
 			}
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set {
-				GALRARIX.OptionsModular.BaseOptionValue<bool>.ValueChangedEventHandler _ValueChangedEventHandler = m_oDataOutputEnabled_ValueChanged;
 				if (_m_oDataOutputEnabled != null) {
-					_m_oDataOutputEnabled.ValueChanged -= _ValueChangedEventHandler;
+					_m_oDataOutputEnabled.ValueChanged -= m_oDataOutputEnabled_ValueChanged;
 				}
 				_m_oDataOutputEnabled = value;
 				if (_m_oDataOutputEnabled != null) {
-					_m_oDataOutputEnabled.ValueChanged += _ValueChangedEventHandler;
+					_m_oDataOutputEnabled.ValueChanged += m_oDataOutputEnabled_ValueChanged;
 				}
 			}
 		}
@@ -696,13 +689,12 @@ namespace Wrestling_Scoreboard_Standard
 			}
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set {
-				GALRARIX.OptionsModular.BaseOptionValue<bool>.ValueChangedEventHandler _ValueChangedEventHandler = m_oVideosEnabled_ValueChanged;
 				if (_m_oVideosEnabled != null) {
-					_m_oVideosEnabled.ValueChanged -= _ValueChangedEventHandler;
+					_m_oVideosEnabled.ValueChanged -= m_oVideosEnabled_ValueChanged;
 				}
 				_m_oVideosEnabled = value;
 				if (_m_oVideosEnabled != null) {
-					_m_oVideosEnabled.ValueChanged += _ValueChangedEventHandler;
+					_m_oVideosEnabled.ValueChanged += m_oVideosEnabled_ValueChanged;
 				}
 			}
 		}
@@ -714,13 +706,12 @@ namespace Wrestling_Scoreboard_Standard
 			set {
 				// Same rewiring for the picture option: only the current option's ValueChanged
 				// reaches the handler.
-				GALRARIX.OptionsModular.BaseOptionValue<string>.ValueChangedEventHandler _ValueChangedEventHandler = m_oPictureTopLeftPicture_ValueChanged;
 				if (_m_oPictureTopLeftPicture != null) {
-					_m_oPictureTopLeftPicture.ValueChanged -= _ValueChangedEventHandler;
+					_m_oPictureTopLeftPicture.ValueChanged -= m_oPictureTopLeftPicture_ValueChanged;
 				}
 				_m_oPictureTopLeftPicture = value;
 				if (_m_oPictureTopLeftPicture != null) {
-					_m_oPictureTopLeftPicture.ValueChanged += _ValueChangedEventHandler;
+					_m_oPictureTopLeftPicture.ValueChanged += m_oPictureTopLeftPicture_ValueChanged;
 				}
 			}
 		}
@@ -730,13 +721,12 @@ namespace Wrestling_Scoreboard_Standard
 			}
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set {
-				GALRARIX.OptionsModular.BaseOptionValue<string>.ValueChangedEventHandler _ValueChangedEventHandler = m_oPictureTopRightPicture_ValueChanged;
 				if (_m_oPictureTopRightPicture != null) {
-					_m_oPictureTopRightPicture.ValueChanged -= _ValueChangedEventHandler;
+					_m_oPictureTopRightPicture.ValueChanged -= m_oPictureTopRightPicture_ValueChanged;
 				}
 				_m_oPictureTopRightPicture = value;
 				if (_m_oPictureTopRightPicture != null) {
-					_m_oPictureTopRightPicture.ValueChanged += _ValueChangedEventHandler;
+					_m_oPictureTopRightPicture.ValueChanged += m_oPictureTopRightPicture_ValueChanged;
 				}
 			}
 		}

@@ -66,25 +66,21 @@ namespace Wrestling_Scoreboard_Standard
             [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
             set
             {
-                GALRARIX.NetworkScoreboard.ProfileScreenSelector.SizePositionWizardVisibleChangedEventHandler handler = pssScreens_SizePositionWizardVisibleChanged;
-                GALRARIX.NetworkScoreboard.ProfileScreenSelector.ProfileScreenTypeGroupEnabledChangingEventHandler handler1 = pssScreens_ProfileScreenTypeGroupEnabledChanging;
-                GALRARIX.NetworkScoreboard.ProfileScreenSelector.ProfileScreenChangedEventHandler handler2 = pssScreens_ProfileScreenChanged;
-                GALRARIX.NetworkScoreboard.ProfileScreenSelector.PositionUsingCoordinatesSelectingEventHandler handler3 = pssScreens_PositionUsingCoordinatesSelecting;
                 if (_pssScreens != null)
                 {
-                    _pssScreens.SizePositionWizardVisibleChanged -= handler;
-                    _pssScreens.ProfileScreenTypeGroupEnabledChanging -= handler1;
-                    _pssScreens.ProfileScreenChanged -= handler2;
-                    _pssScreens.PositionUsingCoordinatesSelecting -= handler3;
+                    _pssScreens.SizePositionWizardVisibleChanged -= pssScreens_SizePositionWizardVisibleChanged;
+                    _pssScreens.ProfileScreenTypeGroupEnabledChanging -= pssScreens_ProfileScreenTypeGroupEnabledChanging;
+                    _pssScreens.ProfileScreenChanged -= pssScreens_ProfileScreenChanged;
+                    _pssScreens.PositionUsingCoordinatesSelecting -= pssScreens_PositionUsingCoordinatesSelecting;
                 }
 
                 _pssScreens = value;
                 if (_pssScreens != null)
                 {
-                    _pssScreens.SizePositionWizardVisibleChanged += handler;
-                    _pssScreens.ProfileScreenTypeGroupEnabledChanging += handler1;
-                    _pssScreens.ProfileScreenChanged += handler2;
-                    _pssScreens.PositionUsingCoordinatesSelecting += handler3;
+                    _pssScreens.SizePositionWizardVisibleChanged += pssScreens_SizePositionWizardVisibleChanged;
+                    _pssScreens.ProfileScreenTypeGroupEnabledChanging += pssScreens_ProfileScreenTypeGroupEnabledChanging;
+                    _pssScreens.ProfileScreenChanged += pssScreens_ProfileScreenChanged;
+                    _pssScreens.PositionUsingCoordinatesSelecting += pssScreens_PositionUsingCoordinatesSelecting;
                 }
             }
         }
