@@ -492,10 +492,7 @@ namespace Wrestling_Scoreboard_Standard
                 return new GetNewDisplayControlResult(true, null);
             }
 
-            /// <summary>
-            /// Returns object, so callers must cast the result back to GetNewDisplayControlResult.
-            /// </summary>
-            public static object CreateNewDisplayControl(ScoreboardScreenControlBase NewDisplayControl)
+            public static GetNewDisplayControlResult CreateNewDisplayControl(ScoreboardScreenControlBase NewDisplayControl)
             {
                 return new GetNewDisplayControlResult(false, NewDisplayControl);
             }

@@ -20,8 +20,6 @@ namespace Wrestling_Scoreboard_Standard
         /// </summary>
         protected override GetNewDisplayControlResult GetNewDisplayControl()
         {
-            bool localFalserTrue() { bool argvalue = true; var ret = m_oScoreboard.Options.UseTeamScores.Value; return ret == argvalue; }
-
             if (!m_oScoreboard.Options.UseTeamScores.Value)
             {
                 if (DisplayControl is DisplayScreenLandscapeWithoutTeamScores)
@@ -30,10 +28,10 @@ namespace Wrestling_Scoreboard_Standard
                 }
                 else
                 {
-                    return (GetNewDisplayControlResult)GetNewDisplayControlResult.CreateNewDisplayControl(new DisplayScreenLandscapeWithoutTeamScores(m_oScoreboard));
+                    return GetNewDisplayControlResult.CreateNewDisplayControl(new DisplayScreenLandscapeWithoutTeamScores(m_oScoreboard));
                 }
             }
-            else if (localFalserTrue())
+            else if (m_oScoreboard.Options.UseTeamScores.Value)
             {
                 if (DisplayControl is DisplayScreenLandscapeWithTeamScores)
                 {
@@ -41,7 +39,7 @@ namespace Wrestling_Scoreboard_Standard
                 }
                 else
                 {
-                    return (GetNewDisplayControlResult)GetNewDisplayControlResult.CreateNewDisplayControl(new DisplayScreenLandscapeWithTeamScores(m_oScoreboard));
+                    return GetNewDisplayControlResult.CreateNewDisplayControl(new DisplayScreenLandscapeWithTeamScores(m_oScoreboard));
                 }
             }
             else

@@ -20,8 +20,6 @@ namespace Wrestling_Scoreboard_Standard
         /// </summary>
         protected override GetNewDisplayControlResult GetNewDisplayControl()
         {
-            bool localFalserTrue() { bool argvalue = true; var ret = m_oScoreboard.Options.UseTeamScores.Value; return ret == argvalue; }
-
             if (!m_oScoreboard.Options.UseTeamScores.Value)
             {
                 if (DisplayControl is DisplayScreenPortraitWithoutTeamScores)
@@ -30,10 +28,10 @@ namespace Wrestling_Scoreboard_Standard
                 }
                 else
                 {
-                    return (GetNewDisplayControlResult)GetNewDisplayControlResult.CreateNewDisplayControl(new DisplayScreenPortraitWithoutTeamScores(m_oScoreboard));
+                    return GetNewDisplayControlResult.CreateNewDisplayControl(new DisplayScreenPortraitWithoutTeamScores(m_oScoreboard));
                 }
             }
-            else if (localFalserTrue())
+            else if (m_oScoreboard.Options.UseTeamScores.Value)
             {
                 if (DisplayControl is DisplayScreenPortraitWithTeamScores)
                 {
@@ -41,7 +39,7 @@ namespace Wrestling_Scoreboard_Standard
                 }
                 else
                 {
-                    return (GetNewDisplayControlResult)GetNewDisplayControlResult.CreateNewDisplayControl(new DisplayScreenPortraitWithTeamScores(m_oScoreboard));
+                    return GetNewDisplayControlResult.CreateNewDisplayControl(new DisplayScreenPortraitWithTeamScores(m_oScoreboard));
                 }
             }
             else
