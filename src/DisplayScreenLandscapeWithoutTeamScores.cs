@@ -127,12 +127,11 @@ namespace Wrestling_Scoreboard_Standard
 		//Creates an apply callback procedure that adjusts the visibility of the top pictures based on whether these pictures are used
 		private GALRARIX.OptionsModularUI.FileOptionApplier.ApplyDelegate CreateTopPictureFileApplierCallback(PictureBox ThePictureBox)
 		{
-			GALRARIX.OptionsModularUI.FileOptionApplier.ApplyDelegate Callback2 = null;
-			Callback2 = FileOptionApplier.CreateApplyCallbackForPictureBox(ThePictureBox, FileOptionApplier.PictureBoxPropertyEnum.ImageLocation);
+			GALRARIX.OptionsModularUI.FileOptionApplier.ApplyDelegate BasicCallback = FileOptionApplier.CreateApplyCallbackForPictureBox(ThePictureBox, FileOptionApplier.PictureBoxPropertyEnum.ImageLocation);
 
 			return delegate(FileOptionApplier sender, string TheUseFilePath)
 			{
-				Callback2(sender, TheUseFilePath);
+				BasicCallback(sender, TheUseFilePath);
 				UpdateTopContentVisible();
 			};
 		}

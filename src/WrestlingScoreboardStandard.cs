@@ -912,19 +912,18 @@ namespace Wrestling_Scoreboard_Standard
         {
             // Dead entries are collected first and removed after the loop, because the list cannot
             // change while it is being enumerated.
-            List<WeakReference> list = new List<WeakReference>();
+            List<WeakReference> oDeadWeakReferences = new List<WeakReference>();
             foreach (WeakReference oWeakReference in m_oWeakReferences)
             {
-                WeakReference item = oWeakReference;
-                if (!item.IsAlive)
+                if (!oWeakReference.IsAlive)
                 {
-                    list.Add(item);
+                    oDeadWeakReferences.Add(oWeakReference);
                 }
             }
 
-            foreach (WeakReference item2 in list)
+            foreach (WeakReference oDeadWeakReference in oDeadWeakReferences)
             {
-                m_oWeakReferences.Remove(item2);
+                m_oWeakReferences.Remove(oDeadWeakReference);
             }
         }
 
@@ -1041,12 +1040,12 @@ namespace Wrestling_Scoreboard_Standard
             // forward and switches its tab.
             if (m_oOptionsForm != null)
             {
-                frmOptions frmOptions = m_oOptionsForm;
+                frmOptions oOpenForm = m_oOptionsForm;
                 ShowOptionsDoActionsBeforeShow(TheShowOptionsInfo);
-                frmOptions.WindowState = FormWindowState.Normal;
-                frmOptions.CenterInOwner(owner);
-                frmOptions.Activate();
-                frmOptions.DoPostShowActions(TheShowOptionsInfo);
+                oOpenForm.WindowState = FormWindowState.Normal;
+                oOpenForm.CenterInOwner(owner);
+                oOpenForm.Activate();
+                oOpenForm.DoPostShowActions(TheShowOptionsInfo);
                 return;
             }
 
@@ -1084,14 +1083,12 @@ namespace Wrestling_Scoreboard_Standard
                 return;
             }
 
-            frmOptions frmOptions = m_oOptionsForm;
-            frmOptions.SwitchToTab(TheShowOptionsInfo.TabToShow);
+            m_oOptionsForm.SwitchToTab(TheShowOptionsInfo.TabToShow);
         }
 
         private NonSavedOptions BuildNonSavedOptions()
         {
-            NonSavedOptions result = new NonSavedOptions();
-            return result;
+            return new NonSavedOptions();
         }
 
         private void ApplyNonSavedOptions(NonSavedOptions TheOptions)
