@@ -1130,12 +1130,9 @@ namespace Wrestling_Scoreboard_Standard
                 return;
             }
 
+            foreach (StringOption FilePath in m_oInteractiveOptions.ImportedFiles)
             {
-                var withBlock = m_oInteractiveOptions;
-                foreach (StringOption FilePath in withBlock.ImportedFiles)
-                {
-                    oImportedFilesToCheck[FilePath.Value] = true;
-                }
+                oImportedFilesToCheck[FilePath.Value] = true;
             }
 
             List<FileOption> oAllFilesInOptions = FileOption.GetFilesFromOptionsStructure(m_oOptions);
@@ -1227,26 +1224,23 @@ namespace Wrestling_Scoreboard_Standard
                 return;
             }
 
+            // A reset is ignored unless the period clock is the main clock. Callers that must
+            // reset in any state bring the period clock back first, as PeriodTimeResetForce
+            // and NewMatch do.
+            if (!m_oCanResetMainClock.Value)
             {
-                var withBlock = m_oCanResetMainClock;
-                // A reset is ignored unless the period clock is the main clock. Callers that must
-                // reset in any state bring the period clock back first, as PeriodTimeResetForce
-                // and NewMatch do.
-                if (!withBlock.Value)
-                {
-                    return;
-                }
+                return;
+            }
 
-                // A count-up clock resets to zero. A count-down clock resets to the length of the
-                // current period.
-                if (m_oOptions.PeriodClockDirection.Value == TimeKeeper.CountDirectionEnum.Up)
-                {
-                    m_oPeriodTime.CurrentTime = TimeSpan.Zero;
-                }
-                else
-                {
-                    m_oPeriodTime.CurrentTime = GetCurrentPeriodLength();
-                }
+            // A count-up clock resets to zero. A count-down clock resets to the length of the
+            // current period.
+            if (m_oOptions.PeriodClockDirection.Value == TimeKeeper.CountDirectionEnum.Up)
+            {
+                m_oPeriodTime.CurrentTime = TimeSpan.Zero;
+            }
+            else
+            {
+                m_oPeriodTime.CurrentTime = GetCurrentPeriodLength();
             }
         }
 
@@ -2124,10 +2118,7 @@ namespace Wrestling_Scoreboard_Standard
             m_oTeam2Name.Value = m_oOptions.Team2.Name.Value;
             m_oTeam1WrestlerName.Value = m_oOptions.TextTeam1Player.Value;
             m_oTeam2WrestlerName.Value = m_oOptions.TextTeam2Player.Value;
-            {
-                var withBlock = m_oPeriodTime;
-                withBlock.CountDirection = m_oOptions.PeriodClockDirection.Value;
-            }
+            m_oPeriodTime.CountDirection = m_oOptions.PeriodClockDirection.Value;
 
             // The count-up target follows the current period's length. It is refreshed here for
             // option changes and in m_oPeriod_ValueChanged for period changes.
@@ -2150,20 +2141,17 @@ namespace Wrestling_Scoreboard_Standard
         private void m_oDataOutput_SportzcastDataNeeded(DataOutput sender, DataOutput.SportzcastDataNeededInfo EventInfo)
         {
             var oData = new Sportzcast.SportzcastScoreboardDataWrestling();
-            {
-                var withBlock = oData;
-                withBlock.SetHomeTeamName(m_oOptions.Team1.Name.Value);
-                withBlock.SetHomeScore(m_oTeam1TeamScoreFormatter.Data);
-                withBlock.SetHomeMatchScore(m_oTeam1PlayerScoreFormatter.Data);
-                withBlock.SetGuestTeamName(m_oOptions.Team2.Name.Value);
-                withBlock.SetGuestScore(m_oTeam2TeamScoreFormatter.Data);
-                withBlock.SetGuestMatchScore(m_oTeam2PlayerScoreFormatter.Data);
-                withBlock.SetMatchNumber(m_oMatchNumberFormatter.Data);
-                withBlock.SetWeightClass(m_oWeightFormatter.Data);
+            oData.SetHomeTeamName(m_oOptions.Team1.Name.Value);
+            oData.SetHomeScore(m_oTeam1TeamScoreFormatter.Data);
+            oData.SetHomeMatchScore(m_oTeam1PlayerScoreFormatter.Data);
+            oData.SetGuestTeamName(m_oOptions.Team2.Name.Value);
+            oData.SetGuestScore(m_oTeam2TeamScoreFormatter.Data);
+            oData.SetGuestMatchScore(m_oTeam2PlayerScoreFormatter.Data);
+            oData.SetMatchNumber(m_oMatchNumberFormatter.Data);
+            oData.SetWeightClass(m_oWeightFormatter.Data);
 
-                withBlock.SetClock(m_oPeriodTimeFormatter.Data, m_oPeriodTime.Running);
-                withBlock.SetPeriod(m_oPeriodFormatter.Data);
-            }
+            oData.SetClock(m_oPeriodTimeFormatter.Data, m_oPeriodTime.Running);
+            oData.SetPeriod(m_oPeriodFormatter.Data);
 
             EventInfo.Data = oData;
         }
@@ -2406,10 +2394,7 @@ namespace Wrestling_Scoreboard_Standard
         private void WebRemoteProcessGetCanResetMainClock(HttpServerContext Context)
         {
             var Response = new WebRemoteGetCanResetMainClockResponse();
-            {
-                var withBlock = Response;
-                withBlock.CanResetMainClock = m_oCanResetMainClock.Data;
-            }
+            Response.CanResetMainClock = m_oCanResetMainClock.Data;
 
             WebRemoteSendNormalResponse(Context, Response);
         }
@@ -2417,13 +2402,10 @@ namespace Wrestling_Scoreboard_Standard
         private void WebRemoteProcessGetNames(HttpServerContext Context)
         {
             var Response = new WebRemoteGetNamesResponse();
-            {
-                var withBlock = Response;
-                withBlock.Team1Name = m_oOptions.Team1.Name.Value;
-                withBlock.Team2Name = m_oOptions.Team2.Name.Value;
-                withBlock.Team1WrestlerName = m_oOptions.TextTeam1Player.Value;
-                withBlock.Team2WrestlerName = m_oOptions.TextTeam2Player.Value;
-            }
+            Response.Team1Name = m_oOptions.Team1.Name.Value;
+            Response.Team2Name = m_oOptions.Team2.Name.Value;
+            Response.Team1WrestlerName = m_oOptions.TextTeam1Player.Value;
+            Response.Team2WrestlerName = m_oOptions.TextTeam2Player.Value;
 
             WebRemoteSendNormalResponse(Context, Response);
         }
@@ -2431,16 +2413,13 @@ namespace Wrestling_Scoreboard_Standard
         private void WebRemoteProcessNewMatchInitial(HttpServerContext Context)
         {
             var Response = new WebRemoteNewMatchInitialResponse();
-            {
-                var withBlock = Response;
-                withBlock.MatchNumber = m_oMatchNumberFormatter.Data;
-                withBlock.Weight = m_oWeightFormatter.Data;
-                withBlock.TextTeam1Player = m_oOptions.TextTeam1Player.Value;
-                withBlock.TextTeam2Player = m_oOptions.TextTeam2Player.Value;
-                withBlock.Team1Name = m_oOptions.Team1.Name.Value;
-                withBlock.Team2Name = m_oOptions.Team2.Name.Value;
-                withBlock.UseTeamScores = m_oOptions.UseTeamScores.Value;
-            }
+            Response.MatchNumber = m_oMatchNumberFormatter.Data;
+            Response.Weight = m_oWeightFormatter.Data;
+            Response.TextTeam1Player = m_oOptions.TextTeam1Player.Value;
+            Response.TextTeam2Player = m_oOptions.TextTeam2Player.Value;
+            Response.Team1Name = m_oOptions.Team1.Name.Value;
+            Response.Team2Name = m_oOptions.Team2.Name.Value;
+            Response.UseTeamScores = m_oOptions.UseTeamScores.Value;
 
             WebRemoteSendNormalResponse(Context, Response);
         }
@@ -2454,32 +2433,29 @@ namespace Wrestling_Scoreboard_Standard
                 return;
             }
 
+            // An empty match number or weight clears the value instead of setting it to zero.
+            WebRemoteSetNumberFromString(MatchNumberController, Request.MatchNumber);
+            WebRemoteSetNumberFromString(WeightController, Request.Weight);
+            m_oOptions.TextTeam1Player.Value = Request.TextTeam1Player;
+            m_oOptions.TextTeam2Player.Value = Request.TextTeam2Player;
+            // Team names from the request are applied only when team scores are in use.
+            // Otherwise the stored names stay.
+            if (m_oOptions.UseTeamScores.Value)
             {
-                var withBlock = Request;
-                // An empty match number or weight clears the value instead of setting it to zero.
-                WebRemoteSetNumberFromString(MatchNumberController, withBlock.MatchNumber);
-                WebRemoteSetNumberFromString(WeightController, withBlock.Weight);
-                m_oOptions.TextTeam1Player.Value = withBlock.TextTeam1Player;
-                m_oOptions.TextTeam2Player.Value = withBlock.TextTeam2Player;
-                // Team names from the request are applied only when team scores are in use.
-                // Otherwise the stored names stay.
-                if (m_oOptions.UseTeamScores.Value)
-                {
-                    m_oOptions.Team1.Name.Value = withBlock.Team1Name;
-                    m_oOptions.Team2.Name.Value = withBlock.Team2Name;
-                }
+                m_oOptions.Team1.Name.Value = Request.Team1Name;
+                m_oOptions.Team2.Name.Value = Request.Team2Name;
+            }
 
-                // The names are saved and applied before the new match begins, so the screens show
-                // them along with the reset scores.
-                SaveAndApplyOptions();
-                if (withBlock.ResetTeams)
-                {
-                    NewMatchWithTeamReset();
-                }
-                else
-                {
-                    NewMatch();
-                }
+            // The names are saved and applied before the new match begins, so the screens show
+            // them along with the reset scores.
+            SaveAndApplyOptions();
+            if (Request.ResetTeams)
+            {
+                NewMatchWithTeamReset();
+            }
+            else
+            {
+                NewMatch();
             }
 
             // A successful apply answers with 204 and no body.

@@ -96,18 +96,15 @@ namespace Wrestling_Scoreboard_Standard
 			m_oMainClockSourceSelector.ControlFocusPosters.Add(lblMainClockSource);
 			m_oMainClockSourceSelector.CurrentChanged += MainClockSourceSelectorCurrentChanged;
 			m_oMainClockHandler = new TimeHandler(ledtMainClock);
-			{
-				TimeHandler withBlock = m_oMainClockHandler;
-				withBlock.KeysChangesTimeWhenTimeOfDay = false;
-				withBlock.UpKeyAction = TimeHandler.UpKeyActionEnum.Increment;
-				withBlock.DownKeyAction = TimeHandler.DownKeyActionEnum.Decrement;
-				withBlock.UpDownKeyScrollSeconds = 1;
-				withBlock.UpDownKeyScrollPeriodSeconds = 1;
-				withBlock.AddEnterKeyController(btnMainClockStop);
-				withBlock.AddEnterKeyController(btnMainClockReset);
-				withBlock.AddEnterKeyController(btnMainClockStart);
-				withBlock.AddEnterKeyController(btnMainClockToggleTimeOfDay);
-			}
+			m_oMainClockHandler.KeysChangesTimeWhenTimeOfDay = false;
+			m_oMainClockHandler.UpKeyAction = TimeHandler.UpKeyActionEnum.Increment;
+			m_oMainClockHandler.DownKeyAction = TimeHandler.DownKeyActionEnum.Decrement;
+			m_oMainClockHandler.UpDownKeyScrollSeconds = 1;
+			m_oMainClockHandler.UpDownKeyScrollPeriodSeconds = 1;
+			m_oMainClockHandler.AddEnterKeyController(btnMainClockStop);
+			m_oMainClockHandler.AddEnterKeyController(btnMainClockReset);
+			m_oMainClockHandler.AddEnterKeyController(btnMainClockStart);
+			m_oMainClockHandler.AddEnterKeyController(btnMainClockToggleTimeOfDay);
 
 			m_oMainClockRunningStateClock = new ManualClockSource();
 			// A manual clock that is not running is assigned so the running-state label has a
@@ -119,70 +116,46 @@ namespace Wrestling_Scoreboard_Standard
 			m_oMainClockSourceSelector.CurrentSourceSource = m_oScoreboard.MainClockSource;
 
 			m_oLeftPlayerScoreHandler = new NumberHandler(lednLeftPlayerScore);
-			{
-				var withBlock = m_oLeftPlayerScoreHandler;
-				withBlock.MinValue = 0L;
-				withBlock.MaxValue = 99L;
-				withBlock.NegativeAllowed = false;
-			}
+			m_oLeftPlayerScoreHandler.MinValue = 0L;
+			m_oLeftPlayerScoreHandler.MaxValue = 99L;
+			m_oLeftPlayerScoreHandler.NegativeAllowed = false;
 
 			m_oMatchNumberHandler = new NumberHandler(lednMatchNumber);
-			{
-				var withBlock1 = m_oMatchNumberHandler;
-				withBlock1.MinValue = 0L;
-				withBlock1.MaxValue = 9999L;
-				withBlock1.NegativeAllowed = false;
-			}
+			m_oMatchNumberHandler.MinValue = 0L;
+			m_oMatchNumberHandler.MaxValue = 9999L;
+			m_oMatchNumberHandler.NegativeAllowed = false;
 
 			m_oLeftTeamScoreHandler = new NumberHandler(lednLeftTeamScore);
-			{
-				var withBlock2 = m_oLeftTeamScoreHandler;
-				withBlock2.MinValue = 0L;
-				withBlock2.MaxValue = 199L;
-				withBlock2.NegativeAllowed = false;
-			}
+			m_oLeftTeamScoreHandler.MinValue = 0L;
+			m_oLeftTeamScoreHandler.MaxValue = 199L;
+			m_oLeftTeamScoreHandler.NegativeAllowed = false;
 
 			m_oRightPlayerScoreHandler = new NumberHandler(lednRightPlayerScore);
-			{
-				var withBlock3 = m_oRightPlayerScoreHandler;
-				withBlock3.MinValue = 0L;
-				withBlock3.MaxValue = 99L;
-				withBlock3.NegativeAllowed = false;
-			}
+			m_oRightPlayerScoreHandler.MinValue = 0L;
+			m_oRightPlayerScoreHandler.MaxValue = 99L;
+			m_oRightPlayerScoreHandler.NegativeAllowed = false;
 
 			m_oWeightHandler = new NumberHandler(lednWeight);
-			{
-				var withBlock4 = m_oWeightHandler;
-				withBlock4.MinValue = 0L;
-				withBlock4.MaxValue = 999L;
-				withBlock4.NegativeAllowed = false;
-			}
+			m_oWeightHandler.MinValue = 0L;
+			m_oWeightHandler.MaxValue = 999L;
+			m_oWeightHandler.NegativeAllowed = false;
 
 			m_oRightTeamScoreHandler = new NumberHandler(lednRightTeamScore);
-			{
-				var withBlock5 = m_oRightTeamScoreHandler;
-				withBlock5.MinValue = 0L;
-				withBlock5.MaxValue = 199L;
-				withBlock5.NegativeAllowed = false;
-			}
+			m_oRightTeamScoreHandler.MinValue = 0L;
+			m_oRightTeamScoreHandler.MaxValue = 199L;
+			m_oRightTeamScoreHandler.NegativeAllowed = false;
 
 			m_oPeriodHandler = new NumberHandler(lednPeriod);
-			{
-				var withBlock6 = m_oPeriodHandler;
-				// Period starts at 1, unlike the other counters, which start at 0.
-				withBlock6.MinValue = 1L;
-				withBlock6.MaxValue = 9L;
-				withBlock6.NegativeAllowed = false;
-			}
+			// Period starts at 1, unlike the other counters, which start at 0.
+			m_oPeriodHandler.MinValue = 1L;
+			m_oPeriodHandler.MaxValue = 9L;
+			m_oPeriodHandler.NegativeAllowed = false;
 
 			// The period controller reads m_oScoreboard.Options, so m_oScoreboard must be assigned
 			// before the form loads, or this throws.
 			m_oPeriodController = new PeriodControllerFrontend(m_oScoreboard);
-			{
-				var withBlock7 = m_oPeriodController;
-				m_oPeriodHandler.Source = m_oScoreboard.PeriodFormatted;
-				m_oPeriodHandler.Controller = withBlock7;
-			}
+			m_oPeriodHandler.Source = m_oScoreboard.PeriodFormatted;
+			m_oPeriodHandler.Controller = m_oPeriodController;
 			m_oLeftPlayerScoreHandler.Source = m_oScoreboard.Team1PlayerScoreFormatted;
 			m_oLeftPlayerScoreHandler.Controller = m_oScoreboard.Team1PlayerScoreController;
 			m_oMatchNumberHandler.Source = m_oScoreboard.MatchNumberFormatted;
@@ -208,11 +181,8 @@ namespace Wrestling_Scoreboard_Standard
 			vpcVideoPlayerControl.VideoPlayerOptions = m_oScoreboard.Options.VideoPlayer;
 
 			m_oFileOptionAppliers = new FileOptionApplierList();
-			{
-				var withBlock8 = m_oFileOptionAppliers;
-				withBlock8.Add(new FileOptionApplier(m_oScoreboard.Options.Team1.Logo, picTeamLogoLeft, FileOptionApplier.PictureBoxPropertyEnum.ImageLocation));
-				withBlock8.Add(new FileOptionApplier(m_oScoreboard.Options.Team2.Logo, picTeamLogoRight, FileOptionApplier.PictureBoxPropertyEnum.ImageLocation));
-			}
+			m_oFileOptionAppliers.Add(new FileOptionApplier(m_oScoreboard.Options.Team1.Logo, picTeamLogoLeft, FileOptionApplier.PictureBoxPropertyEnum.ImageLocation));
+			m_oFileOptionAppliers.Add(new FileOptionApplier(m_oScoreboard.Options.Team2.Logo, picTeamLogoRight, FileOptionApplier.PictureBoxPropertyEnum.ImageLocation));
 
 			ctlHighlight.TabStop = false;
 			ctlHighlight.Visible = false;
@@ -621,11 +591,8 @@ namespace Wrestling_Scoreboard_Standard
 			if (m_oStretch is object)
 			{
 				m_oCover.Cover();
-				{
-					var withBlock = m_oStretch;
-					Collection TheExceptControls = null;
-					withBlock.StretchProps(ref TheExceptControls);
-				}
+				Collection TheExceptControls = null;
+				m_oStretch.StretchProps(ref TheExceptControls);
 				if (m_oAutoSizeLabels is object)
 				{
 					m_oAutoSizeLabels.RefreshFont();
@@ -807,31 +774,29 @@ namespace Wrestling_Scoreboard_Standard
 
 		private void UpdateStartButton(Button TheButton, bool CanUse)
 		{
-			Button withBlock = TheButton;
 			if (CanUse)
 			{
-				withBlock.Enabled = true;
-				withBlock.BackColor = Color.Lime;
+				TheButton.Enabled = true;
+				TheButton.BackColor = Color.Lime;
 			}
 			else
 			{
-				withBlock.Enabled = false;
-				withBlock.BackColor = Color.Transparent;
+				TheButton.Enabled = false;
+				TheButton.BackColor = Color.Transparent;
 			}
 		}
 
 		private void UpdateStopButton(Button TheButton, bool CanUse)
 		{
-			Button withBlock = TheButton;
 			if (CanUse)
 			{
-				withBlock.Enabled = true;
-				withBlock.BackColor = Color.FromArgb(255, 75, 75);
+				TheButton.Enabled = true;
+				TheButton.BackColor = Color.FromArgb(255, 75, 75);
 			}
 			else
 			{
-				withBlock.Enabled = false;
-				withBlock.BackColor = Color.Transparent;
+				TheButton.Enabled = false;
+				TheButton.BackColor = Color.Transparent;
 			}
 		}
 
