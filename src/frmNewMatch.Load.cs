@@ -10,7 +10,7 @@ namespace Wrestling_Scoreboard_Standard
         /// the wrestler names, and local copies of the teams bound to the team editors, so Set
         /// writes back what was shown and Cancel leaves the scoreboard's teams alone.
         /// </summary>
-        private void frmCorrection_Load(object sender, EventArgs e)
+        private void frmNewMatch_Load(object sender, EventArgs e)
         {
             ScoreboardOptions TheOptions = m_oScoreboard.Options;
             NumberContainerControllerToNumberSelect(m_oScoreboard.MatchNumberController, nsMatchNumber);

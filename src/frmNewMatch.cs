@@ -556,9 +556,9 @@ namespace Wrestling_Scoreboard_Standard
         /// </summary>
         public frmNewMatch()
         {
-            Disposed += new EventHandler(frmCorrection_Disposed);
-            FormClosed += new FormClosedEventHandler(frmCorrection_FormClosed);
-            Load += new EventHandler(frmCorrection_Load);
+            Disposed += new EventHandler(frmNewMatch_Disposed);
+            FormClosed += new FormClosedEventHandler(frmNewMatch_FormClosed);
+            Load += new EventHandler(frmNewMatch_Load);
             m_oTeam1Options = new TeamOptions();
             m_oTeam2Options = new TeamOptions();
             m_oOtherBindings = new GenericBindingList<object>();
@@ -1226,7 +1226,7 @@ namespace Wrestling_Scoreboard_Standard
         /// Clearing the scoreboard here detaches the OptionsChanged handler. Without this, the
         /// scoreboard would keep calling into a disposed form.
         /// </summary>
-        private void frmCorrection_Disposed(object sender, EventArgs e)
+        private void frmNewMatch_Disposed(object sender, EventArgs e)
         {
             m_oScoreboard = null;
         }
@@ -1235,7 +1235,7 @@ namespace Wrestling_Scoreboard_Standard
         /// This runs on every close, whether through Set, Cancel, Escape or the window frame. The
         /// null check matters because the scoreboard may never have been assigned.
         /// </summary>
-        private void frmCorrection_FormClosed(object sender, FormClosedEventArgs e)
+        private void frmNewMatch_FormClosed(object sender, FormClosedEventArgs e)
         {
             if (m_oScoreboard is object)
             {
