@@ -50,7 +50,7 @@ namespace Wrestling_Scoreboard_Standard
 
 
         public PeriodController()
-            : this((NumberContainer.ExternalController)null)
+            : this(null)
         {
         }
 
@@ -194,11 +194,11 @@ namespace Wrestling_Scoreboard_Standard
         /// </summary>
         protected override void CheckAfterUpdate()
         {
-            AfterUpdateInfo mInfo = new AfterUpdateInfo(this.m_PeriodChanged);
+            AfterUpdateInfo oInfo = new AfterUpdateInfo(this.m_PeriodChanged);
             AfterUpdateEventHandler handler = AfterUpdate;
             if (handler != null)
             {
-                handler(this, mInfo);
+                handler(this, oInfo);
             }
         }
 

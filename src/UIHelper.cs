@@ -132,13 +132,12 @@ namespace Wrestling_Scoreboard_Standard
 		
 		public static bool ExecuteScoreboardActionForKeyDebouncedForm(Keys TheKeyCode, WrestlingScoreboardStandard TheScoreboard, FormWrapper Owner)
 		{
-			WrestlingScoreboardStandard _Scoreboard = TheScoreboard;
 			// F1 and F2 are tested before the configured keys, so help and options always win over
 			// a key option set to the same key.
 			if (TheKeyCode == Keys.F1) {
-				_Scoreboard.ShowHelp(Owner);
+				TheScoreboard.ShowHelp(Owner);
 			} else if (TheKeyCode == Keys.F2) {
-				_Scoreboard.ShowOptions(Owner);
+				TheScoreboard.ShowOptions(Owner);
             } else if (TheKeyCode == TheScoreboard.Options.KeyPeriodClockReset.Value) {
 				PeriodTimeResetWithConfirmation(TheScoreboard);
             } else if (TheKeyCode == TheScoreboard.Options.KeyPeriodPlus1.Value) {
