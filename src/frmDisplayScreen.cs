@@ -83,14 +83,11 @@ namespace Wrestling_Scoreboard_Standard
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set
 			{
-				ExternalController.PlaybackStartedEventHandler PlaybackStartedEventHandler = this.m_oVideoPlayerController_PlaybackStarted;
-				ExternalController.PlaybackEndedEventHandler PlaybackEndedEventHandler = this.m_oVideoPlayerController_PlaybackEnded;
-
 				//Unsubscribe
 				if (_m_oVideoPlayerController != null)
 				{
-					_m_oVideoPlayerController.PlaybackStarted -= PlaybackStartedEventHandler;
-					_m_oVideoPlayerController.PlaybackEnded -= PlaybackEndedEventHandler;
+					_m_oVideoPlayerController.PlaybackStarted -= m_oVideoPlayerController_PlaybackStarted;
+					_m_oVideoPlayerController.PlaybackEnded -= m_oVideoPlayerController_PlaybackEnded;
 				}
 
 				_m_oVideoPlayerController = value;
@@ -98,8 +95,8 @@ namespace Wrestling_Scoreboard_Standard
 				//Subscribe
 				if (_m_oVideoPlayerController != null)
 				{
-					_m_oVideoPlayerController.PlaybackStarted += PlaybackStartedEventHandler;
-					_m_oVideoPlayerController.PlaybackEnded += PlaybackEndedEventHandler;
+					_m_oVideoPlayerController.PlaybackStarted += m_oVideoPlayerController_PlaybackStarted;
+					_m_oVideoPlayerController.PlaybackEnded += m_oVideoPlayerController_PlaybackEnded;
 				}
 			}
 		}
@@ -118,12 +115,10 @@ namespace Wrestling_Scoreboard_Standard
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set
 			{
-				KeyDebounce.DebouncedKeyDownEventHandler DebouncedKeyDownEventHandler = this.m_oKeyDebounce_DebouncedKeyDown;
-				
 				//Unsubscribe
 				if (_m_oKeyDebounce != null)
 				{
-					_m_oKeyDebounce.DebouncedKeyDown -= DebouncedKeyDownEventHandler;
+					_m_oKeyDebounce.DebouncedKeyDown -= m_oKeyDebounce_DebouncedKeyDown;
 				}
 
 				_m_oKeyDebounce = value;
@@ -131,7 +126,7 @@ namespace Wrestling_Scoreboard_Standard
 				//Subscribe
 				if (_m_oKeyDebounce != null)
 				{
-					_m_oKeyDebounce.DebouncedKeyDown += DebouncedKeyDownEventHandler;
+					_m_oKeyDebounce.DebouncedKeyDown += m_oKeyDebounce_DebouncedKeyDown;
 				}
 			}
 		}
@@ -143,15 +138,15 @@ namespace Wrestling_Scoreboard_Standard
         private
         frmDisplayScreen() : base()
         {
-        	this.CodeResizingChanged += frmDisplayScreenLandscape_CodeResizingChanged;
-        	this.Disposed += frmDisplayScreenLandscape_Disposed;
-        	this.FormClosed += frmDisplayScreenLandscape_FormClosed;
-        	this.FormClosing += frmDisplayScreenLandscape_FormClosing;
-        	this.KeyDown += frmDisplayScreenLandscape_KeyDown;
-        	this.KeyUp += frmDisplayScreenLandscape_KeyUp;
-        	this.Shown += frmDisplayScreenLandscape_Shown;
-        	this.Activated += frmDisplayScreenLandscape_Activated;
-        	this.Deactivate += frmDisplayScreenLandscape_Deactivate;
+        	this.CodeResizingChanged += frmDisplayScreen_CodeResizingChanged;
+        	this.Disposed += frmDisplayScreen_Disposed;
+        	this.FormClosed += frmDisplayScreen_FormClosed;
+        	this.FormClosing += frmDisplayScreen_FormClosing;
+        	this.KeyDown += frmDisplayScreen_KeyDown;
+        	this.KeyUp += frmDisplayScreen_KeyUp;
+        	this.Shown += frmDisplayScreen_Shown;
+        	this.Activated += frmDisplayScreen_Activated;
+        	this.Deactivate += frmDisplayScreen_Deactivate;
         	
         	
         	
@@ -188,9 +183,9 @@ namespace Wrestling_Scoreboard_Standard
         /// </summary>
         private void UpdateDisplayedScreen()
         {
-            GetNewDisplayControlResult GetNewDisplayControlResult = this.GetNewDisplayControl();
+            GetNewDisplayControlResult oResult = this.GetNewDisplayControl();
 
-            if (GetNewDisplayControlResult.KeepExisting)
+            if (oResult.KeepExisting)
             {
                 return;
             }
@@ -210,21 +205,20 @@ namespace Wrestling_Scoreboard_Standard
                 m_oDisplayControl = null;
             }
 
-            if (GetNewDisplayControlResult.NewDisplayControl != null)
+            if (oResult.NewDisplayControl != null)
             {
                 //Form visibility
-                var localLandscapeWithoutTeamScores = GetNewDisplayControlResult.NewDisplayControl;
                 // The new control starts with the form's current active state, because
                 // IsFormActive only forwards changes and would otherwise leave it stale until the
                 // next activation change.
-                localLandscapeWithoutTeamScores.IsFormActive = IsFormActive;
+                oResult.NewDisplayControl.IsFormActive = IsFormActive;
 
                 //Panel inclusion
-                pspMainScoreboard.Controls.Add(GetNewDisplayControlResult.NewDisplayControl);
-                GetNewDisplayControlResult.NewDisplayControl.Dock = DockStyle.Fill;
+                pspMainScoreboard.Controls.Add(oResult.NewDisplayControl);
+                oResult.NewDisplayControl.Dock = DockStyle.Fill;
 
                 //Add new
-                m_oDisplayControl = GetNewDisplayControlResult.NewDisplayControl;
+                m_oDisplayControl = oResult.NewDisplayControl;
             }
 
             //Resume painting
@@ -252,7 +246,7 @@ namespace Wrestling_Scoreboard_Standard
         /// Forwards the resizing flag only when a control exists; a control added later does not
         /// receive the current flag here.
         /// </summary>
-        void frmDisplayScreenLandscape_CodeResizingChanged(BaseScoreboardForm sender, bool IsCodeResizing)
+        void frmDisplayScreen_CodeResizingChanged(BaseScoreboardForm sender, bool IsCodeResizing)
         {
             if (m_oDisplayControl != null)
             {
@@ -264,7 +258,7 @@ namespace Wrestling_Scoreboard_Standard
         /// Dropping the controller and the scoreboard through their properties also unsubscribes
         /// this form's handlers, so neither can call back into a disposed form.
         /// </summary>
-        void frmDisplayScreenLandscape_Disposed(object sender, System.EventArgs e)
+        void frmDisplayScreen_Disposed(object sender, System.EventArgs e)
         {
             if (m_oDisplayControl != null)
             {
@@ -283,7 +277,7 @@ namespace Wrestling_Scoreboard_Standard
         /// Releases the shared media player only if it is still this form's player, so another
         /// display that took it over is left untouched.
         /// </summary>
-        void frmDisplayScreenLandscape_FormClosed(object sender, FormClosedEventArgs e)
+        void frmDisplayScreen_FormClosed(object sender, FormClosedEventArgs e)
         {
             if (m_oScoreboard != null)
             {
@@ -300,7 +294,7 @@ namespace Wrestling_Scoreboard_Standard
         /// Prompting happens only for a user-level close. Application exit and owner close skip it,
         /// and so does a close that is already in progress.
         /// </summary>
-        void frmDisplayScreenLandscape_FormClosing(object sender, FormClosingEventArgs e)
+        void frmDisplayScreen_FormClosing(object sender, FormClosingEventArgs e)
         {
             //Check for application exit level close
             if (IsClosing)
@@ -331,7 +325,7 @@ namespace Wrestling_Scoreboard_Standard
             }
         }
 
-        void frmDisplayScreenLandscape_KeyDown(object sender, KeyEventArgs e)
+        void frmDisplayScreen_KeyDown(object sender, KeyEventArgs e)
         {
             // The key is fed to the debouncer before the immediate action runs, so debounced and
             // immediate handling both see every press.
@@ -348,7 +342,7 @@ namespace Wrestling_Scoreboard_Standard
             }
         }
 
-        void frmDisplayScreenLandscape_KeyUp(object sender, KeyEventArgs e)
+        void frmDisplayScreen_KeyUp(object sender, KeyEventArgs e)
         {
             // The debouncer must see every release, or it would keep treating the key as held.
             m_oKeyDebounce.KeyUp(e.KeyCode);
@@ -402,7 +396,7 @@ namespace Wrestling_Scoreboard_Standard
         /// The media player is handed over only once the form is shown, and taken back in
         /// FormClosed.
         /// </summary>
-        void frmDisplayScreenLandscape_Shown(object sender, EventArgs e)
+        void frmDisplayScreen_Shown(object sender, EventArgs e)
         {
             if (m_oScoreboard != null)
             {
@@ -434,12 +428,12 @@ namespace Wrestling_Scoreboard_Standard
             }
         }
 
-        void frmDisplayScreenLandscape_Activated(object sender, EventArgs e)
+        void frmDisplayScreen_Activated(object sender, EventArgs e)
         {
             IsFormActive = true;
         }
 
-        void frmDisplayScreenLandscape_Deactivate(object sender, EventArgs e)
+        void frmDisplayScreen_Deactivate(object sender, EventArgs e)
         {
             // Releases held-key state when focus leaves, since KeyUp events go to the other window
             // and would never reach this form.
