@@ -1177,7 +1177,7 @@ namespace Wrestling_Scoreboard_Standard
             }
 
             // The loop runs backwards so that RemoveAt does not shift entries still to be checked.
-            for (int i = m_oInteractiveOptions.ImportedFiles.Count - 1; i >= 0; i += -1)
+            for (int i = m_oInteractiveOptions.ImportedFiles.Count - 1; i >= 0; i--)
             {
                 string OldFilePath = m_oInteractiveOptions.ImportedFiles[i].Value;
                 if (oOptionsWithDeletedImportedFiles.ContainsKey(OldFilePath))
