@@ -636,10 +636,10 @@ namespace Wrestling_Scoreboard_Standard
 
         public DisplayScreenLandscapeWithTeamScores(Wrestling_Scoreboard_Standard.WrestlingScoreboardStandard TheScoreboard) : base(TheScoreboard)
         {
-            Disposed += DisplayScreenWithStatsAllPlayers_Disposed;
-            SizeChanged += DisplayScreenWithStatsAllPlayers_SizeChanged;
-            CodeResizingChanged += DisplayScreenWithStatsAllPlayers_CodeResizingChanged;
-            IsFormActiveChanged += DisplayScreenWithStatsAllPlayers_IsFormActiveChanged;
+            Disposed += DisplayScreenLandscapeWithTeamScores_Disposed;
+            SizeChanged += DisplayScreenLandscapeWithTeamScores_SizeChanged;
+            CodeResizingChanged += DisplayScreenLandscapeWithTeamScores_CodeResizingChanged;
+            IsFormActiveChanged += DisplayScreenLandscapeWithTeamScores_IsFormActiveChanged;
             m_oMainClockSourceSelector = new GALRARIX.ScoreboardComponentsGeneric.SourceSelector<WrestlingScoreboardStandard.MainClockSourceEnum, MainClockSourceOption>(SetMainClockSource);
             this.m_oMainClockHandler = new GALRARIX.TimeComponents.TimeHandler(GALRARIX.TimeComponents.TimeHandler.TimeModeEnum.MinutesSeconds, GALRARIX.TimeComponents.TimeHandler.TimeChangeUnitEnum.Minutes, GALRARIX.TimeComponents.TimeHandler.TimeChangeEntryModeEnum.MultiDigit
             );
@@ -847,7 +847,7 @@ namespace Wrestling_Scoreboard_Standard
             ctlHighlight.SelectedElement(null, false);
         }
 
-        private void DisplayScreenWithStatsAllPlayers_Disposed(object sender, EventArgs e)
+        private void DisplayScreenLandscapeWithTeamScores_Disposed(object sender, EventArgs e)
         {
             m_oMainClockSourceSelector.Dispose();
             m_oMainClockHandler.Dispose();
@@ -865,14 +865,14 @@ namespace Wrestling_Scoreboard_Standard
             this.m_oScoreboard = null;
         }
 
-        private void DisplayScreenWithStatsAllPlayers_SizeChanged(object sender, EventArgs e)
+        private void DisplayScreenLandscapeWithTeamScores_SizeChanged(object sender, EventArgs e)
         {
             if (CodeResizing)
                 return;
             StretchContents();
         }
 
-        private void DisplayScreenWithStatsAllPlayers_CodeResizingChanged(ScoreboardScreenControlBase sender, bool IsCodeResizing)
+        private void DisplayScreenLandscapeWithTeamScores_CodeResizingChanged(ScoreboardScreenControlBase sender, bool IsCodeResizing)
         {
             if (IsCodeResizing)
                 m_CodeResizingSize = ClientSize;
@@ -917,7 +917,7 @@ namespace Wrestling_Scoreboard_Standard
             ctlHighlight.ElementNotSelected((Control)sender);
         }
 
-        private void DisplayScreenWithStatsAllPlayers_IsFormActiveChanged(ScoreboardScreenControlBase sender, bool IsFormActive)
+        private void DisplayScreenLandscapeWithTeamScores_IsFormActiveChanged(ScoreboardScreenControlBase sender, bool IsFormActive)
         {
             UpdateHighlightVisible();
         }

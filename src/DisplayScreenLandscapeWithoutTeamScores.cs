@@ -27,13 +27,13 @@ namespace Wrestling_Scoreboard_Standard
 		public DisplayScreenLandscapeWithoutTeamScores(WrestlingScoreboardStandard TheScoreboard) : base(TheScoreboard)
 		{
 
-			CodeResizingChanged += DisplayScreenWithStatsAllPlayers_CodeResizingChanged;
+			CodeResizingChanged += DisplayScreenLandscapeWithoutTeamScores_CodeResizingChanged;
 
-			IsFormActiveChanged += DisplayScreenWithStatsAllPlayers_IsFormActiveChanged;
+			IsFormActiveChanged += DisplayScreenLandscapeWithoutTeamScores_IsFormActiveChanged;
 
-			Disposed += DisplayScreenWithStatsAllPlayers_Disposed;
+			Disposed += DisplayScreenLandscapeWithoutTeamScores_Disposed;
 
-			SizeChanged += DisplayScreenWithStatsAllPlayers_SizeChanged;
+			SizeChanged += DisplayScreenLandscapeWithoutTeamScores_SizeChanged;
 
 			// Switching the clock source rebinds the single main clock handler to the new source
 			// and controller.
@@ -273,7 +273,7 @@ namespace Wrestling_Scoreboard_Standard
 		/// Releases the handlers and watchers this screen created and drops its references to the
 		/// scoreboard and the video player controller.
 		/// </summary>
-		private void DisplayScreenWithStatsAllPlayers_Disposed(object sender, EventArgs e)
+		private void DisplayScreenLandscapeWithoutTeamScores_Disposed(object sender, EventArgs e)
 		{
 			m_oMainClockSourceSelector.Dispose();
 			m_oMainClockHandler.Dispose();
@@ -290,7 +290,7 @@ namespace Wrestling_Scoreboard_Standard
 		}
 
 		//Performs stretching after resizing the user control
-		private void DisplayScreenWithStatsAllPlayers_SizeChanged(object sender, EventArgs e)
+		private void DisplayScreenLandscapeWithoutTeamScores_SizeChanged(object sender, EventArgs e)
 		{
 			// Sizes set by code in steps are stretched once by the CodeResizingChanged handler
 			// instead.
@@ -300,7 +300,7 @@ namespace Wrestling_Scoreboard_Standard
 		}
 
 		//Once code resizing is complete, performs stretching if the size of the form has been changed
-		private void DisplayScreenWithStatsAllPlayers_CodeResizingChanged(ScoreboardScreenControlBase sender, bool IsCodeResizing)
+		private void DisplayScreenLandscapeWithoutTeamScores_CodeResizingChanged(ScoreboardScreenControlBase sender, bool IsCodeResizing)
 		{
 			// While code is resizing, SizeChanged skips stretching, so the size at the start is
 			// stored here. When resizing ends, one stretch runs only if the size actually changed,
@@ -373,7 +373,7 @@ namespace Wrestling_Scoreboard_Standard
 		}
 
 		//Manages changes to the selected element display setting
-		private void DisplayScreenWithStatsAllPlayers_IsFormActiveChanged(ScoreboardScreenControlBase sender, bool IsFormActive)
+		private void DisplayScreenLandscapeWithoutTeamScores_IsFormActiveChanged(ScoreboardScreenControlBase sender, bool IsFormActive)
 		{
 			UpdateHighlightVisible();
 		}

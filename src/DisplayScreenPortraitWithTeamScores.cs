@@ -55,10 +55,10 @@ namespace Wrestling_Scoreboard_Standard
         public DisplayScreenPortraitWithTeamScores(WrestlingScoreboardStandard TheScoreboard)
             : base(TheScoreboard)
         {
-            this.Disposed += DisplayScreenWithStatsAllPlayers_Disposed;
-            this.SizeChanged += DisplayScreenWithStatsAllPlayers_SizeChanged;
-            this.CodeResizingChanged += DisplayScreenWithStatsAllPlayers_CodeResizingChanged;
-            this.IsFormActiveChanged += DisplayScreenWithStatsAllPlayers_IsFormActiveChanged;
+            this.Disposed += DisplayScreenPortraitWithTeamScores_Disposed;
+            this.SizeChanged += DisplayScreenPortraitWithTeamScores_SizeChanged;
+            this.CodeResizingChanged += DisplayScreenPortraitWithTeamScores_CodeResizingChanged;
+            this.IsFormActiveChanged += DisplayScreenPortraitWithTeamScores_IsFormActiveChanged;
 
             this.m_oMainClockSourceSelector = new SourceSelector<WrestlingScoreboardStandard.MainClockSourceEnum, MainClockSourceOption>(
                 new SourceSelector<WrestlingScoreboardStandard.MainClockSourceEnum, MainClockSourceOption>.SetSourceDelegate(this.MainClockSourceSelector_SetSource));
@@ -350,7 +350,7 @@ namespace Wrestling_Scoreboard_Standard
         /// The handlers, watchers and appliers are disposed here, and the scoreboard reference is
         /// cleared when the control is disposed.
         /// </summary>
-        private void DisplayScreenWithStatsAllPlayers_Disposed(object sender, EventArgs e)
+        private void DisplayScreenPortraitWithTeamScores_Disposed(object sender, EventArgs e)
         {
             this.m_oMainClockSourceSelector.Dispose();
             this.m_oMainClockHandler.Dispose();
@@ -370,7 +370,7 @@ namespace Wrestling_Scoreboard_Standard
             this.m_oScoreboard = null;
         }
 
-        private void DisplayScreenWithStatsAllPlayers_SizeChanged(object sender, EventArgs e)
+        private void DisplayScreenPortraitWithTeamScores_SizeChanged(object sender, EventArgs e)
         {
             // Resizes made by code are left to the CodeResizingChanged handler, so a stretch does
             // not repeat for each step of a code resize.
@@ -385,7 +385,7 @@ namespace Wrestling_Scoreboard_Standard
         /// start of the code resize is recorded, and one stretch is done at the end only if the
         /// client size actually changed.
         /// </summary>
-        private void DisplayScreenWithStatsAllPlayers_CodeResizingChanged(ScoreboardScreenControlBase sender, bool IsCodeResizing)
+        private void DisplayScreenPortraitWithTeamScores_CodeResizingChanged(ScoreboardScreenControlBase sender, bool IsCodeResizing)
         {
             if (IsCodeResizing)
             {
@@ -460,7 +460,7 @@ namespace Wrestling_Scoreboard_Standard
             this.ctlHighlight.ElementNotSelected((Control)sender);
         }
 
-        private void DisplayScreenWithStatsAllPlayers_IsFormActiveChanged(ScoreboardScreenControlBase sender, bool IsFormActive)
+        private void DisplayScreenPortraitWithTeamScores_IsFormActiveChanged(ScoreboardScreenControlBase sender, bool IsFormActive)
         {
             this.UpdateHighlightVisible();
         }

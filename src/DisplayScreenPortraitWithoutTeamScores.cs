@@ -149,10 +149,10 @@ namespace Wrestling_Scoreboard_Standard
 		private System.Drawing.Size m_CodeResizingSize;
 		public DisplayScreenPortraitWithoutTeamScores(WrestlingScoreboardStandard TheScoreboard) : base(TheScoreboard)
 		{
-			CodeResizingChanged += DisplayScreenWithStatsAllPlayers_CodeResizingChanged;
-			IsFormActiveChanged += DisplayScreenWithStatsAllPlayers_IsFormActiveChanged;
-			base.Disposed += DisplayScreenWithStatsAllPlayers_Disposed;
-			SizeChanged += DisplayScreenWithStatsAllPlayers_SizeChanged;
+			CodeResizingChanged += DisplayScreenPortraitWithoutTeamScores_CodeResizingChanged;
+			IsFormActiveChanged += DisplayScreenPortraitWithoutTeamScores_IsFormActiveChanged;
+			base.Disposed += DisplayScreenPortraitWithoutTeamScores_Disposed;
+			SizeChanged += DisplayScreenPortraitWithoutTeamScores_SizeChanged;
 			
 			m_oMainClockSourceSelector = new GALRARIX.ScoreboardComponentsGeneric.SourceSelector<WrestlingScoreboardStandard.MainClockSourceEnum, MainClockSourceOption>(_SetMainClockSourceOption);
 			m_oMainClockHandler = new GALRARIX.TimeComponents.TimeHandler(GALRARIX.TimeComponents.TimeHandler.TimeModeEnum.MinutesSeconds, GALRARIX.TimeComponents.TimeHandler.TimeChangeUnitEnum.Minutes, GALRARIX.TimeComponents.TimeHandler.TimeChangeEntryModeEnum.MultiDigit);
@@ -405,7 +405,7 @@ namespace Wrestling_Scoreboard_Standard
 		/// The scoreboard reference is cleared last, because the disposals above still use the
 		/// objects it supplied.
 		/// </summary>
-		private void DisplayScreenWithStatsAllPlayers_Disposed(object sender, EventArgs e)
+		private void DisplayScreenPortraitWithoutTeamScores_Disposed(object sender, EventArgs e)
 		{
 			m_oMainClockSourceSelector.Dispose();
 			
@@ -423,7 +423,7 @@ namespace Wrestling_Scoreboard_Standard
 			m_oScoreboard = null;
 		}
 		
-		private void DisplayScreenWithStatsAllPlayers_SizeChanged(object sender, EventArgs e)
+		private void DisplayScreenPortraitWithoutTeamScores_SizeChanged(object sender, EventArgs e)
 		{
 			// Stretching is deferred during code-driven resizes; the CodeResizingChanged handler
 			// does the single stretch at the end.
@@ -432,7 +432,7 @@ namespace Wrestling_Scoreboard_Standard
 			StretchContents();
 		}
 		
-		private void DisplayScreenWithStatsAllPlayers_CodeResizingChanged(ScoreboardScreenControlBase sender, bool IsCodeResizing)
+		private void DisplayScreenPortraitWithoutTeamScores_CodeResizingChanged(ScoreboardScreenControlBase sender, bool IsCodeResizing)
 		{
 			// While code is resizing, SizeChanged does not stretch; the starting ClientSize is
 			// remembered here so a stretch happens once when resizing ends, and only if the size
@@ -488,7 +488,7 @@ namespace Wrestling_Scoreboard_Standard
 			ctlHighlight.ElementNotSelected((Control)sender);
 		}
 		
-		private void DisplayScreenWithStatsAllPlayers_IsFormActiveChanged(ScoreboardScreenControlBase sender, bool IsFormActive)
+		private void DisplayScreenPortraitWithoutTeamScores_IsFormActiveChanged(ScoreboardScreenControlBase sender, bool IsFormActive)
 		{
 			UpdateHighlightVisible();
 		}
