@@ -420,7 +420,7 @@ namespace Wrestling_Scoreboard_Standard
             bool SaveSizeAndPosition = Conversion.Val(V2ScoreboardOptions.get_Text(cTSaveWindowState)) != 0;
 
             ReplaceProfileScreen MainScreen = InsertV2ScoreboardNormalScreen("Scoreboard",
-                "display-landscape", true, SaveSizeAndPosition,
+                WrestlingScoreboardStandard.SCREEN_TYPE_ID_DISPLAY_LANDSCAPE, true, SaveSizeAndPosition,
                 ReplaceProfileScreens, ref HaveScreenEnabled);
 
             // Because && and || stop early, the registration check is reached only when the v2
@@ -428,7 +428,7 @@ namespace Wrestling_Scoreboard_Standard
             bool ControlScreenEnable = Conversion.Val(V2ScoreboardOptions.get_Text(cTShowControlScreen)) == 1 &&
                 (V3Scoreboard.IsControlScreenEnabled() || V3Scoreboard.RegistrationFeatureEnable(WrestlingScoreboardStandard.LicensedFeatureTypeEnum.ControlScreen, owner) == RegMain.FeatureStateReturn.Enable);
             InsertV2ScoreboardNormalScreen("Control",
-                "control", ControlScreenEnable, SaveSizeAndPosition,
+                WrestlingScoreboardStandard.SCREEN_TYPE_ID_CONTROL, ControlScreenEnable, SaveSizeAndPosition,
                 ReplaceProfileScreens, ref HaveScreenEnabled);
 
             if (!HaveScreenEnabled)
